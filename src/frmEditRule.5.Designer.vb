@@ -1,0 +1,4 @@
+Partial Class frmEditRule
+    Inherits System.Windows.Forms.Form
+
+End Class
