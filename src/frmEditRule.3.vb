@@ -6,9 +6,9 @@ Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Interop.Outlook
 Imports InfoBox.clsInfoBox
 Imports SaveAsPDFPro.SaveAsPDFShared
-Imports SperryInterfaceEngine.IEngineAPI
-Imports SperryShared.CYSUtil
-Imports SperryShared.CFolder
+Imports ElnetoInterfaceEngine.IEngineAPI
+Imports ElnetoShared.CYSUtil
+Imports ElnetoShared.CFolder
 
 Partial Public Class frmEditRule
     Inherits System.Windows.Forms.Form

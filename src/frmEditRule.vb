@@ -24,6 +24,7 @@ Partial Public Class frmEditRule
     ''' Reading a missing key through the indexer throws KeyNotFoundException.
     ''' </summary>
     Private m_langStrings As Dictionary(Of String, String)
+    Private m_rule As SaveAsPDFPro.SaveAsPDFShared.CRule
     Private m_ruleIsNew As Boolean
     ''' <summary>
     ''' The default string comparer is ordinal and case-sensitive, so keys that differ only in case

@@ -48,6 +48,8 @@ Public Class frmGridRules
     Private m_olApp As Microsoft.Office.Interop.Outlook.Application
 
     Private m_rules As SaveAsPDFPro.SaveAsPDFShared.CRules
+    Private m_rule As SaveAsPDFPro.SaveAsPDFShared.CRule
+    Private m_copyAddRule As SaveAsPDFPro.SaveAsPDFShared.CRule
 
     Private WithEvents m_frmEditRule As frmEditRule
 

@@ -55,6 +55,7 @@ Partial Class frmProcessNow
     ''' True means _WorkStut holds a job that its worker has not copied yet.
     ''' </summary>
     Private _WorkStutLock As Boolean = False
+    Private _WorkStut As New SaveAsPDFPro.CProcessPDF.PassProccesStut
     Private WithEvents CProcessPDFPro1 As SaveAsPDFPro.CProcessPDF
     Private WithEvents CProcessPDFPro2 As SaveAsPDFPro.CProcessPDF
     Private WithEvents CProcessPDFPro3 As SaveAsPDFPro.CProcessPDF

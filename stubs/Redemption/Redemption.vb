@@ -1,0 +1,95 @@
+' Stand-in for the Redemption library: an RDO session over the Outlook stand-in's mailbox, and its
+' messages, read from the same mail files as the Outlook stand-in's items.
+Imports System.Runtime.InteropServices
+Imports Outlook = Microsoft.Office.Interop.Outlook
+
+Public Enum RedemptionSaveAsType
+    olMSG = 3
+    olRFC822 = 1024
+End Enum
+
+<ProgId("SSOutlook.SSRDOSession")>
+Public Class RDOSession
+
+    ''' <summary>The Outlook session this session works on.</summary>
+    Public Property MAPIOBJECT As Object
+
+    ''' <summary>The message of an Outlook mail item.</summary>
+    Public Function GetRDOObjectFromOutlookObject(outlookObject As Object) As RDOMail
+        Return New RDOMail(DirectCast(outlookObject, Outlook.MailItem))
+    End Function
+
+    ''' <summary>Opens a message file.</summary>
+    Public Function GetMessageFromMsgFile(fileName As String, Optional createNew As Boolean = False) As RDOMail
+        Return New RDOMail(New Outlook.MailItem(fileName))
+    End Function
+End Class
+
+Public Class RDOMail
+    Private m_item As Outlook.MailItem
+
+    Friend Sub New(item As Outlook.MailItem)
+        m_item = item
+    End Sub
+
+    Public ReadOnly Property Subject As String
+        Get
+            Return m_item.Subject
+        End Get
+    End Property
+
+    Public ReadOnly Property Attachments As RDOAttachments
+        Get
+            Return New RDOAttachments(m_item.Attachments)
+        End Get
+    End Property
+
+    Public Property MessageClass As String = "IPM.Note"
+
+    Public Sub Import(path As String, type As RedemptionSaveAsType)
+        Throw New NotImplementedException()
+    End Sub
+
+    Public Sub Save()
+        Throw New NotImplementedException()
+    End Sub
+End Class
+
+Public Class RDOAttachments
+    Private ReadOnly m_attachments As Outlook.Attachments
+
+    Friend Sub New(attachments As Outlook.Attachments)
+        m_attachments = attachments
+    End Sub
+
+    Public ReadOnly Property Count As Integer
+        Get
+            Return m_attachments.Count
+        End Get
+    End Property
+
+    ''' <summary>1-based.</summary>
+    Default Public ReadOnly Property Item(index As Object) As RDOAttachment
+        Get
+            Return New RDOAttachment(m_attachments(index))
+        End Get
+    End Property
+End Class
+
+Public Class RDOAttachment
+    Private ReadOnly m_attachment As Outlook.Attachment
+
+    Friend Sub New(attachment As Outlook.Attachment)
+        m_attachment = attachment
+    End Sub
+
+    Public ReadOnly Property FileName As String
+        Get
+            Return m_attachment.FileName
+        End Get
+    End Property
+
+    Public Sub SaveAsFile(path As String)
+        m_attachment.SaveAsFile(path)
+    End Sub
+End Class
