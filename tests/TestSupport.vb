@@ -20,10 +20,14 @@ Public Class Sandbox
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Folder, "config"))
         Mailbox = Path.Combine(Folder, "Mailbox")
         Directory.CreateDirectory(Path.Combine(Mailbox, "Inbox"))
+        ClearSettings()
+    End Sub
+
+    Private Shared Sub ClearSettings()
         Try
             DeleteSetting(ElnetoShared.CYSUtil.YSUtil_GetAppTitle())
         Catch ex As ArgumentException
-            ' Nothing stored yet.
+            ' Nothing stored.
         End Try
     End Sub
 
@@ -44,6 +48,7 @@ Public Class Sandbox
         For Each form In Application.OpenForms.Cast(Of Form)().ToList()
             form.Dispose()
         Next
+        ClearSettings()
         Try
             Directory.Delete(Folder, True)
         Catch ex As IOException

@@ -41,10 +41,10 @@ Public Class PageHost
 
     ''' <summary>The window the host shows the page in, with an Apply button.</summary>
     Public Function CreateWindow() As Form
-        Dim window As New Form() With {.Text = "Save As PDF Pro - Options", .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink}
         Dim pageControl = DirectCast(m_page, Control)
-        pageControl.Dock = DockStyle.Top
         Dim apply As New Button() With {.Text = "Apply", .Dock = DockStyle.Bottom}
+        Dim window As New Form() With {.Text = "Save As PDF Pro - Options", .ClientSize = New Drawing.Size(pageControl.Width, pageControl.Height + apply.Height)}
+        pageControl.Dock = DockStyle.Fill
         AddHandler apply.Click, Sub()
                                     m_page.Apply()
                                     _StatusChanges = 0
