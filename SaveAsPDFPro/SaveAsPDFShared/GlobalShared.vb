@@ -1,3 +1,4 @@
+Imports System.IO
 Imports Redemption
 
 Namespace SaveAsPDFShared
@@ -11,12 +12,31 @@ Namespace SaveAsPDFShared
         ''' <summary>The processors of this machine, read at the start of a batch.</summary>
         Public m_ProcessorCount As Integer
 
+        Private ReadOnly m_logLock As New Object()
+
+        ''' <summary>
+        ''' Appends a line to SaveAsPDFPro.log in the app data folder. Safe from any thread; a log that
+        ''' can't be written is skipped, since this runs in error handlers too.
+        ''' </summary>
         Public Sub WriteToLog(source As String, message As String)
-            Throw New NotImplementedException()
+            Try
+                SyncLock m_logLock
+                    File.AppendAllText(ElnetoShared.CYSUtil.YSUtil_GetAppDataFolder() & "SaveAsPDFPro.log",
+                                       Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & source & ": " & message & Environment.NewLine)
+                End SyncLock
+            Catch ex As Exception
+            End Try
         End Sub
 
+        ''' <summary>Deletes a file if it is there; a file that can't be deleted is logged.</summary>
         Public Sub MyDeleteFile(path As String)
-            Throw New NotImplementedException()
+            Try
+                If File.Exists(path) Then File.Delete(path)
+            Catch ex As IOException
+                WriteToLog("GlobalShared.MyDeleteFile", "Could not delete " & path & ": " & ex.Message)
+            Catch ex As UnauthorizedAccessException
+                WriteToLog("GlobalShared.MyDeleteFile", "Could not delete " & path & ": " & ex.Message)
+            End Try
         End Sub
 
         Public Function FetchSaveAttachmentFolder(folder As String) As String

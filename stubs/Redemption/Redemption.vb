@@ -38,6 +38,86 @@ Public Class RDOMail
         End Get
     End Property
 
+    Public ReadOnly Property Body As String
+        Get
+            Return m_item.Body
+        End Get
+    End Property
+
+    Public ReadOnly Property HTMLBody As String
+        Get
+            Return m_item.HTMLBody
+        End Get
+    End Property
+
+    Public ReadOnly Property SenderName As String
+        Get
+            Return m_item.SenderName
+        End Get
+    End Property
+
+    Public ReadOnly Property SenderEmailAddress As String
+        Get
+            Return m_item.SenderEmailAddress
+        End Get
+    End Property
+
+    Public ReadOnly Property SentOnBehalfOfName As String
+        Get
+            Return m_item.SentOnBehalfOfName
+        End Get
+    End Property
+
+    ''' <summary>The display names of the To recipients, joined with "; ".</summary>
+    Public ReadOnly Property [To] As String
+        Get
+            Return m_item.To
+        End Get
+    End Property
+
+    Public ReadOnly Property CC As String
+        Get
+            Return m_item.CC
+        End Get
+    End Property
+
+    Public ReadOnly Property Recipients As Outlook.Recipients
+        Get
+            Return m_item.Recipients
+        End Get
+    End Property
+
+    Public ReadOnly Property ReceivedTime As Date
+        Get
+            Return m_item.ReceivedTime
+        End Get
+    End Property
+
+    Public ReadOnly Property SentOn As Date
+        Get
+            Return m_item.SentOn
+        End Get
+    End Property
+
+    Public ReadOnly Property ConversationTopic As String
+        Get
+            Return m_item.ConversationTopic
+        End Get
+    End Property
+
+    Public ReadOnly Property ConversationID As String
+        Get
+            Return m_item.ConversationID
+        End Get
+    End Property
+
+    ''' <summary>The Outlook folder the mail is in; Nothing for a mail opened from a file.</summary>
+    Public ReadOnly Property Parent As Outlook.MAPIFolder
+        Get
+            Return m_item.Parent
+        End Get
+    End Property
+
     Public ReadOnly Property Attachments As RDOAttachments
         Get
             Return New RDOAttachments(m_item.Attachments)
