@@ -1,3 +1,5 @@
+Imports System.IO
+Imports System.Xml.Serialization
 Imports Microsoft.Office.Interop.Word
 
 Namespace SaveAsPDFShared
@@ -135,30 +137,65 @@ Namespace SaveAsPDFShared
         Public Property CustomActionsPassword As String = ""
         Public Property CustomActionsErrorEmailAddress As String = ""
 
+        Private Shared ReadOnly Serializer As New XmlSerializer(GetType(CRule))
+
+        ''' <summary>The watched folders, one per line.</summary>
         Public Function MonitoredFolderListAsText() As String
-            Throw New NotImplementedException()
+            Return String.Join(Environment.NewLine, MonitoredFolderList.Select(Function(f) If(f.FullPathName <> "", f.FullPathName, f.Name)))
         End Function
 
+        ''' <summary>The conditions, one per line.</summary>
         Public ReadOnly Property ConditionsAsText As String
             Get
-                Throw New NotImplementedException()
+                Dim lines As New List(Of String)
+                If ConditionTypeAllWanted Then lines.Add("All emails")
+                If ConditionTypeSubjectWanted Then lines.Add("Subject: " & ConditionSubjectValue)
+                If ConditionTypeBodyWanted Then lines.Add("Body: " & ConditionBodyValue)
+                If ConditionTypeToWanted Then lines.Add("To: " & ConditionToValue)
+                If ConditionTypeSenderWanted Then lines.Add("From: " & ConditionSenderValue)
+                If EnabledTimedRuleWanted Then lines.Add("Timed: " & TimedRuleNextOccurrence)
+                Return String.Join(Environment.NewLine, lines)
             End Get
         End Property
 
+        ''' <summary>What the rule saves and does, one per line.</summary>
         Public ReadOnly Property ActionsAsText As String
             Get
-                Throw New NotImplementedException()
+                Dim lines As New List(Of String)
+                If PDFFileOptionsSaveAllAsOneWanted Then lines.Add("Save each email as one PDF")
+                If PDFFileOptionsSaveEmailWanted Then lines.Add("Save the email as PDF")
+                If PDFFileOptionsSaveAttachmentsWanted Then lines.Add("Save the attachments")
+                If PDFFileOptionsMonolithicFileWanted Then lines.Add("Append to " & PDFFileOptionsMonolithicFileName)
+                If PDFFileOptionsPortfolioWanted Then lines.Add("Add to portfolio " & PortfolioSettingsPDFPortfolioFileName)
+                If PDFFileOptionsSaveFolder <> "" Then lines.Add("Save in " & PDFFileOptionsSaveFolder)
+                If ActionsMoveToFolderWanted Then lines.Add("Move to " & ActionsMoveToFolderName)
+                If ActionsPrintWanted Then lines.Add("Print")
+                If ActionsExecuteProgramWanted Then lines.Add("Run " & If(ActionsExecuteCustomWanted, ActionsExecuteCustom, ActionsExecuteBuiltInCommand))
+                If ActionsCategorySuccessfulWanted Then lines.Add("Category on success: " & ActionsCategoriesSuccessful)
+                If ActionsCategoryFailureWanted Then lines.Add("Category on failure: " & ActionsCategoriesFailure)
+                Return String.Join(Environment.NewLine, lines)
             End Get
         End Property
 
+        ''' <summary>The rule as XML, as the rules file holds it.</summary>
         Public ReadOnly Property AsXML As String
             Get
-                Throw New NotImplementedException()
+                Using writer As New StringWriter()
+                    Serializer.Serialize(writer, Me)
+                    Return writer.ToString()
+                End Using
             End Get
         End Property
 
+        ''' <summary>Copies every setting of this rule, its folders included, onto target; target keeps its RuleId.</summary>
         Public Sub CopyRuleTo(target As CRule)
-            Throw New NotImplementedException()
+            Dim copy As CRule
+            Using reader As New StringReader(AsXML)
+                copy = DirectCast(Serializer.Deserialize(reader), CRule)
+            End Using
+            For Each p In GetType(CRule).GetProperties().Where(Function(x) x.CanRead AndAlso x.CanWrite AndAlso x.Name <> NameOf(RuleId))
+                p.SetValue(target, p.GetValue(copy))
+            Next
         End Sub
     End Class
 
