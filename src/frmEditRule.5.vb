@@ -317,9 +317,11 @@ HandleError:
         myFrmRenameOptions.LangStrings = m_langStrings
         myFrmRenameOptions.ShowDialog()
         ' Both buttons open the same options form on different tabs. Only OK marks the rule as
-        ' changed.
+        ' changed. The Actions tab's Bates boxes are stored again by OK, so they take the values set there.
         If myFrmRenameOptions.DialogResult = Windows.Forms.DialogResult.OK Then
             SetDirty()
+            txtBates.Text = m_rule.PDFFileOptionsBates
+            chkIncrementBates.Checked = m_rule.PDFFileOptionsIncrementBatesAttachments
         End If
     End Sub
 
@@ -332,6 +334,8 @@ HandleError:
         myFrmRenameOptions.ShowDialog()
         If myFrmRenameOptions.DialogResult = Windows.Forms.DialogResult.OK Then
             SetDirty()
+            txtBates.Text = m_rule.PDFFileOptionsBates
+            chkIncrementBates.Checked = m_rule.PDFFileOptionsIncrementBatesAttachments
         End If
     End Sub
 

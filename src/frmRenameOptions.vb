@@ -1015,6 +1015,10 @@ PROC_ERR:
         txtExampleTemplateFilename.Text = ShowRenameIt()
     End Sub
 
+    Private Sub NumericRenameTruncateCount_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericRenameTruncateCount.ValueChanged
+        txtExampleTemplateFilename.Text = ShowRenameIt()
+    End Sub
+
     Private Sub txtBates_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtBates.TextChanged
         txtExampleTemplateFilename.Text = ShowRenameIt()
     End Sub
@@ -1106,7 +1110,7 @@ PROC_ERR:
 
         If sDateFormat.Contains("No date") And sTimeFormat.Contains("No time") Then
             MsgBox("Select Date or Time format.", vbOKOnly, "Invalid Format")
-            sTestFormat = ""
+            Exit Sub
         Else
 
             If sDateFormat.Contains("No date") Then
@@ -1148,7 +1152,7 @@ PROC_ERR:
 
         If sDateFormat.Contains("No date") And sTimeFormat.Contains("No time") Then
             MsgBox("Select Date or Time format.", vbOKOnly, "Invalid Format")
-            sTestFormat = ""
+            Exit Sub
         Else
 
             If sDateFormat.Contains("No date") Then

@@ -32,6 +32,8 @@ Namespace Microsoft.Office.Interop.Outlook
         Public ReadOnly Property SenderName As String = ""
         Public ReadOnly Property SenderEmailAddress As String = ""
         Public ReadOnly Property SentOnBehalfOfName As String = ""
+        ''' <summary>The address of SentOnBehalfOfName; the stand-in's own member (Outlook keeps it as a MAPI property).</summary>
+        Public ReadOnly Property SentOnBehalfOfEmailAddress As String = ""
         Public ReadOnly Property SentOn As Date
         Public ReadOnly Property ReceivedTime As Date
         Public ReadOnly Property Importance As OlImportance = OlImportance.olImportanceNormal
@@ -134,6 +136,7 @@ Namespace Microsoft.Office.Interop.Outlook
                 _SenderName = If(String.IsNullOrEmpty(headers.From.DisplayName), _SenderEmailAddress, headers.From.DisplayName)
             End If
             _SentOnBehalfOfName = _SenderName
+            _SentOnBehalfOfEmailAddress = _SenderEmailAddress
             If headers.Sender IsNot Nothing AndAlso Not String.IsNullOrEmpty(headers.Sender.Address) AndAlso headers.Sender.Address <> _SenderEmailAddress Then
                 ' The Sender header names who sent the mail for the From address.
                 _SenderEmailAddress = headers.Sender.Address
@@ -172,6 +175,7 @@ Namespace Microsoft.Office.Interop.Outlook
                     _SenderName = If(String.IsNullOrEmpty(message.Sender.DisplayName), _SenderEmailAddress, message.Sender.DisplayName)
                 End If
                 _SentOnBehalfOfName = If(message.SenderRepresenting IsNot Nothing AndAlso Not String.IsNullOrEmpty(message.SenderRepresenting.DisplayName), message.SenderRepresenting.DisplayName, _SenderName)
+                _SentOnBehalfOfEmailAddress = If(message.SenderRepresenting IsNot Nothing AndAlso Not String.IsNullOrEmpty(message.SenderRepresenting.Email), message.SenderRepresenting.Email, _SenderEmailAddress)
                 For Each recipient In message.Recipients
                     Dim type = OlMailRecipientType.olTo
                     If recipient.Type.HasValue AndAlso recipient.Type.Value.ToString() = "Cc" Then type = OlMailRecipientType.olCC

@@ -68,6 +68,12 @@ Public Class RDOMail
         End Get
     End Property
 
+    Public ReadOnly Property SentOnBehalfOfEmailAddress As String
+        Get
+            Return m_item.SentOnBehalfOfEmailAddress
+        End Get
+    End Property
+
     ''' <summary>The display names of the To recipients, joined with "; ".</summary>
     Public ReadOnly Property [To] As String
         Get
