@@ -31,9 +31,13 @@ Public Class CExtendedMAPIProperties
             tree.ExpandAll()
             If tree.SelectedNode Is Nothing AndAlso tree.Nodes.Count > 0 Then tree.SelectedNode = tree.Nodes(0)
 
+            ' The selection is read while the tree is still shown: once the dialog is closed
+            ' Mono's tree answers the node selected before it was shown.
+            Dim selected As TreeNode = Nothing
+            AddHandler ok.Click, Sub() selected = tree.SelectedNode
             If dialog.ShowDialog() <> DialogResult.OK Then Return False
             Dim chosen = If(multiSelect, AllNodes(tree.Nodes).Where(Function(n) n.Checked).ToList(),
-                            If(tree.SelectedNode Is Nothing, New List(Of TreeNode), New List(Of TreeNode) From {tree.SelectedNode}))
+                            If(selected Is Nothing, New List(Of TreeNode), New List(Of TreeNode) From {selected}))
             If chosen.Count = 0 Then Return False
             folders = New Dictionary(Of String, CFolder)
             For Each node In chosen

@@ -27,8 +27,12 @@ Namespace Microsoft.Office.Interop.Outlook
                 AddFolders(tree.Nodes, session.Folders)
                 tree.ExpandAll()
                 If tree.Nodes.Count > 0 Then tree.SelectedNode = tree.Nodes(0)
-                If dialog.ShowDialog() <> DialogResult.OK OrElse tree.SelectedNode Is Nothing Then Return Nothing
-                Return DirectCast(tree.SelectedNode.Tag, MAPIFolder)
+                ' The selection is read while the tree is still shown: once the dialog is closed
+                ' Mono's tree answers the node selected before it was shown.
+                Dim picked As MAPIFolder = Nothing
+                AddHandler ok.Click, Sub() picked = If(tree.SelectedNode Is Nothing, Nothing, DirectCast(tree.SelectedNode.Tag, MAPIFolder))
+                If dialog.ShowDialog() <> DialogResult.OK Then Return Nothing
+                Return picked
             End Using
         End Function
 
