@@ -88,6 +88,11 @@ Partial Public Class frmEditRule
                         ' closing the form.
                         m_formClosing = True
                         Me.cmdOk_Click(Me, New System.EventArgs)
+                        ' A check that stopped the save keeps the form open for the fix.
+                        If m_result <> MsgBoxResult.Ok Then
+                            m_formClosing = False
+                            e.Cancel = True
+                        End If
 
                     Case MsgBoxResult.No
                         'CORE-85 tell our parent the form has been closed by the user.

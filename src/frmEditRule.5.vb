@@ -218,8 +218,8 @@ HandleError:
         Dim LastFolder As String
 
         'Get the last folder from the Registry so we can set the current directory to it
-        LastFolder = GetSetting(YSUtil_GetAppTitle, "SaveAsPDFPro", "SaveAttachmentsMRUFolder", YSUtil_GetAppDataFolder(False))
-        WriteToLog("cmdAttachmentsSaveFolder", "SaveAttachmentsMRUFolder: " & LastFolder)
+        LastFolder = GetSetting(YSUtil_GetAppTitle, "SaveAsPDFPro", "SaveMRUAttachmentsFolder", YSUtil_GetAppDataFolder(False))
+        WriteToLog("cmdAttachmentsSaveFolder", "SaveMRUAttachmentsFolder: " & LastFolder)
 
         ' Get the handle for the form
         hWnd = GetActiveWindow()
@@ -227,7 +227,7 @@ HandleError:
         myFolder = YSUtil_ChooseFolder_Display(hWnd, prompt, True, LastFolder)
         If myFolder <> "" Then
             txtPDFFileOptionsSaveAttachmentsFolder.Text = YSUtil_FixPath(myFolder)
-            SaveSetting(YSUtil_GetAppTitle, "SaveAsPDFPro", "SaveAttachmentsMRUFolder", myFolder)
+            SaveSetting(YSUtil_GetAppTitle, "SaveAsPDFPro", "SaveMRUAttachmentsFolder", myFolder)
         End If
 
         Exit Sub

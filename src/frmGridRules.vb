@@ -492,6 +492,10 @@ Err_Handler:
             InitializeGrid()
             FillGrid()
             ScrollEditedRowIntoView()
+        Else
+            ' The editor changes some options of the rule in place, so a cancelled edit drops
+            ' them by reading the rules again as saved.
+            FillGrid()
         End If
 
         ' Dropping the form here makes the next Add or Edit create a fresh one.

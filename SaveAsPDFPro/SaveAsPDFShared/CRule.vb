@@ -144,44 +144,58 @@ Namespace SaveAsPDFShared
             Return String.Join(Environment.NewLine, MonitoredFolderList.Select(Function(f) If(f.FullPathName <> "", f.FullPathName, f.Name)))
         End Function
 
-        ''' <summary>The conditions, one per line.</summary>
+        ''' <summary>
+        ''' The conditions, one per line: "All emails", or each filter in force (the editor keeps the
+        ''' filters' values when All Emails is chosen, but they do not apply then), and the timer.
+        ''' </summary>
         Public ReadOnly Property ConditionsAsText As String
             Get
                 Dim lines As New List(Of String)
-                If ConditionTypeAllWanted Then lines.Add("All emails")
-                If ConditionTypeSubjectWanted Then lines.Add("Subject: " & ConditionSubjectValue)
-                If ConditionTypeBodyWanted Then lines.Add("Body: " & ConditionBodyValue)
-                If ConditionTypeToWanted Then lines.Add("To: " & ConditionToValue)
-                If ConditionTypeSenderWanted Then lines.Add("From: " & ConditionSenderValue)
-                If EnabledTimedRuleWanted Then lines.Add("Timed: " & TimedRuleNextOccurrence)
+                If ConditionTypeAllWanted Then
+                    lines.Add("All emails")
+                Else
+                    If ConditionTypeSubjectWanted Then lines.Add("Subject contains: " & ConditionSubjectValue)
+                    If ConditionTypeBodyWanted Then lines.Add("Body contains: " & ConditionBodyValue)
+                    If ConditionTypeSenderWanted Then lines.Add("From contains: " & ConditionSenderValue)
+                    If ConditionTypeToWanted Then lines.Add("To contains: " & ConditionToValue)
+                End If
+                If EnabledTimedRuleWanted Then lines.Add("Timed, next: " & TimedRuleNextOccurrence)
                 Return String.Join(Environment.NewLine, lines)
             End Get
         End Property
 
-        ''' <summary>What the rule saves and does, one per line.</summary>
+        ''' <summary>What the rule saves and what it does afterwards, one per line.</summary>
         Public ReadOnly Property ActionsAsText As String
             Get
                 Dim lines As New List(Of String)
-                If PDFFileOptionsSaveAllAsOneWanted Then lines.Add("Save each email as one PDF")
-                If PDFFileOptionsSaveEmailWanted Then lines.Add("Save the email as PDF")
-                If PDFFileOptionsSaveAttachmentsWanted Then lines.Add("Save the attachments")
-                If PDFFileOptionsMonolithicFileWanted Then lines.Add("Append to " & PDFFileOptionsMonolithicFileName)
-                If PDFFileOptionsPortfolioWanted Then lines.Add("Add to portfolio " & PortfolioSettingsPDFPortfolioFileName)
+                If PDFFileOptionsSaveAllAsOneWanted Then lines.Add("One PDF per email")
+                If PDFFileOptionsSaveEmailWanted Then lines.Add("Email into its own PDF")
+                If PDFFileOptionsSaveAttachmentsWanted Then lines.Add("Attachments into their own PDFs")
+                If PDFFileOptionsMonolithicFileWanted Then lines.Add("Single PDF: " & PDFFileOptionsMonolithicFileName)
+                If PDFFileOptionsPortfolioWanted Then lines.Add("Portfolio: " & PortfolioSettingsPDFPortfolioFileName)
                 If PDFFileOptionsSaveFolder <> "" Then lines.Add("Save in " & PDFFileOptionsSaveFolder)
                 If ActionsMoveToFolderWanted Then lines.Add("Move to " & ActionsMoveToFolderName)
-                If ActionsPrintWanted Then lines.Add("Print")
-                If ActionsExecuteProgramWanted Then lines.Add("Run " & If(ActionsExecuteCustomWanted, ActionsExecuteCustom, ActionsExecuteBuiltInCommand))
-                If ActionsCategorySuccessfulWanted Then lines.Add("Category on success: " & ActionsCategoriesSuccessful)
-                If ActionsCategoryFailureWanted Then lines.Add("Category on failure: " & ActionsCategoriesFailure)
+                If ActionsPrintWanted Then lines.Add("Print with " & ActionsAutoPrintProRule)
+                If ActionsExecuteProgramWanted Then
+                    lines.Add(If(ActionsExecuteCustomWanted, "Run " & ActionsExecuteCustom, ActionsExecuteBuiltInCommand & " to " & ActionsExecuteBuiltInFolder))
+                End If
+                If ActionsCategorySuccessfulWanted Then lines.Add("Category when saved: " & ActionsCategoriesSuccessful)
+                If ActionsCategoryFailureWanted Then lines.Add("Category when it fails: " & ActionsCategoriesFailure)
                 Return String.Join(Environment.NewLine, lines)
             End Get
         End Property
 
-        ''' <summary>The rule as XML, as the rules file holds it.</summary>
+        ''' <summary>
+        ''' The rule as XML, as the rules file holds it, for the log: the two passwords are shown as
+        ''' asterisks.
+        ''' </summary>
         Public ReadOnly Property AsXML As String
             Get
+                Dim shown = Clone()
+                If shown.PortfolioSettingsPassword <> "" Then shown.PortfolioSettingsPassword = "********"
+                If shown.CustomActionsPassword <> "" Then shown.CustomActionsPassword = "********"
                 Using writer As New StringWriter()
-                    Serializer.Serialize(writer, Me)
+                    Serializer.Serialize(writer, shown)
                     Return writer.ToString()
                 End Using
             End Get
@@ -189,14 +203,20 @@ Namespace SaveAsPDFShared
 
         ''' <summary>Copies every setting of this rule, its folders included, onto target; target keeps its RuleId.</summary>
         Public Sub CopyRuleTo(target As CRule)
-            Dim copy As CRule
-            Using reader As New StringReader(AsXML)
-                copy = DirectCast(Serializer.Deserialize(reader), CRule)
-            End Using
+            Dim copy = Clone()
             For Each p In GetType(CRule).GetProperties().Where(Function(x) x.CanRead AndAlso x.CanWrite AndAlso x.Name <> NameOf(RuleId))
                 p.SetValue(target, p.GetValue(copy))
             Next
         End Sub
+
+        ''' <summary>A deep copy through the XML form, so that the copy's folders are its own.</summary>
+        Private Function Clone() As CRule
+            Using stream As New MemoryStream()
+                Serializer.Serialize(stream, Me)
+                stream.Position = 0
+                Return DirectCast(Serializer.Deserialize(stream), CRule)
+            End Using
+        End Function
     End Class
 
 End Namespace

@@ -34,12 +34,17 @@ Namespace SaveAsPDFShared
             End Try
         End Function
 
-        ''' <summary>Writes the rules to path, or to the default file when path is ""; False when it fails.</summary>
+        ''' <summary>
+        ''' Writes the rules to path, or to the default file when path is ""; False when it fails. The
+        ''' XML is made in full before the file is written, so a failure while making it leaves the
+        ''' file as it was.
+        ''' </summary>
         Public Function Save(Optional path As String = "") As Boolean
             Dim file = If(path = "", FetchRulesLocation(), path)
             Try
-                Using writer = System.IO.File.Create(file)
-                    Serializer.Serialize(writer, m_rules)
+                Using buffer As New MemoryStream()
+                    Serializer.Serialize(buffer, m_rules)
+                    System.IO.File.WriteAllBytes(file, buffer.ToArray())
                 End Using
                 Return True
             Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is InvalidOperationException OrElse TypeOf ex Is UnauthorizedAccessException
@@ -61,7 +66,12 @@ Namespace SaveAsPDFShared
             End Get
         End Property
 
+        ''' <summary>
+        ''' Appends rule. The callers number a new rule Count + 1, which after a removal can be an id
+        ''' still in use; such a rule gets the next free id, so that Find and RemoveByRuleId reach it.
+        ''' </summary>
         Public Sub Add(rule As CRule)
+            If Find(rule.RuleId) IsNot Nothing Then rule.RuleId = m_rules.Max(Function(r) r.RuleId) + 1
             m_rules.Add(rule)
         End Sub
 
