@@ -185,17 +185,11 @@ Namespace SaveAsPDFShared
             End Get
         End Property
 
-        ''' <summary>
-        ''' The rule as XML, as the rules file holds it, for the log: the two passwords are shown as
-        ''' asterisks.
-        ''' </summary>
+        ''' <summary>The rule as XML, as the rules file holds it.</summary>
         Public ReadOnly Property AsXML As String
             Get
-                Dim shown = Clone()
-                If shown.PortfolioSettingsPassword <> "" Then shown.PortfolioSettingsPassword = "********"
-                If shown.CustomActionsPassword <> "" Then shown.CustomActionsPassword = "********"
                 Using writer As New StringWriter()
-                    Serializer.Serialize(writer, shown)
+                    Serializer.Serialize(writer, Me)
                     Return writer.ToString()
                 End Using
             End Get
