@@ -62,7 +62,7 @@ Public Module FolderSupport
     End Sub
 
     ''' <summary>The open form with this name.</summary>
-    Public Function OpenForm(name As String) As Form
+    Public Function OpenFormNamed(name As String) As Form
         Return Application.OpenForms.Cast(Of Form)().Single(Function(f) f.Name = name)
     End Function
 
@@ -70,13 +70,6 @@ Public Module FolderSupport
     Public Function ListItems(list As Control) As String()
         Return Enumerable.Range(0, CInt(CallByName(list, "ListCount", CallType.Get))).
             Select(Function(i) CStr(CallByName(list, "GetItemText", CallType.Method, i, 0))).ToArray()
-    End Function
-
-    ''' <summary>The saved rules.</summary>
-    Public Function SavedRules() As CRules
-        Dim rules As New CRules()
-        Assert.True(rules.Load(""))
-        Return rules
     End Function
 End Module
 
@@ -119,8 +112,8 @@ Public Class FolderTests
     ''' <summary>Opens the rules grid from the page and adds a rule: the editor opens on the new rule.</summary>
     Private Shared Function AddRuleFromTheGrid(window As Form) As Form
         Press(Find.Control(Of Button)(window, "cmdShowRules"))
-        Press(Find.Control(Of Button)(OpenForm("frmGridRules"), "cmdAdd"))
-        Return OpenForm("frmEditRule")
+        Press(Find.Control(Of Button)(OpenFormNamed("frmGridRules"), "cmdAdd"))
+        Return OpenFormNamed("frmEditRule")
     End Function
 
     <Fact>
@@ -157,7 +150,7 @@ Public Class FolderTests
                 Press(Find.Control(Of Button)(editor, "cmdOk"))
                 Assert.True(driver.Done)
 
-                Dim stored = SavedRules().Item(0).MonitoredFolderList
+                Dim stored = StoredRules().Item(0).MonitoredFolderList
                 Assert.Equal({"Inbox", "Inbox/Clients"}, stored.Select(Function(f) f.EntryId))
                 Assert.Equal({Store(box), Store(box)}, stored.Select(Function(f) f.StoreId))
                 Assert.Equal({"Inbox", "Clients"}, stored.Select(Function(f) f.Name))
@@ -203,7 +196,7 @@ Public Class FolderTests
                 Press(Find.Control(Of Button)(editor, "cmdOk"))
                 Assert.True(driver.Done)
 
-                Dim rule = SavedRules().Item(0)
+                Dim rule = StoredRules().Item(0)
                 Assert.Equal({"\\" & Store(box) & "\Archive", "Archive", Store(box)}, {rule.ActionsMoveToFolderName, rule.ActionsMoveToFolderEntryId, rule.ActionsMoveToFolderStoreId})
                 Assert.Equal({"\\" & Store(box) & "\Inbox\Clients", "Inbox/Clients", Store(box)}, {rule.ExceptionsMoveToFolderName, rule.ExceptionsMoveToFolderEntryId, rule.ExceptionsMoveToFolderStoreId})
                 Assert.Empty(guard.Closed)

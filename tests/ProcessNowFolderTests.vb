@@ -12,7 +12,7 @@ Public Class ProcessNowFolderTests
     ''' <summary>Presses the page's "Process Now..." and answers the window it opens.</summary>
     Private Shared Function OpenProcessNow(window As Form) As Form
         Press(Find.Control(Of Button)(window, "cmdProcessNow2"))
-        Return OpenForm("frmProcessNow")
+        Return OpenFormNamed("frmProcessNow")
     End Function
 
     ''' <summary>Chooses folder in Mono's folder browser, as its tree would, and presses OK.</summary>
@@ -138,7 +138,7 @@ Public Class ProcessNowFolderTests
                     Assert.True(driver.Done)
                 Next
 
-                Dim rules = SavedRules()
+                Dim rules = StoredRules()
                 Assert.Equal(2, rules.Count)
                 Assert.True(rules.FindByTag(BatchRule).PDFFileOptionsSaveAllAsOneWanted)
                 Assert.True(rules.FindByTag(MsgBatchRule).PDFFileOptionsSaveAllAsOneWanted)
@@ -150,7 +150,7 @@ Public Class ProcessNowFolderTests
                                                End Sub)
                 Press(Find.Control(Of Button)(processNow, "cmdEditRule"))
                 Assert.True(driver.Done)
-                Assert.Equal(2, SavedRules().Count)
+                Assert.Equal(2, StoredRules().Count)
                 Assert.Empty(guard.Closed)
             End Using
         End Using
