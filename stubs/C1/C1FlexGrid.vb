@@ -123,11 +123,17 @@ Namespace C1.Win.C1FlexGrid
             End Set
         End Property
 
+        ''' <summary>Scrolls just enough to bring the cell into view; the current cell and the selection stay.</summary>
         Public Sub ShowCell(row As Integer, col As Integer)
             Dim dataRow = row - Rows.Fixed
             If dataRow < 0 OrElse dataRow >= MyBase.Rows.Count Then Return
-            FirstDisplayedScrollingRowIndex = dataRow
-            CurrentCell = MyBase.Rows(dataRow).Cells(Math.Max(0, Math.Min(col, Columns.Count - 1)))
+            Dim shown = DisplayedRowCount(False)
+            If dataRow < FirstDisplayedScrollingRowIndex Then
+                FirstDisplayedScrollingRowIndex = dataRow
+            ElseIf dataRow >= FirstDisplayedScrollingRowIndex + shown Then
+                FirstDisplayedScrollingRowIndex = Math.Max(0, dataRow - shown + 1)
+            End If
+            If col >= 0 AndAlso col < FirstDisplayedScrollingColumnIndex Then FirstDisplayedScrollingColumnIndex = col
         End Sub
 
         Public Shadows Sub AutoSizeRows()

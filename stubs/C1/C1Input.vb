@@ -88,6 +88,8 @@ Namespace C1.Win.C1Input
         Inherits ComboBox
         Implements ISupportInitialize
 
+        Private m_listText As String = ""
+
         Public Property AllowSpinLoop As Boolean
         Public Property GapHeight As Integer
         Public Property ImagePadding As Padding
@@ -105,6 +107,25 @@ Namespace C1.Win.C1Input
                 MyBase.DropDownStyle = If(value = Global.C1.Win.C1Input.DropDownStyle.DropDownList, ComboBoxStyle.DropDownList, ComboBoxStyle.DropDown)
             End Set
         End Property
+
+        ''' <summary>
+        ''' In a drop-down list the text is the last item chosen; it stays when the items are cleared
+        ''' or an item that is not in the list is asked for.
+        ''' </summary>
+        Public Overrides Property Text As String
+            Get
+                If MyBase.DropDownStyle = ComboBoxStyle.DropDownList AndAlso SelectedIndex < 0 Then Return m_listText
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                MyBase.Text = value
+            End Set
+        End Property
+
+        Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
+            If SelectedIndex >= 0 Then m_listText = GetItemText(SelectedItem)
+            MyBase.OnSelectedIndexChanged(e)
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub

@@ -197,13 +197,20 @@ Namespace C1.Win.C1List
                 Return m_text
             End Get
             Set(value As String)
+                value = If(value, "")
                 m_settingText = True
                 Try
-                    MyBase.Text = If(value, "")
+                    MyBase.Text = value
+                    ' The base keeps the old selection when the text names no item, and the user
+                    ' could then not pick that item again; the selection is dropped.
+                    If SelectedIndex >= 0 AndAlso CStr(Items(SelectedIndex)) <> value Then
+                        SelectedIndex = -1
+                        MyBase.Text = value
+                    End If
                 Finally
                     m_settingText = False
                 End Try
-                SetText(If(value, ""))
+                SetText(value)
             End Set
         End Property
 
