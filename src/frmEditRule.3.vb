@@ -15,7 +15,7 @@ Partial Public Class frmEditRule
 
 #Region "Form Events"
 
-    Private Sub frmEditRule_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frmEditRule_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         ' Any error jumps to ErrHandler and abandons the rest of the load, including resetting
         ' m_initializing and setting cmdOk. errorLine records the last stage reached, not a source

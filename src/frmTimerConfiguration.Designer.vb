@@ -773,7 +773,6 @@ Partial Class frmTimerConfiguration
 		'
 		'cmdOk
 		'
-		Me.cmdOk.DialogResult = System.Windows.Forms.DialogResult.OK
 		Me.cmdOk.Enabled = False
 		Me.cmdOk.Location = New System.Drawing.Point(199, 204)
 		Me.cmdOk.Name = "cmdOk"

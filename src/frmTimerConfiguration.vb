@@ -177,9 +177,8 @@ Public Class frmTimerConfiguration
     End Sub
 
     ''' <summary>
-    ''' Rule is written only when an interval is checked and Rule is set. The button's DialogResult
-    ''' is OK, so the caller sees OK whenever Me.Close runs. That happens both after a save and
-    ''' after the "must be selected" message.
+    ''' Rule is written only when an interval is checked and Rule is set. The dialog then closes
+    ''' with OK; after the "must be selected" message it stays open.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
         Const CurrentMethod As String = "SaveAsPDFPro.frmEditOnSchedule.Ok"
@@ -203,7 +202,9 @@ Public Class frmTimerConfiguration
             End If
         Else
             MsgBox("A Repeat Interval (Daily, Weekly, Monthly, Yearly, Hourly or Random) must be selected.", vbOKOnly, "Save As PDF Pro")
+            Exit Sub
         End If
+        Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
         Exit Sub
 
@@ -823,6 +824,10 @@ ErrorHandler:
     End Sub
 
     Private Sub chkWeekFriday_CheckedChanged(sender As Object, e As EventArgs) Handles chkWeekFriday.CheckedChanged
+        SetDirty()
+    End Sub
+
+    Private Sub chkWeekSaturday_CheckedChanged(sender As Object, e As EventArgs) Handles chkWeekSaturday.CheckedChanged
         SetDirty()
     End Sub
 
