@@ -791,6 +791,7 @@ Partial Class frmTimerConfiguration
 		Me.Controls.Add(Me.cmdOk)
 		Me.Controls.Add(Me.Frame2)
 		Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+		Me.KeyPreview = True
 		Me.MaximizeBox = False
 		Me.MinimizeBox = False
 		Me.Name = "frmTimerConfiguration"

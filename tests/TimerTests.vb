@@ -72,6 +72,18 @@ Public Class TimerTests
     End Class
 
     ''' <summary>
+    ''' Types Escape in control once the driver's tick has returned, as the keyboard delivers it: the
+    ''' character message goes to the control, which offers it to its form's key preview first.
+    ''' </summary>
+    Private Shared Sub PressEscape(control As Control)
+        control.BeginInvoke(New Action(Sub()
+                                           Dim keyMessage = Message.Create(control.Handle, &H102, New IntPtr(Keys.Escape), IntPtr.Zero)
+                                           GetType(Control).GetMethod("ProcessKeyMessage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                                               Invoke(control, New Object() {keyMessage})
+                                       End Sub))
+    End Sub
+
+    ''' <summary>
     ''' Presses a button once the driver's tick has returned, so the windows it opens get answered;
     ''' a disabled button closes the window instead.
     ''' </summary>
@@ -292,7 +304,7 @@ Public Class TimerTests
     End Sub
 
     <Fact>
-    Public Sub CancelAndOkWithNoIntervalLeaveTheScheduleAsItWas()
+    Public Sub CancelEscapeAndOkWithNoIntervalLeaveTheScheduleAsItWas()
         Using sandbox As New Sandbox(), run As New EditorRun()
             Dim stillOpen As Boolean
             run.Dialog(Sub(f)
@@ -303,6 +315,10 @@ Public Class TimerTests
             run.Dialog(Sub(f)
                            Check(f, "chkRepeatHourly").Checked = True
                            Press(f, "cmdCancel")
+                       End Sub)
+            run.Dialog(Sub(f)
+                           Check(f, "chkRepeatHourly").Checked = True
+                           PressEscape(Box(f, "txtHourlyOccurrence"))
                        End Sub)
             run.Dialog(Sub(f)
                            Check(f, "chkRepeatDaily").Checked = False
