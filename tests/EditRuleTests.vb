@@ -17,17 +17,6 @@ Public Class EditRuleTests
         Return OpenEditor(grid, "cmdEdit")
     End Function
 
-    ''' <summary>Shows the tab that holds the button, as a user does, and clicks it.</summary>
-    Private Shared Sub Press(editor As Form, name As String)
-        Dim button = Find.Control(Of Button)(editor, name)
-        Dim page As Control = button
-        While TypeOf page IsNot TabPage
-            page = page.Parent
-        End While
-        DirectCast(page.Parent, TabControl).SelectedTab = DirectCast(page, TabPage)
-        button.PerformClick()
-    End Sub
-
     ''' <summary>Ticks (or clears) a check box or radio button.</summary>
     Private Shared Sub Tick(editor As Form, name As String, Optional value As Boolean = True)
         Dim control = Find.Control(Of Control)(editor, name)
@@ -66,7 +55,7 @@ Public Class EditRuleTests
             rule.ActionsWatermarkFooterFontSize = "12"
             rule.ExceptionsMoveToFolderName = "\\Mailbox\Failed"
             StoreRules(rule)
-            Using window = sandbox.CreateHost().CreateWindow()
+            Using window = sandbox.ShowPage()
                 Dim editor = EditFirstRule(window)
                 Assert.Equal(0, Find.Control(Of TabControl)(editor, "vsIndexTab1").SelectedIndex)
                 Assert.False(Find.Control(Of Button)(editor, "cmdOk").Enabled)
@@ -93,7 +82,7 @@ Public Class EditRuleTests
             rule.MonitoredFolderList.Clear()
             StoreRules(rule)
             Dim said As New List(Of String)
-            Using window = sandbox.CreateHost().CreateWindow(), driver As New ModalDriver()
+            Using window = sandbox.ShowPage(), driver As New ModalDriver()
                 Dim editor = EditFirstRule(window)
                 Dim ok = Find.Control(Of Button)(editor, "cmdOk")
                 Tick(editor, "chkFilterSubject")
@@ -105,7 +94,7 @@ Public Class EditRuleTests
                 driver.Reply("Save As PDF Pro", "Yes", said).Reply("Save As PDF Pro", "OK", said)
                 ok.PerformClick()
                 driver.Click("Select the folder to monitor", "OK")
-                Find.Control(Of Button)(editor, "cmdChooseSingleFolder").PerformClick()
+                Press(editor, "cmdChooseSingleFolder")
                 Tick(editor, "chkPDFFileOptionsSaveAllAsOneWanted", False)
                 driver.Reply("Save As PDF Pro", "Yes", said).Reply("Save As PDF Pro", "OK", said)
                 ok.PerformClick()
@@ -119,7 +108,7 @@ Public Class EditRuleTests
                 driver.Reply("Save As PDF Pro", "Yes", said).Reply("Save As PDF Pro", "OK", said)
                 ok.PerformClick()
 
-                Assert.True(driver.Done)
+                driver.Check()
                 Dim off = "You are saving a rule that is disabled."
                 Dim expected = {"A Subject condition was indicated", off, off, "You are saving a rule that does not monitor any folders.", off,
                                 "At least one checkbox in the 'What To Save As PDF' area", off, "Timer configuration is enable but is not set.", off, "Outlook must be restarted"}
@@ -140,7 +129,7 @@ Public Class EditRuleTests
         Using sandbox As New Sandbox()
             StoreRules(NewRule(1, "Invoices"))
             sandbox.SetSetting("CustomActionVisable", "True")
-            Using window = sandbox.CreateHost().CreateWindow()
+            Using window = sandbox.ShowPage()
                 Dim editor = EditFirstRule(window)
                 For Each name In {"chkFilterTo", "chkPDFFileOptionsMonolithicFileWanted", "chkPDFFileOptionsAutomaticFoldersWanted", "optEmailSettingsPaperSizeA4",
                                   "chkActionsExecuteProgramWanted", "optActionsExecuteBuiltIn", "optActionsPostProcessMarkAsUnread", "chkExceptionsIncludeFailedAttachmentsWanted"}
@@ -152,7 +141,7 @@ Public Class EditRuleTests
                                   "cboActionsWatermarkFooterLeft=Bates Number", "txtBates=00000100", "txtCustomActionsUserID=clerk"}
                     SetText(editor, pair.Split("="c)(0), pair.Split("="c)(1))
                 Next
-                PressOk(editor)
+                Press(editor, "cmdOk")
 
                 Dim stored = StoredRules()(0)
                 ' Monolithic alone also ticks "one PDF per email" again.
@@ -172,14 +161,14 @@ Public Class EditRuleTests
     Public Sub ClosingWithChangesAsksWhetherToSaveThem()
         Using sandbox As New Sandbox()
             StoreRules(NewRule(1, "Invoices"))
-            Using window = sandbox.CreateHost().CreateWindow(), driver As New ModalDriver()
+            Using window = sandbox.ShowPage(), driver As New ModalDriver()
                 Dim editor = EditFirstRule(window)
                 SetText(editor, "txtRuleName", "Bills")
                 driver.Click("Save As PDF Pro", "Cancel")
-                Find.Control(Of Button)(editor, "cmdCancel").PerformClick()
+                Press(editor, "cmdCancel")
                 Assert.False(editor.IsDisposed, "Cancel at Save changes? keeps the editor")
                 driver.Click("Save As PDF Pro", "No")
-                Find.Control(Of Button)(editor, "cmdCancel").PerformClick()
+                Press(editor, "cmdCancel")
                 Assert.True(editor.IsDisposed)
                 Assert.Equal("Invoices", StoredRules()(0).Tag)
 
@@ -194,7 +183,7 @@ Public Class EditRuleTests
                 Tick(editor, "chkFilterBody", False)
                 driver.Click("Save As PDF Pro", "Yes")
                 editor.Close()
-                Assert.True(driver.Done)
+                driver.Check()
                 Assert.True(editor.IsDisposed)
                 Assert.Equal("Bills", StoredRules()(0).Tag)
                 Assert.True(Find.Control(Of Button)(OpenForm(Of frmGridRules)(), "cmdAdd").Enabled)
@@ -208,9 +197,9 @@ Public Class EditRuleTests
             Dim rule = NewRule(1, "Invoices")
             rule.DateLastUsed = New Date(2024, 6, 2, 8, 0, 0)
             StoreRules(rule)
-            Using window = sandbox.CreateHost().CreateWindow()
+            Using window = sandbox.ShowPage()
                 Dim editor = EditFirstRule(window)
-                Find.Control(Of Button)(editor, "cmdClearLastUsed").PerformClick()
+                Press(editor, "cmdClearLastUsed")
                 Assert.Equal("Last Used: Never", Texts(editor, "txtDateLastUsed")(0))
                 Assert.Equal(Date.MinValue, editor.Rule.DateLastUsed)
                 Assert.True(Find.Control(Of Button)(editor, "cmdOk").Enabled)
@@ -227,7 +216,7 @@ Public Class EditRuleTests
             File.WriteAllText(program, "")
             sandbox.SetSetting("SaveMRUFolder", pdfs)
             sandbox.SetSetting("SaveMRUExecuteFolder", pdfs)
-            Using window = sandbox.CreateHost().CreateWindow(), driver As New ModalDriver()
+            Using window = sandbox.ShowPage(), driver As New ModalDriver()
                 Dim editor = EditFirstRule(window)
                 ' The attachments box remembers what is typed in it, and its Browse starts there.
                 SetText(editor, "txtPDFFileOptionsSaveAttachmentsFolder", sandbox.Mailbox)
@@ -242,7 +231,7 @@ Public Class EditRuleTests
                 driver.Answer("", Sub(f) ModalDriver.ChooseFile(f, program))
                 Press(editor, "cmdActionsExecuteCustom")
 
-                Assert.True(driver.Done)
+                driver.Check()
                 Dim slash = Path.DirectorySeparatorChar
                 Assert.Equal({pdfs & slash, sandbox.Mailbox & slash, pdfs, Path.Combine(pdfs, "all.pdf"), Path.Combine(pdfs, "book.pdf"), program & " %1"},
                              Texts(editor, "txtPDFFileOptionsSaveFolder", "txtPDFFileOptionsSaveAttachmentsFolder", "txtActionsExecuteBuiltInFolder",
@@ -269,17 +258,17 @@ Public Class EditRuleTests
     Public Sub TheFontButtonTakesTheChosenWatermarkFont()
         Using sandbox As New Sandbox()
             StoreRules(NewRule(1, "Invoices"))
-            Using window = sandbox.CreateHost().CreateWindow(), driver As New ModalDriver()
+            Using window = sandbox.ShowPage(), driver As New ModalDriver()
                 Dim editor = EditFirstRule(window)
                 Dim chosen As String = Nothing
                 driver.Answer("Font", Sub(f) chosen = ChooseFont(f))
                 Dim toolbar = Find.Control(Of ToolStrip)(editor, "ToolStrip1")
                 toolbar.Items("ToolStripBtnFont").PerformClick()
 
-                Assert.True(driver.Done)
+                driver.Check()
                 Assert.Equal({chosen, "16"}, {toolbar.Items("cboActionsWatermarkFooterFont").Text, toolbar.Items("cboActionsWatermarkFooterFontSize").Text})
                 Assert.True(DirectCast(toolbar.Items("chkdActionsWatermarkFooterFontBold"), ToolStripButton).Checked)
-                PressOk(editor)
+                Press(editor, "cmdOk")
                 Assert.Equal({chosen, "16"}, {StoredRules()(0).ActionsWatermarkFooterFont, StoredRules()(0).ActionsWatermarkFooterFontSize})
                 Assert.True(StoredRules()(0).ActionsWatermarkFooterFontBold)
             End Using

@@ -1,11 +1,10 @@
 Imports System.IO
 Imports System.Windows.Forms
-Imports SaveAsPDFPro.SaveAsPDFShared
 Imports Xunit
 
 ''' <summary>
 ''' What the folder tests share: a mailbox with a few folders and categories, answers for the two
-''' folder pickers, buttons on tab pages, and a guard that closes a modal window nobody answers.
+''' folder pickers, and the items of a list.
 ''' </summary>
 Public Module FolderSupport
 
@@ -50,22 +49,6 @@ Public Module FolderSupport
         Next
     End Function
 
-    ''' <summary>Brings the button's tab page to the front, as a user does, and clicks it.</summary>
-    Public Sub Press(button As Button)
-        Dim parent = button.Parent
-        While parent IsNot Nothing
-            Dim page = TryCast(parent, TabPage)
-            If page IsNot Nothing Then DirectCast(page.Parent, TabControl).SelectedTab = page
-            parent = parent.Parent
-        End While
-        button.PerformClick()
-    End Sub
-
-    ''' <summary>The open form with this name.</summary>
-    Public Function OpenFormNamed(name As String) As Form
-        Return Application.OpenForms.Cast(Of Form)().Single(Function(f) f.Name = name)
-    End Function
-
     ''' <summary>The items of a C1List or C1Combo, as its AddItem calls gave them.</summary>
     Public Function ListItems(list As Control) As String()
         Return Enumerable.Range(0, CInt(CallByName(list, "ListCount", CallType.Get))).
@@ -73,133 +56,94 @@ Public Module FolderSupport
     End Function
 End Module
 
-''' <summary>
-''' Closes any modal window that stays open longer than a few seconds, so that a test whose
-''' expected windows do not come fails instead of hanging; what it closed is kept in Closed.
-''' </summary>
-Public Class ModalGuard
-    Implements IDisposable
-
-    Private ReadOnly m_timer As New Timer() With {.Interval = 250}
-    Private ReadOnly m_firstSeen As New Dictionary(Of Form, Date)
-    Public ReadOnly Closed As New List(Of String)
-
-    Public Sub New()
-        AddHandler m_timer.Tick, AddressOf Tick
-        m_timer.Start()
-    End Sub
-
-    Private Sub Tick(sender As Object, e As EventArgs)
-        For Each form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.Modal).ToList()
-            If Not m_firstSeen.ContainsKey(form) Then m_firstSeen(form) = Now
-            If Now - m_firstSeen(form) > TimeSpan.FromSeconds(8) Then
-                Closed.Add(form.Text & ": " & String.Join(" | ", ModalDriver.AllControls(form).OfType(Of Label)().Select(Function(l) l.Text)))
-                form.DialogResult = DialogResult.Cancel
-                form.Close()
-            End If
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        m_timer.Stop()
-        m_timer.Dispose()
-    End Sub
-End Class
-
 ''' <summary>The rule editor's folder jobs, run from the host stand-in over a mailbox with folders.</summary>
 Public Class FolderTests
 
     ''' <summary>Opens the rules grid from the page and adds a rule: the editor opens on the new rule.</summary>
     Private Shared Function AddRuleFromTheGrid(window As Form) As Form
-        Press(Find.Control(Of Button)(window, "cmdShowRules"))
-        Press(Find.Control(Of Button)(OpenFormNamed("frmGridRules"), "cmdAdd"))
-        Return OpenFormNamed("frmEditRule")
+        Press(window, "cmdShowRules")
+        Press(OpenForm("frmGridRules"), "cmdAdd")
+        Return OpenForm("frmEditRule")
     End Function
 
     <Fact>
     Public Sub NewRuleFromTheGridStartsWithTheInbox()
-        Using box As New Sandbox(), guard As New ModalGuard()
+        Using box As New Sandbox(), driver As New ModalDriver()
             MakeFolders(box)
-            Using window = box.CreateHost().CreateWindow()
-                window.Show()
+            Using window = box.ShowPage()
                 Dim editor = AddRuleFromTheGrid(window)
                 Assert.Equal({"\\" & Store(box) & "\Inbox"}, ListItems(Find.Control(Of Control)(editor, "lstFolderName")))
-                Assert.Empty(guard.Closed)
+                driver.Check()
             End Using
         End Using
     End Sub
 
     <Fact>
     Public Sub ChooseFolderAndChooseMultiFolderListThePickedFoldersAndOkStoresThem()
-        Using box As New Sandbox(), guard As New ModalGuard(), driver As New ModalDriver()
+        Using box As New Sandbox(), driver As New ModalDriver()
             MakeFolders(box)
-            Using window = box.CreateHost().CreateWindow()
-                window.Show()
+            Using window = box.ShowPage()
                 Dim editor = AddRuleFromTheGrid(window)
                 Dim folders = Find.Control(Of Control)(editor, "lstFolderName")
 
                 driver.Answer("Select the folder to monitor", Sub(f) PickFolder(f, "Archive"))
-                Press(Find.Control(Of Button)(editor, "cmdChooseSingleFolder"))
+                Press(editor, "cmdChooseSingleFolder")
                 Assert.Equal({"\\" & Store(box) & "\Archive"}, ListItems(folders))
 
                 driver.Answer("Select the folders to monitor", Sub(f) TickFolders(f, "Inbox", "Inbox/Clients"))
-                Press(Find.Control(Of Button)(editor, "cmdChooseMultiFolder"))
+                Press(editor, "cmdChooseMultiFolder")
                 Assert.Equal({"\\" & Store(box) & "\Inbox", "\\" & Store(box) & "\Inbox\Clients"}, ListItems(folders))
 
                 driver.Click("Save As PDF Pro", "OK")
-                Press(Find.Control(Of Button)(editor, "cmdOk"))
-                Assert.True(driver.Done)
+                Press(editor, "cmdOk")
+                driver.Check()
 
                 Dim stored = StoredRules().Item(0).MonitoredFolderList
                 Assert.Equal({"Inbox", "Inbox/Clients"}, stored.Select(Function(f) f.EntryId))
                 Assert.Equal({Store(box), Store(box)}, stored.Select(Function(f) f.StoreId))
                 Assert.Equal({"Inbox", "Clients"}, stored.Select(Function(f) f.Name))
-                Assert.Empty(guard.Closed)
             End Using
         End Using
     End Sub
 
     <Fact>
     Public Sub CategoryListsHoldNoneAndTheMailboxCategories()
-        Using box As New Sandbox(), guard As New ModalGuard()
+        Using box As New Sandbox(), driver As New ModalDriver()
             MakeFolders(box)
-            Using window = box.CreateHost().CreateWindow()
-                window.Show()
+            Using window = box.ShowPage()
                 Dim editor = AddRuleFromTheGrid(window)
                 Dim expected = {"(none)", "Red Category", "Blue Category"}
                 Assert.Equal(expected, ListItems(Find.Control(Of Control)(editor, "cboActionsCategoriesSuccessful")))
                 Assert.Equal(expected, ListItems(Find.Control(Of Control)(editor, "cboActionsCategoryFailure")))
-                Assert.Empty(guard.Closed)
+                driver.Check()
             End Using
         End Using
     End Sub
 
     <Fact>
     Public Sub ActionsAndExceptionsChooseFolderStoreThePickedFolder()
-        Using box As New Sandbox(), guard As New ModalGuard(), driver As New ModalDriver()
+        Using box As New Sandbox(), driver As New ModalDriver()
             MakeFolders(box)
-            Using window = box.CreateHost().CreateWindow()
-                window.Show()
+            Using window = box.ShowPage()
                 Dim editor = AddRuleFromTheGrid(window)
 
                 driver.Answer("Select Folder", Sub(f) PickFolder(f, "Archive"))
-                Press(Find.Control(Of Button)(editor, "cmdActionsMoveToFolder"))
+                Press(editor, "cmdActionsMoveToFolder")
                 driver.Answer("Select Folder", Sub(f) PickFolder(f, "Inbox/Clients"))
-                Press(Find.Control(Of Button)(editor, "cmdExceptionsChooseFolder"))
+                Press(editor, "cmdExceptionsChooseFolder")
                 ' Cancel keeps the folder chosen before.
                 driver.Click("Select Folder", "Cancel")
-                Press(Find.Control(Of Button)(editor, "cmdExceptionsChooseFolder"))
+                Press(editor, "cmdExceptionsChooseFolder")
 
                 Assert.Equal("\\" & Store(box) & "\Archive", Find.Control(Of Control)(editor, "txtActionsMoveToFolder").Text)
                 Assert.Equal("\\" & Store(box) & "\Inbox\Clients", Find.Control(Of Control)(editor, "txtExceptionsMoveFolder").Text)
                 driver.Click("Save As PDF Pro", "OK")
-                Press(Find.Control(Of Button)(editor, "cmdOk"))
-                Assert.True(driver.Done)
+                Press(editor, "cmdOk")
+                driver.Check()
 
                 Dim rule = StoredRules().Item(0)
                 Assert.Equal({"\\" & Store(box) & "\Archive", "Archive", Store(box)}, {rule.ActionsMoveToFolderName, rule.ActionsMoveToFolderEntryId, rule.ActionsMoveToFolderStoreId})
                 Assert.Equal({"\\" & Store(box) & "\Inbox\Clients", "Inbox/Clients", Store(box)}, {rule.ExceptionsMoveToFolderName, rule.ExceptionsMoveToFolderEntryId, rule.ExceptionsMoveToFolderStoreId})
-                Assert.Empty(guard.Closed)
             End Using
         End Using
     End Sub

@@ -9,10 +9,10 @@ Public Class ProcessNowFolderTests
     Private Const BatchRule As String = "Windows PDF Process Now Conversion (options button)"
     Private Const MsgBatchRule As String = "Windows PDF Process MSG Now Conversion (options button)"
 
-    ''' <summary>Presses the page's "Process Now..." and answers the window it opens.</summary>
+    ''' <summary>Presses the page's "Process Now...": the window it opens.</summary>
     Private Shared Function OpenProcessNow(window As Form) As Form
-        Press(Find.Control(Of Button)(window, "cmdProcessNow2"))
-        Return OpenFormNamed("frmProcessNow")
+        Press(window, "cmdProcessNow2")
+        Return OpenForm("frmProcessNow")
     End Function
 
     ''' <summary>Chooses folder in Mono's folder browser, as its tree would, and presses OK.</summary>
@@ -24,7 +24,7 @@ Public Class ProcessNowFolderTests
 
     <Fact>
     Public Sub OpensWithTheStoredFolderListAndSort()
-        Using box As New Sandbox(), guard As New ModalGuard()
+        Using box As New Sandbox(), driver As New ModalDriver()
             box.SetSetting("ProcessNowFolderCount", "2")
             box.SetSetting("ProcessNowFolderName0", "Archive")
             box.SetSetting("ProcessNowFolderEntryId0", "Archive")
@@ -34,8 +34,7 @@ Public Class ProcessNowFolderTests
             box.SetSetting("ProcessNowFolderStoreId1", "Mailbox")
             box.SetSetting("SortOrder", "Subject")
             box.SetSetting("DescendingSort", "True")
-            Using window = box.CreateHost().CreateWindow()
-                window.Show()
+            Using window = box.ShowPage()
                 Dim processNow = OpenProcessNow(window)
                 Assert.Equal({"Archive", "Clients"}, ListItems(Find.Control(Of Control)(processNow, "lstProcessNow")))
                 Assert.Equal("Subject", Find.Control(Of ComboBox)(processNow, "CBSort").Text)
@@ -43,50 +42,47 @@ Public Class ProcessNowFolderTests
                 ' The captions come from the strings file beside the program.
                 Assert.Equal("Save As PDF Now", processNow.Text)
                 Assert.Equal("Choose Multi Folder...", Find.Control(Of Button)(processNow, "cmdMultiFolder").Text)
-                Assert.Empty(guard.Closed)
+                driver.Check()
             End Using
         End Using
     End Sub
 
     <Fact>
     Public Sub ChooseFolderAndChooseMultiFolderFillTheList()
-        Using box As New Sandbox(), guard As New ModalGuard(), driver As New ModalDriver()
+        Using box As New Sandbox(), driver As New ModalDriver()
             MakeFolders(box)
-            Using window = box.CreateHost().CreateWindow()
-                window.Show()
+            Using window = box.ShowPage()
                 Dim processNow = OpenProcessNow(window)
                 Dim folders = Find.Control(Of Control)(processNow, "lstProcessNow")
 
                 driver.Answer("Select the Outlook folders", Sub(f) PickFolder(f, "Archive"))
-                Press(Find.Control(Of Button)(processNow, "cmdSingleFolder"))
+                Press(processNow, "cmdSingleFolder")
                 Assert.Equal({"Archive"}, ListItems(folders))
 
                 driver.Answer("Select the Outlook folders", Sub(f) TickFolders(f, "Inbox", "Inbox/Clients"))
-                Press(Find.Control(Of Button)(processNow, "cmdMultiFolder"))
+                Press(processNow, "cmdMultiFolder")
                 Assert.Equal({"Inbox", "Clients"}, ListItems(folders))
 
                 ' Cancel leaves the list as it was.
                 driver.Click("Select the Outlook folders", "Cancel")
-                Press(Find.Control(Of Button)(processNow, "cmdSingleFolder"))
+                Press(processNow, "cmdSingleFolder")
                 Assert.Equal({"Inbox", "Clients"}, ListItems(folders))
-                Assert.True(driver.Done)
-                Assert.Empty(guard.Closed)
+                driver.Check()
             End Using
         End Using
     End Sub
 
     <Fact>
     Public Sub ExitKeepsTheFoldersTheSortAndDescendingForTheNextWindow()
-        Using box As New Sandbox(), guard As New ModalGuard(), driver As New ModalDriver()
+        Using box As New Sandbox(), driver As New ModalDriver()
             MakeFolders(box)
-            Using window = box.CreateHost().CreateWindow()
-                window.Show()
+            Using window = box.ShowPage()
                 Dim processNow = OpenProcessNow(window)
                 driver.Answer("Select the Outlook folders", Sub(f) TickFolders(f, "Archive", "Inbox/Clients"))
-                Press(Find.Control(Of Button)(processNow, "cmdMultiFolder"))
+                Press(processNow, "cmdMultiFolder")
                 Find.Control(Of ComboBox)(processNow, "CBSort").SelectedItem = "Subject"
                 Find.Control(Of CheckBox)(processNow, "ChkDescendingSort").Checked = True
-                Press(Find.Control(Of Button)(processNow, "cmdMsgOK_Click"))
+                Press(processNow, "cmdMsgOK_Click")
                 Assert.False(processNow.Visible)
 
                 Assert.Equal({"Archive", "Inbox/Clients"}, {box.Setting("ProcessNowFolderEntryId0"), box.Setting("ProcessNowFolderEntryId1")})
@@ -94,48 +90,44 @@ Public Class ProcessNowFolderTests
                 Assert.Equal({"Archive", "Clients"}, ListItems(Find.Control(Of Control)(reopened, "lstProcessNow")))
                 Assert.Equal("Subject", Find.Control(Of ComboBox)(reopened, "CBSort").Text)
                 Assert.True(Find.Control(Of CheckBox)(reopened, "ChkDescendingSort").Checked)
-                Assert.Empty(guard.Closed)
+                driver.Check()
             End Using
         End Using
     End Sub
 
     <Fact>
     Public Sub ChooseDirectoryListsTheMsgAndEmlFilesWithTheirCount()
-        Using box As New Sandbox(), guard As New ModalGuard(), driver As New ModalDriver()
+        Using box As New Sandbox(), driver As New ModalDriver()
             Dim mails = Path.Combine(box.Folder, "Mails")
             Directory.CreateDirectory(Path.Combine(mails, "Older"))
             For Each name In {"b.eml", "a.msg", "notes.txt", "Older/c.eml"}
                 File.WriteAllText(Path.Combine(mails, name), "")
             Next
-            Using window = box.CreateHost().CreateWindow()
-                window.Show()
+            Using window = box.ShowPage()
                 Dim processNow = OpenProcessNow(window)
                 driver.Answer("Browse For Folder", Sub(f) BrowseTo(f, mails))
-                Press(Find.Control(Of Button)(processNow, "cmdProcessNowMSGdirectory"))
+                Press(processNow, "cmdProcessNowMSGdirectory")
 
-                Assert.True(driver.Done)
+                driver.Check()
                 Assert.Equal({Path.Combine(mails, "a.msg"), Path.Combine(mails, "b.eml")}, ListItems(Find.Control(Of Control)(processNow, "lstProcessNowFileList")))
                 Assert.Equal("Total Email Files = 2", Find.Control(Of Control)(processNow, "lblMsgProgress").Text)
-                Assert.Empty(guard.Closed)
             End Using
         End Using
     End Sub
 
     <Fact>
     Public Sub EditBatchRuleOnEachTabOpensAndCreatesItsRule()
-        Using box As New Sandbox(), guard As New ModalGuard(), driver As New ModalDriver()
-            Using window = box.CreateHost().CreateWindow()
-                window.Show()
+        Using box As New Sandbox(), driver As New ModalDriver()
+            Using window = box.ShowPage()
                 Dim processNow = OpenProcessNow(window)
                 For Each button In {"cmdEditRule", "cmdEditMsgRule"}
                     driver.Answer("Add/Edit Rule", Sub(editor)
                                                        Find.Control(Of CheckBox)(editor, "chkPDFFileOptionsSaveAllAsOneWanted").Checked = True
-                                                       ' Pressed after this answer, so that its notice is answered too.
-                                                       editor.BeginInvoke(Sub() Press(Find.Control(Of Button)(editor, "cmdOk")))
+                                                       Press(editor, "cmdOk")
                                                    End Sub)
                     driver.Click("Save As PDF Pro", "OK")
-                    Press(Find.Control(Of Button)(processNow, button))
-                    Assert.True(driver.Done)
+                    Press(processNow, button)
+                    driver.Check()
                 Next
 
                 Dim rules = StoredRules()
@@ -146,38 +138,34 @@ Public Class ProcessNowFolderTests
                 ' The next time the rule is there: the editor opens on it and OK keeps one rule.
                 driver.Answer("Add/Edit Rule", Sub(editor)
                                                    Assert.Equal(BatchRule, Find.Control(Of Control)(editor, "txtRuleName").Text)
-                                                   Press(Find.Control(Of Button)(editor, "cmdCancel"))
+                                                   Press(editor, "cmdCancel")
                                                End Sub)
-                Press(Find.Control(Of Button)(processNow, "cmdEditRule"))
-                Assert.True(driver.Done)
+                Press(processNow, "cmdEditRule")
+                driver.Check()
                 Assert.Equal(2, StoredRules().Count)
-                Assert.Empty(guard.Closed)
             End Using
         End Using
     End Sub
 
     <Fact>
     Public Sub ProcessNowTakesEverySortChoiceTheWindowOffers()
-        Using box As New Sandbox(), guard As New ModalGuard(), driver As New ModalDriver()
-            Dim rules As New CRules()
-            rules.Add(New CRule() With {.Tag = BatchRule, .Enabled = True, .PDFFileOptionsSaveAllAsOneWanted = True})
-            rules.Save("")
+        Using box As New Sandbox(), driver As New ModalDriver()
+            StoreRules(New CRule() With {.Tag = BatchRule, .Enabled = True, .PDFFileOptionsSaveAllAsOneWanted = True})
             box.SetSetting("ExceptionSuppressSuccessWanted", "True")
-            Using window = box.CreateHost().CreateWindow()
-                window.Show()
+            Using window = box.ShowPage()
                 Dim processNow = OpenProcessNow(window)
                 driver.Answer("Select the Outlook folders", Sub(f) PickFolder(f, "Inbox"))
-                Press(Find.Control(Of Button)(processNow, "cmdSingleFolder"))
+                Press(processNow, "cmdSingleFolder")
 
                 Dim sort = Find.Control(Of ComboBox)(processNow, "CBSort")
                 For Each choice In sort.Items.Cast(Of String)().ToList()
                     Dim status = Find.Control(Of Control)(processNow, "lblEmailAddress")
                     status.Text = ""
                     sort.SelectedItem = choice
-                    Press(Find.Control(Of Button)(processNow, "cmdProcessNow"))
+                    Press(processNow, "cmdProcessNow")
                     Assert.Equal(choice & ": Successfully saved 0 emails with 0 errors", choice & ": " & status.Text)
                 Next
-                Assert.Empty(guard.Closed)
+                driver.Check()
             End Using
         End Using
     End Sub

@@ -13,52 +13,32 @@ Public Class RenameTests
     Private Const ToolbarRule As String = "Save As PDF (toolbar button)"
     Private Const BatchRule As String = "Windows PDF Process Now Conversion (options button)"
 
-    ''' <summary>Stores a rule with this tag, as the editor or a restore would have.</summary>
+    ''' <summary>Stores one rule with this tag, as the editor or a restore would have.</summary>
     Private Shared Sub StoreRule(tag As String, setUp As Action(Of CRule))
-        Dim rules As New CRules()
-        rules.Load("")
-        Dim rule As New CRule() With {.RuleId = rules.Count + 1, .Tag = tag, .Enabled = True, .DateCreated = Now, .PDFFileOptionsSaveAllAsOneWanted = True}
+        Dim rule = NewRule(1, tag)
         setUp(rule)
-        rules.Add(rule)
-        Assert.True(rules.Save(""))
+        StoreRules(rule)
     End Sub
-
-    Private Shared Function StoredRule(tag As String) As CRule
-        Dim rules As New CRules()
-        Assert.True(rules.Load(""))
-        Return rules.FindByTag(tag)
-    End Function
 
     ''' <summary>
     ''' Opens the toolbar rule in the editor from UC1, then its rename options through the button named
     ''' optionsButton; inRenameOptions acts on that dialog and must close it, afterEditor then answers
-    ''' the editor (OK or Cancel). Message boxes titled okBoxes, in that order, are answered OK
-    ''' on the way.
+    ''' the editor (OK or Cancel). Message boxes titled okBoxes, in that order, are answered OK on
+    ''' the way: gives their texts.
     ''' </summary>
-    Private Shared Sub EditRenameOptions(box As Sandbox, steps As ModalSteps, optionsButton As String, inRenameOptions As Action(Of Form), afterEditor As String, ParamArray okBoxes() As String)
-        steps.On("frmEditRule", Sub(f) Press(f, optionsButton)).On("frmRenameOptions", inRenameOptions)
+    Private Shared Function EditRenameOptions(box As Sandbox, driver As ModalDriver, optionsButton As String, inRenameOptions As Action(Of Form), afterEditor As String, ParamArray okBoxes() As String) As List(Of String)
+        Dim said As New List(Of String)
+        driver.Answer("frmEditRule", Sub(f) Press(f, optionsButton)).Answer("frmRenameOptions", inRenameOptions)
         For Each title In okBoxes
-            steps.On(title, Sub(f) ModalDriver.ClickButton(f, "OK"))
+            driver.Reply(title, "OK", said)
         Next
-        steps.On("frmEditRule", Sub(f) Press(f, afterEditor))
-        Dim host = box.CreateHost()
-        Using window = host.CreateWindow()
-            window.Show()
+        driver.Answer("frmEditRule", Sub(f) Press(f, afterEditor))
+        Using window = box.ShowPage()
             Press(window, "cmdEditToolbarButtonSaveAsPDF")
         End Using
-        steps.Check()
-    End Sub
-
-    ''' <summary>Clicks the named button, first bringing its tab pages to the front.</summary>
-    Private Shared Sub Press(parent As Control, name As String)
-        Dim button = Find.Control(Of Button)(parent, name)
-        Dim page = button.Parent
-        Do While page IsNot Nothing
-            If TypeOf page Is TabPage Then DirectCast(page.Parent, TabControl).SelectedTab = DirectCast(page, TabPage)
-            page = page.Parent
-        Loop
-        button.PerformClick()
-    End Sub
+        driver.Check()
+        Return said
+    End Function
 
     ''' <summary>Types the characters into the box as the keyboard would, one WM_CHAR each.</summary>
     Private Shared Sub TypeKeys(target As TextBox, text As String)
@@ -71,7 +51,7 @@ Public Class RenameTests
 
     <Fact>
     Public Sub RenameAndFolderOptionsOpenOnTheAskedTabWithTheRulesTemplates()
-        Using box As New Sandbox(), steps As New ModalSteps()
+        Using box As New Sandbox(), driver As New ModalDriver()
             StoreRule(ToolbarRule, Sub(r)
                                        r.PDFFileOptionsRenameWanted = True
                                        r.PDFFileOptionsRenameKeywords = "<subject>-<bates number>"
@@ -80,14 +60,14 @@ Public Class RenameTests
                                    End Sub)
             Dim renameTab = "", folderTab = "", template = "", folderTemplate = "", count As Decimal
             Dim renameWarning, folderWarning As Boolean
-            steps.On("frmEditRule", Sub(f) Press(f, "cmdPDFFileOptionsFolderOptions")).
-                  On("frmRenameOptions", Sub(f)
-                                             folderTab = Find.Control(Of TabControl)(f, "DockingTabFileAndFolder").SelectedTab.Name
-                                             folderTemplate = Find.Control(Of TextBox)(f, "txtTemplateFolder").Text
-                                             folderWarning = Find.Control(Of Label)(f, "lblWarningFolder").Visible
-                                             f.Close()
-                                         End Sub)
-            EditRenameOptions(box, steps, "cmdPDFFileOptionsRenameOptions",
+            driver.Answer("frmEditRule", Sub(f) Press(f, "cmdPDFFileOptionsFolderOptions")).
+                  Answer("frmRenameOptions", Sub(f)
+                                                 folderTab = Find.Control(Of TabControl)(f, "DockingTabFileAndFolder").SelectedTab.Name
+                                                 folderTemplate = Find.Control(Of TextBox)(f, "txtTemplateFolder").Text
+                                                 folderWarning = Find.Control(Of Label)(f, "lblWarningFolder").Visible
+                                                 f.Close()
+                                             End Sub)
+            EditRenameOptions(box, driver, "cmdPDFFileOptionsRenameOptions",
                               Sub(f)
                                   renameTab = Find.Control(Of TabControl)(f, "DockingTabFileAndFolder").SelectedTab.Name
                                   template = Find.Control(Of TextBox)(f, "txtTemplateFileName").Text
@@ -108,52 +88,52 @@ Public Class RenameTests
 
     <Fact>
     Public Sub AddingAKeywordPutsItAtTheCursorWithTheChosenFormats()
-        Using box As New Sandbox(), steps As New ModalSteps()
+        Using box As New Sandbox(), driver As New ModalDriver()
             StoreRule(ToolbarRule, Sub(r)
                                        r.PDFFileOptionsRenameKeywords = "AB"
                                        r.PDFFileOptionsFolderKeywords = "X"
                                    End Sub)
             Dim fileName = "", attachmentName = "", folder = "", unchanged = ""
-            EditRenameOptions(box, steps, "cmdPDFFileOptionsRenameOptions",
-                              Sub(f)
-                                  Dim template = Find.Control(Of TextBox)(f, "txtTemplateFileName")
-                                  template.SelectionStart = 1
-                                  Find.Control(Of ComboBox)(f, "cboRename").SelectedIndex = 8   ' <received date;...>
-                                  Find.Control(Of ComboBox)(f, "cboRenameDateFormat").Text = "yyyyMMdd"
-                                  Find.Control(Of ComboBox)(f, "cboRenameTimeFormat").Text = "HH:mm"
-                                  Press(f, "BtnRenameAdd")
-                                  Find.Control(Of ComboBox)(f, "cboRename").SelectedIndex = 0   ' <subject>
-                                  Press(f, "BtnRenameAdd")
-                                  fileName = template.Text
+            Dim said = EditRenameOptions(box, driver, "cmdPDFFileOptionsRenameOptions",
+                                         Sub(f)
+                                             Dim template = Find.Control(Of TextBox)(f, "txtTemplateFileName")
+                                             template.SelectionStart = 1
+                                             Find.Control(Of ComboBox)(f, "cboRename").SelectedIndex = 8   ' <received date;...>
+                                             Find.Control(Of ComboBox)(f, "cboRenameDateFormat").Text = "yyyyMMdd"
+                                             Find.Control(Of ComboBox)(f, "cboRenameTimeFormat").Text = "HH:mm"
+                                             Press(f, "BtnRenameAdd")
+                                             Find.Control(Of ComboBox)(f, "cboRename").SelectedIndex = 0   ' <subject>
+                                             Press(f, "BtnRenameAdd")
+                                             fileName = template.Text
 
-                                  ' Neither a date nor a time: a message, and nothing is added.
-                                  Find.Control(Of ComboBox)(f, "cboRename").SelectedIndex = 10  ' <today date;...>
-                                  Find.Control(Of ComboBox)(f, "cboRenameDateFormat").Text = "No date"
-                                  Find.Control(Of ComboBox)(f, "cboRenameTimeFormat").Text = "No time"
-                                  Press(f, "BtnRenameAdd")
-                                  unchanged = template.Text
+                                             ' Neither a date nor a time: a message, and nothing is added.
+                                             Find.Control(Of ComboBox)(f, "cboRename").SelectedIndex = 10  ' <today date;...>
+                                             Find.Control(Of ComboBox)(f, "cboRenameDateFormat").Text = "No date"
+                                             Find.Control(Of ComboBox)(f, "cboRenameTimeFormat").Text = "No time"
+                                             Press(f, "BtnRenameAdd")
+                                             unchanged = template.Text
 
-                                  Find.Control(Of TabControl)(f, "DockingTabRename").SelectedIndex = 1
-                                  Dim attachment = Find.Control(Of TextBox)(f, "txtTemplateAttachmentFileName")
-                                  attachment.Text = "-"
-                                  attachment.SelectionStart = 0
-                                  Find.Control(Of ComboBox)(f, "cboRename").SelectedIndex = 13  ' <attachment name no ext>
-                                  Press(f, "BtnRenameAdd")
-                                  attachmentName = attachment.Text
+                                             Find.Control(Of TabControl)(f, "DockingTabRename").SelectedIndex = 1
+                                             Dim attachment = Find.Control(Of TextBox)(f, "txtTemplateAttachmentFileName")
+                                             attachment.Text = "-"
+                                             attachment.SelectionStart = 0
+                                             Find.Control(Of ComboBox)(f, "cboRename").SelectedIndex = 13  ' <attachment name no ext>
+                                             Press(f, "BtnRenameAdd")
+                                             attachmentName = attachment.Text
 
-                                  Dim folderTemplate = Find.Control(Of TextBox)(f, "txtTemplateFolder")
-                                  folderTemplate.SelectionStart = 1
-                                  Find.Control(Of ComboBox)(f, "cboFolder").SelectedIndex = 2  ' <received date;...>
-                                  Find.Control(Of ComboBox)(f, "cboFolderDateFormat").Text = "No date"
-                                  Find.Control(Of ComboBox)(f, "cboFolderTimeFormat").Text = "HH"
-                                  Press(f, "BtnFolderAdd")
-                                  folder = folderTemplate.Text
-                                  f.Close()
-                              End Sub, "cmdCancel", "Invalid Format")
+                                             Dim folderTemplate = Find.Control(Of TextBox)(f, "txtTemplateFolder")
+                                             folderTemplate.SelectionStart = 1
+                                             Find.Control(Of ComboBox)(f, "cboFolder").SelectedIndex = 2  ' <received date;...>
+                                             Find.Control(Of ComboBox)(f, "cboFolderDateFormat").Text = "No date"
+                                             Find.Control(Of ComboBox)(f, "cboFolderTimeFormat").Text = "HH"
+                                             Press(f, "BtnFolderAdd")
+                                             folder = folderTemplate.Text
+                                             f.Close()
+                                         End Sub, "cmdCancel", "Invalid Format")
 
             Assert.Equal("A<received date;yyyyMMdd HH:mm><subject>B", fileName)
             Assert.Equal(fileName, unchanged)
-            Assert.Contains(steps.Seen, Function(s) s = "Invalid Format: Select Date or Time format.")
+            Assert.Equal({"Select Date or Time format."}, said)
             Assert.Equal("<attachment name no ext>-", attachmentName)
             Assert.Equal("X<received date;HH>", folder)
         End Using
@@ -161,36 +141,36 @@ Public Class RenameTests
 
     <Fact>
     Public Sub ValidateFormatSaysWhetherTheDateAndTimeFormatIsValid()
-        Using box As New Sandbox(), steps As New ModalSteps()
+        Using box As New Sandbox(), driver As New ModalDriver()
             StoreRule(ToolbarRule, Sub(r) Return)
             Dim today = Now.ToString("yyyy.MM.dd")
-            EditRenameOptions(box, steps, "cmdPDFFileOptionsRenameOptions",
-                              Sub(f)
-                                  Find.Control(Of ComboBox)(f, "cboRenameDateFormat").Text = "yyyy.MM.dd"
-                                  Find.Control(Of ComboBox)(f, "cboRenameTimeFormat").Text = "No time"
-                                  Press(f, "btnValidateRenameFormat")
-                                  ' An unclosed quote can't format a date.
-                                  Find.Control(Of ComboBox)(f, "cboRenameTimeFormat").Text = "HH 'h"
-                                  Press(f, "btnValidateRenameFormat")
-                                  Find.Control(Of ComboBox)(f, "cboRenameDateFormat").Text = "No date"
-                                  Find.Control(Of ComboBox)(f, "cboRenameTimeFormat").Text = "No time"
-                                  Press(f, "btnValidateRenameFormat")
-                                  Find.Control(Of ComboBox)(f, "cboFolderDateFormat").Text = "yyyy.MM.dd"
-                                  Find.Control(Of ComboBox)(f, "cboFolderTimeFormat").Text = "No time"
-                                  Press(f, "btnValidateFolderFormat")
-                                  f.Close()
-                              End Sub, "cmdCancel", "Valid Format", "Invalid Format", "Invalid Format", "Valid Format")
+            Dim said = EditRenameOptions(box, driver, "cmdPDFFileOptionsRenameOptions",
+                                         Sub(f)
+                                             Find.Control(Of ComboBox)(f, "cboRenameDateFormat").Text = "yyyy.MM.dd"
+                                             Find.Control(Of ComboBox)(f, "cboRenameTimeFormat").Text = "No time"
+                                             Press(f, "btnValidateRenameFormat")
+                                             ' An unclosed quote can't format a date.
+                                             Find.Control(Of ComboBox)(f, "cboRenameTimeFormat").Text = "HH 'h"
+                                             Press(f, "btnValidateRenameFormat")
+                                             Find.Control(Of ComboBox)(f, "cboRenameDateFormat").Text = "No date"
+                                             Find.Control(Of ComboBox)(f, "cboRenameTimeFormat").Text = "No time"
+                                             Press(f, "btnValidateRenameFormat")
+                                             Find.Control(Of ComboBox)(f, "cboFolderDateFormat").Text = "yyyy.MM.dd"
+                                             Find.Control(Of ComboBox)(f, "cboFolderTimeFormat").Text = "No time"
+                                             Press(f, "btnValidateFolderFormat")
+                                             f.Close()
+                                         End Sub, "cmdCancel", "Valid Format", "Invalid Format", "Invalid Format", "Valid Format")
 
-            Assert.Equal({"Valid Format: This is a valid format.  Current date and time in that format: " & today,
-                          "Invalid Format: This is an invalid format.  Please refer to the help file to learn about the different formats.",
-                          "Invalid Format: Select Date or Time format.",
-                          "Valid Format: This is a valid format.  Current date and time in that format: " & today}, steps.Seen)
+            Assert.Equal({"This is a valid format.  Current date and time in that format: " & today,
+                          "This is an invalid format.  Please refer to the help file to learn about the different formats.",
+                          "Select Date or Time format.",
+                          "This is a valid format.  Current date and time in that format: " & today}, said)
         End Using
     End Sub
 
     <Fact>
     Public Sub PreviewFollowsTheTemplatesTruncationAndTab()
-        Using box As New Sandbox(), steps As New ModalSteps()
+        Using box As New Sandbox(), driver As New ModalDriver()
             StoreRule(ToolbarRule, Sub(r)
                                        r.PDFFileOptionsFolderWanted = True
                                        r.PDFFileOptionsSaveFolder = "/pdf/"
@@ -199,7 +179,7 @@ Public Class RenameTests
                                        r.PDFFileOptionsAttachmentsRenameKeywords = " - <append attachment name>"
                                    End Sub)
             Dim previews As New List(Of String)
-            EditRenameOptions(box, steps, "cmdPDFFileOptionsRenameOptions",
+            EditRenameOptions(box, driver, "cmdPDFFileOptionsRenameOptions",
                               Sub(f)
                                   Dim preview = Find.Control(Of TextBox)(f, "txtExampleTemplateFilename")
                                   previews.Add(preview.Text)
@@ -225,10 +205,10 @@ Public Class RenameTests
 
     <Fact>
     Public Sub BatesBoxTakesDigitsOnly()
-        Using box As New Sandbox(), steps As New ModalSteps()
+        Using box As New Sandbox(), driver As New ModalDriver()
             StoreRule(ToolbarRule, Sub(r) r.PDFFileOptionsBates = "0042")
             Dim bates = ""
-            EditRenameOptions(box, steps, "cmdPDFFileOptionsRenameOptions",
+            EditRenameOptions(box, driver, "cmdPDFFileOptionsRenameOptions",
                               Sub(f)
                                   Dim batesBox = Find.Control(Of TextBox)(f, "txtBates")
                                   batesBox.Select(batesBox.Text.Length, 0)
@@ -243,9 +223,9 @@ Public Class RenameTests
 
     <Fact>
     Public Sub ExitStoresTheOptionsInTheRuleAndTheEditorsOkKeepsThem()
-        Using box As New Sandbox(), steps As New ModalSteps()
+        Using box As New Sandbox(), driver As New ModalDriver()
             StoreRule(ToolbarRule, Sub(r) r.PDFFileOptionsBates = "00000001")
-            EditRenameOptions(box, steps, "cmdPDFFileOptionsFolderOptions",
+            EditRenameOptions(box, driver, "cmdPDFFileOptionsFolderOptions",
                               Sub(f)
                                   Find.Control(Of TextBox)(f, "txtTemplateFileName").Text = "<subject>-<bates number>"
                                   Find.Control(Of TextBox)(f, "txtTemplateAttachmentFileName").Text = "<attachment name>"
@@ -264,7 +244,7 @@ Public Class RenameTests
                                   Press(f, "cmdExit")
                               End Sub, "cmdOk")
 
-            Dim rule = StoredRule(ToolbarRule)
+            Dim rule = StoredRules().FindByTag(ToolbarRule)
             Assert.Equal("<subject>-<bates number>", rule.PDFFileOptionsRenameKeywords)
             Assert.Equal("<attachment name>", rule.PDFFileOptionsAttachmentsRenameKeywords)
             Assert.Equal("<today date;yyyy>/", rule.PDFFileOptionsFolderKeywords)
@@ -281,7 +261,7 @@ Public Class RenameTests
 
     <Fact>
     Public Sub ProcessNowOffersTheNameTheRenameTemplateGivesTheMail()
-        Using box As New Sandbox(), steps As New ModalSteps()
+        Using box As New Sandbox(), driver As New ModalDriver()
             WriteMail(Path.Combine(box.Mailbox, "Inbox", "budget.eml"))
             box.SetSetting("ProcessNowFolderCount", "1")
             box.SetSetting("ProcessNowFolderName0", "Inbox")
@@ -295,18 +275,15 @@ Public Class RenameTests
                                      r.PDFFileOptionsBates = "0007"
                                  End Sub)
             Dim offered = ""
-            steps.On("Choose where to save the PDF file", Sub(f)
-                                                              offered = ModalDriver.AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text
-                                                              ModalDriver.ClickButton(f, "Cancel")
-                                                          End Sub)
-            Dim host = box.CreateHost()
-            Using window = host.CreateWindow()
-                window.Show()
+            driver.Answer("Choose where to save the PDF file", Sub(f)
+                                                                   offered = ModalDriver.AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text
+                                                                   ModalDriver.ClickButton(f, "Cancel")
+                                                               End Sub)
+            Using window = box.ShowPage()
                 Press(window, "cmdProcessNow2")
-                Dim processNow = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.GetType().Name = "frmProcessNow")
-                Press(processNow, "cmdProcessNow")
+                Press(OpenForm("frmProcessNow"), "cmdProcessNow")
             End Using
-            steps.Check()
+            driver.Check()
 
             Assert.Equal("Tom Davis - RE Budget Q1Q2 " & MailDate.LocalDateTime.ToString("yyyy-MM-dd") & " 0007", offered)
         End Using
@@ -388,66 +365,4 @@ Public Class RenameTests
 
 #End Region
 
-End Class
-
-''' <summary>
-''' Acts on the modal windows that the code under test opens, in order: each step waits until the
-''' newest modal window is of the named form class (the dialogs' titles come from the language
-''' strings) or has exactly the given title (message boxes), then acts on it from the message loop,
-''' so that an action may open a further modal window. A message box's text is kept in Seen. A step
-''' that fails, or windows left after 30 s, are closed so the test ends; Check reports it.
-''' </summary>
-Public Class ModalSteps
-    Implements IDisposable
-
-    Private ReadOnly m_timer As New Timer() With {.Interval = 50}
-    Private ReadOnly m_steps As New Queue(Of KeyValuePair(Of String, Action(Of Form)))
-    Private ReadOnly m_started As Date = Now
-    Private m_failure As Exception
-    Public ReadOnly Seen As New List(Of String)
-
-    Public Sub New()
-        AddHandler m_timer.Tick, AddressOf Tick
-        m_timer.Start()
-    End Sub
-
-    Public Function [On](formOrTitle As String, action As Action(Of Form)) As ModalSteps
-        m_steps.Enqueue(New KeyValuePair(Of String, Action(Of Form))(formOrTitle, action))
-        Return Me
-    End Function
-
-    Private Sub Tick(sender As Object, e As EventArgs)
-        Dim top = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
-        If top Is Nothing Then Return
-        If (Now - m_started).TotalSeconds > 30 Then
-            If m_failure Is Nothing Then m_failure = New TimeoutException("Left open: " & top.Name & " " & top.Text)
-            top.Close()
-            Return
-        End If
-        If m_steps.Count = 0 Then Return
-        Dim key = m_steps.Peek().Key
-        If top.GetType().Name <> key AndAlso top.Text <> key Then Return
-        Dim action = m_steps.Dequeue().Value
-        Dim text = top.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-        If text IsNot Nothing Then Seen.Add(top.Text & ": " & CStr(text.GetValue(top)))
-        top.BeginInvoke(New MethodInvoker(Sub()
-                                              Try
-                                                  action(top)
-                                              Catch ex As Exception
-                                                  If m_failure Is Nothing Then m_failure = ex
-                                                  top.Close()
-                                              End Try
-                                          End Sub))
-    End Sub
-
-    ''' <summary>Fails the test when a step failed or was never reached.</summary>
-    Public Sub Check()
-        If m_failure IsNot Nothing Then Throw New Exception("A modal step failed", m_failure)
-        Assert.True(m_steps.Count = 0, "Steps not reached: " & String.Join(", ", m_steps.Select(Function(s) s.Key)))
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        m_timer.Stop()
-        m_timer.Dispose()
-    End Sub
 End Class

@@ -6,23 +6,17 @@ Imports Xunit
 ''' <summary>The page's rule buttons: Backup, Restore and the four Edit buttons of the button rules.</summary>
 Public Class RuleButtonsTests
 
-    Private Shared Sub ClickOnTab(window As Form, tab As Integer, button As String)
-        Find.Control(Of TabControl)(window, "vsIndexTab1").SelectedIndex = tab
-        Find.Control(Of Button)(window, button).PerformClick()
-    End Sub
-
     <Fact>
     Public Sub BackupWritesTheStoredRulesToTheChosenFile()
         Using box As New Sandbox()
             StoreRules(NewRule(1, "Invoices"), NewRule(2, "Receipts"))
             Dim backup = Path.Combine(box.Folder, "backups", "rules.xml")
             Directory.CreateDirectory(Path.GetDirectoryName(backup))
-            Using window = box.CreateHost().CreateWindow(), driver As New ModalDriver()
-                window.Show()
+            Using window = box.ShowPage(), driver As New ModalDriver()
                 driver.Answer("Choose where to save the backup file", Sub(f) ModalDriver.ChooseFile(f, backup))
-                ClickOnTab(window, 0, "cmdBackup")
+                Press(window, "cmdBackup")
 
-                Assert.True(driver.Done)
+                driver.Check()
                 Dim saved As New CRules()
                 Assert.True(saved.Load(backup))
                 Assert.Equal({"Invoices", "Receipts"}, {saved(0).Tag, saved(1).Tag})
@@ -43,16 +37,15 @@ Public Class RuleButtonsTests
             Dim brokenFile = Path.Combine(box.Folder, "broken.xml")
             File.WriteAllText(brokenFile, "<Rules><CRule><RuleId>x")
             Dim texts As New List(Of String)
-            Using window = box.CreateHost().CreateWindow(), driver As New ModalDriver()
-                window.Show()
+            Using window = box.ShowPage(), driver As New ModalDriver()
                 driver.Answer("Choose the backup rules file to restore", Sub(f) ModalDriver.ChooseFile(f, backupFile)).Reply("Save As PDF Pro", "OK", texts)
-                ClickOnTab(window, 0, "cmdRestore")
+                Press(window, "cmdRestore")
                 Assert.Equal({"Orders", "Quotes"}, {StoredRules()(0).Tag, StoredRules()(1).Tag})
 
                 driver.Answer("Choose the backup rules file to restore", Sub(f) ModalDriver.ChooseFile(f, brokenFile)).Reply("Save As PDF Pro", "OK", texts)
-                ClickOnTab(window, 0, "cmdRestore")
+                Press(window, "cmdRestore")
 
-                Assert.True(driver.Done)
+                driver.Check()
                 Assert.Equal({"Successfully restored 2 rules.", "Warning: Could not restore the rules. Please try with a different file."}, texts)
                 Assert.Equal(2, StoredRules().Count)
                 Assert.Equal(box.Folder, box.Setting("SaveAsMRUPath"))
@@ -66,17 +59,16 @@ Public Class RuleButtonsTests
             Dim toolbar = NewRule(1, "Save As PDF (toolbar button)")
             toolbar.PDFFileOptionsSaveFolder = "/tmp/pdf/"
             StoreRules(toolbar)
-            Using window = box.CreateHost().CreateWindow(), driver As New ModalDriver()
-                window.Show()
+            Using window = box.ShowPage(), driver As New ModalDriver()
                 ' A missing button rule is made with its mode flag and stored on OK.
                 Dim seen As String = Nothing
                 driver.Answer("Add/Edit Rule", Sub(f)
                                                    seen = Find.Control(Of TextBox)(f, "txtRuleName").Text & "|" &
                                                        Find.Control(Of CheckBox)(f, "chkPDFFileOptionsMonolithicFileWanted").Checked & "|" &
                                                        Find.Control(Of CheckBox)(f, "chkActionsMoveToFolderWanted").Enabled
-                                                   ClickLater(f, "cmdOk")
+                                                   Press(f, "cmdOk")
                                                End Sub).Click("Save As PDF Pro", "OK")
-                ClickOnTab(window, 2, "cmdBatchModeEditRuleMonolithic")
+                Press(window, "cmdBatchModeEditRuleMonolithic")
                 Assert.Equal("Windows Monolithic Conversion (options button)|True|False", seen)
                 Assert.Equal(2, StoredRules().Count)
                 Assert.True(StoredRules()(1).PDFFileOptionsMonolithicFileWanted)
@@ -86,12 +78,12 @@ Public Class RuleButtonsTests
                 driver.Answer("Add/Edit Rule", Sub(f)
                                                    seen = Find.Control(Of TextBox)(f, "txtPDFFileOptionsSaveFolder").Text
                                                    Find.Control(Of TextBox)(f, "txtPDFFileOptionsSaveFolder").Text = "/tmp/other/"
-                                                   ClickLater(f, "cmdCancel")
+                                                   Press(f, "cmdCancel")
                                                End Sub).Click("Save As PDF Pro", "No")
-                ClickOnTab(window, 1, "cmdEditToolbarButtonSaveAsPDF")
+                Press(window, "cmdEditToolbarButtonSaveAsPDF")
                 Assert.Equal("/tmp/pdf/", seen)
 
-                Assert.True(driver.Done)
+                driver.Check()
                 Assert.Equal("/tmp/pdf/", StoredRules()(0).PDFFileOptionsSaveFolder)
                 Assert.Equal(2, StoredRules().Count)
             End Using

@@ -10,8 +10,7 @@ Public Class TimerTests
 
     ''' <summary>
     ''' One run of the rule editor from the page: the answers given to the editor, its Schedule dialogs
-    ''' and their message boxes, in order. A watchdog closes what is left open after 30 seconds
-    ''' (without saving).
+    ''' and their message boxes, in order.
     ''' </summary>
     Private Class EditorRun
         Implements IDisposable
@@ -20,18 +19,6 @@ Public Class TimerTests
         ''' <summary>The editor's "Next Timer" label on opening, then after each Schedule dialog.</summary>
         Public ReadOnly Labels As New List(Of String)
         Public Rule As CRule
-        Private ReadOnly m_watchdog As New Timer() With {.Interval = 30000}
-
-        Public Sub New()
-            AddHandler m_watchdog.Tick, Sub()
-                                            m_watchdog.Interval = 500
-                                            Dim top = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
-                                            If top Is Nothing Then Return
-                                            Dim no = ModalDriver.AllControls(top).OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "No")
-                                            top.BeginInvoke(New Action(Sub() If no IsNot Nothing Then no.PerformClick() Else top.Close()))
-                                        End Sub
-            m_watchdog.Start()
-        End Sub
 
         ''' <summary>The editor opens Schedule; action then works the dialog and presses OK or Cancel.</summary>
         Public Sub Dialog(action As Action(Of Form))
@@ -51,47 +38,25 @@ Public Class TimerTests
                                                Press(f, "cmdCancel")
                                            End Sub)
             If asksToSave Then Driver.Click("Save As PDF Pro", "No")
-            Dim host = box.CreateHost()
-            Using window = host.CreateWindow()
-                window.Show()
-                Dim edit = Find.Control(Of Button)(window, "cmdEditToolbarButtonSaveAsPDF")
-                Dim page As Control = edit.Parent
-                While Not TypeOf page Is TabPage
-                    page = page.Parent
-                End While
-                DirectCast(page.Parent, TabControl).SelectedTab = DirectCast(page, TabPage)
-                edit.PerformClick()
+            Using window = box.ShowPage()
+                Press(window, "cmdEditToolbarButtonSaveAsPDF")
             End Using
-            Assert.True(Driver.Done, "Unanswered; seen: " & String.Join(", ", Driver.Seen.Select(Function(s) s.Split(":"c)(0))))
+            Driver.Check()
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
-            m_watchdog.Dispose()
             Driver.Dispose()
         End Sub
     End Class
 
     ''' <summary>
-    ''' Types Escape in control once the driver's tick has returned, as the keyboard delivers it: the
-    ''' character message goes to the control, which offers it to its form's key preview first.
+    ''' Types Escape in control as the keyboard delivers it: the character message goes to the
+    ''' control, which offers it to its form's key preview first.
     ''' </summary>
     Private Shared Sub PressEscape(control As Control)
-        control.BeginInvoke(New Action(Sub()
-                                           Dim keyMessage = Message.Create(control.Handle, &H102, New IntPtr(Keys.Escape), IntPtr.Zero)
-                                           GetType(Control).GetMethod("ProcessKeyMessage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
-                                               Invoke(control, New Object() {keyMessage})
-                                       End Sub))
-    End Sub
-
-    ''' <summary>
-    ''' Presses a button once the driver's tick has returned, so the windows it opens get answered;
-    ''' a disabled button closes the window instead.
-    ''' </summary>
-    Private Shared Sub Press(form As Form, name As String)
-        form.BeginInvoke(New Action(Sub()
-                                        Dim button = Find.Control(Of Button)(form, name)
-                                        If button.Enabled Then button.PerformClick() Else form.Close()
-                                    End Sub))
+        Dim keyMessage = Message.Create(control.Handle, &H102, New IntPtr(Keys.Escape), IntPtr.Zero)
+        GetType(Control).GetMethod("ProcessKeyMessage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+            Invoke(control, New Object() {keyMessage})
     End Sub
 
     Private Shared Function Check(form As Form, name As String) As CheckBox
@@ -289,10 +254,8 @@ Public Class TimerTests
     <Fact>
     Public Sub OpeningATimedRuleShowsItsNextOccurrence()
         Using sandbox As New Sandbox(), run As New EditorRun()
-            Dim rules As New CRules()
-            rules.Add(New CRule With {.RuleId = 1, .Tag = "Save As PDF (toolbar button)", .Enabled = True, .EnabledTimedRuleWanted = True,
-                                      .ConditionSeriesInfo = New RecurrenceGenerator.HourlyRecurrenceSettings(#1/1/2000#).GetValues(7).GetSeriesInfo()})
-            Assert.True(rules.Save(""))
+            StoreRules(New CRule With {.RuleId = 1, .Tag = "Save As PDF (toolbar button)", .Enabled = True, .EnabledTimedRuleWanted = True,
+                                       .ConditionSeriesInfo = New RecurrenceGenerator.HourlyRecurrenceSettings(#1/1/2000#).GetValues(7).GetSeriesInfo()})
             run.Run(sandbox, False)
 
             Dim expected = #1/1/2000#
