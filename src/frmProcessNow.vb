@@ -495,7 +495,7 @@ PROC_ERR:
 
                         '            Compose a string to hold the [field]='criteria' order clause
 
-                        busItems.Sort("[" & CBSort.Text & "]", ChkDescendingSort.Checked)
+                        busItems.Sort("[" & Trim(CBSort.Text) & "]", ChkDescendingSort.Checked)
 
                         counter = 35
                         ProgressBar1.Minimum = 1
@@ -1961,7 +1961,7 @@ PROC_ERR:
                     counter = 16
                     ' Replace changes every ".tmp" in the whole path, not only the extension.
                     strTempEMLFile = strTempEMLFile.Replace(".tmp", ".msg") ' Change extension
-                    strTempEMLFilePath = System.IO.Path.GetDirectoryName(strTempEMLFile) & "EML\"
+                    strTempEMLFilePath = System.IO.Path.GetDirectoryName(strTempEMLFile) & "\EML\"
                     If Not System.IO.Directory.Exists(strTempEMLFilePath) Then
                         My.Computer.FileSystem.CreateDirectory(System.IO.Path.GetDirectoryName(strTempEMLFilePath))
                     End If

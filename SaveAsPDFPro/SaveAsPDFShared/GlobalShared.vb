@@ -39,8 +39,9 @@ Namespace SaveAsPDFShared
             End Try
         End Sub
 
+        ''' <summary>Asks for the folder to save attachments in, starting at folder; "" when cancelled.</summary>
         Public Function FetchSaveAttachmentFolder(folder As String) As String
-            Throw New NotImplementedException()
+            Return ElnetoShared.CYSUtil.YSUtil_ChooseFolder_Display(0, "Choose the folder to save the attachments in", True, folder)
         End Function
 
         Public Function RenameIt(mail As RDOMail, info As CProcessPDF.PassProccesStut, firstAttachmentNameNoExt As String) As String

@@ -40,19 +40,22 @@ Public NotInheritable Class InformationBox
             layout.Controls.Add(ok)
             box.Controls.Add(layout)
             box.AcceptButton = ok
+            Dim checkBoxShown As Boolean
             For Each opt In options
                 If TypeOf opt Is String Then
                     box.Text = CStr(opt)
                 ElseIf TypeOf opt Is Icon Then
                     box.Icon = DirectCast(opt, Icon)
                 ElseIf TypeOf opt Is InformationBoxCheckBox Then
-                    dontShowAgain.Visible = DirectCast(opt, InformationBoxCheckBox) = InformationBoxCheckBox.Show
+                    checkBoxShown = DirectCast(opt, InformationBoxCheckBox) = InformationBoxCheckBox.Show
+                    dontShowAgain.Visible = checkBoxShown
                 ElseIf TypeOf opt Is InformationBoxOrder Then
                     box.TopMost = DirectCast(opt, InformationBoxOrder) = InformationBoxOrder.TopMost
                 End If
             Next
             Dim result = box.ShowDialog()
-            If dontShowAgain.Visible Then state = If(dontShowAgain.Checked, CheckState.Checked, CheckState.Unchecked)
+            ' Read from the flag: once the box is closed, its check box no longer counts as visible.
+            If checkBoxShown Then state = If(dontShowAgain.Checked, CheckState.Checked, CheckState.Unchecked)
             Return result
         End Using
     End Function

@@ -1,5 +1,6 @@
 ' Stand-in for the Redemption library: an RDO session over the Outlook stand-in's mailbox, and its
-' messages, read from the same mail files as the Outlook stand-in's items.
+' messages, read from the same mail files as the Outlook stand-in's items. A message imported from
+' an .eml file is written to its .msg file by Save (MsgKit).
 Imports System.Runtime.InteropServices
 Imports Outlook = Microsoft.Office.Interop.Outlook
 
@@ -21,15 +22,34 @@ Public Class RDOSession
 
     ''' <summary>Opens a message file.</summary>
     Public Function GetMessageFromMsgFile(fileName As String, Optional createNew As Boolean = False) As RDOMail
-        Return New RDOMail(New Outlook.MailItem(fileName))
+        Return New RDOMail(New Outlook.MailItem(fileName), fileName)
     End Function
+
+    ''' <summary>The folder with this EntryID (and StoreID) in the Outlook session of MAPIOBJECT.</summary>
+    Public Function GetFolderFromID(entryIDFolder As String, Optional entryIDStore As Object = Nothing) As RDOFolder
+        Return New RDOFolder(DirectCast(MAPIOBJECT, Outlook.NameSpace).GetFolderFromID(entryIDFolder, entryIDStore))
+    End Function
+End Class
+
+''' <summary>An Outlook folder, as the target of RDOMail.Move.</summary>
+Public Class RDOFolder
+    Friend ReadOnly Folder As Outlook.MAPIFolder
+
+    Friend Sub New(folder As Outlook.MAPIFolder)
+        Me.Folder = folder
+    End Sub
 End Class
 
 Public Class RDOMail
     Private m_item As Outlook.MailItem
+    ''' <summary>The .msg file the message was opened from; Nothing for an Outlook item.</summary>
+    Private ReadOnly m_msgFile As String
+    ''' <summary>The .eml file imported since the last Save.</summary>
+    Private m_importedFrom As String
 
-    Friend Sub New(item As Outlook.MailItem)
+    Friend Sub New(item As Outlook.MailItem, Optional msgFile As String = Nothing)
         m_item = item
+        m_msgFile = msgFile
     End Sub
 
     Public ReadOnly Property Subject As String
@@ -124,15 +144,55 @@ Public Class RDOMail
         End Get
     End Property
 
+    ''' <summary>The categories, joined with ", ".</summary>
+    Public Property Categories As String
+        Get
+            Return m_item.Categories
+        End Get
+        Set(value As String)
+            m_item.Categories = value
+        End Set
+    End Property
+
+    Public Property UnRead As Boolean
+        Get
+            Return m_item.UnRead
+        End Get
+        Set(value As Boolean)
+            m_item.UnRead = value
+        End Set
+    End Property
+
     Public Property MessageClass As String = "IPM.Note"
 
+    ''' <summary>Replaces the message's content with the message in an RFC822 (.eml) file.</summary>
     Public Sub Import(path As String, type As RedemptionSaveAsType)
-        Throw New NotImplementedException()
+        If type <> RedemptionSaveAsType.olRFC822 Then Throw New NotSupportedException("Only olRFC822 can be imported.")
+        m_item = New Outlook.MailItem(path)
+        m_importedFrom = path
     End Sub
 
+    ''' <summary>
+    ''' Writes the message: an imported message to the .msg file it was opened from, which is then
+    ''' read back; otherwise what Outlook keeps beside it (read state, categories).
+    ''' </summary>
     Public Sub Save()
-        Throw New NotImplementedException()
+        If m_importedFrom IsNot Nothing AndAlso m_msgFile IsNot Nothing Then
+            Using eml = IO.File.OpenRead(m_importedFrom), msg As New IO.MemoryStream()
+                MsgKit.Converter.ConvertEmlToMsg(eml, msg)
+                IO.File.WriteAllBytes(m_msgFile, msg.ToArray())
+            End Using
+            m_item = New Outlook.MailItem(m_msgFile)
+            m_importedFrom = Nothing
+        Else
+            m_item.Save()
+        End If
     End Sub
+
+    ''' <summary>Moves the message into a folder and answers the moved message.</summary>
+    Public Function Move(destFolder As RDOFolder) As RDOMail
+        Return New RDOMail(m_item.Move(destFolder.Folder))
+    End Function
 End Class
 
 Public Class RDOAttachments
