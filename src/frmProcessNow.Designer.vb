@@ -153,11 +153,11 @@ Partial Class frmProcessNow
         Me.CBSort.ImagePadding = New System.Windows.Forms.Padding(0)
         Me.CBSort.ImageTransparentColor = System.Drawing.Color.Empty
         Me.CBSort.Items.Add("ReceivedTime")
-        Me.CBSort.Items.Add("SentOn")
+        Me.CBSort.Items.Add("SentOn ")
         Me.CBSort.Items.Add("Subject")
-        Me.CBSort.Items.Add("SenderName")
+        Me.CBSort.Items.Add("SenderName ")
         Me.CBSort.Items.Add("Sensitivity")
-        Me.CBSort.Items.Add("Importance")
+        Me.CBSort.Items.Add("Importance ")
         Me.CBSort.Items.Add("To")
         Me.CBSort.ItemsDisplayMember = ""
         Me.CBSort.ItemsValueMember = ""
