@@ -9,19 +9,6 @@ Public Class ProcessNowFolderTests
     Private Const BatchRule As String = "Windows PDF Process Now Conversion (options button)"
     Private Const MsgBatchRule As String = "Windows PDF Process MSG Now Conversion (options button)"
 
-    ''' <summary>Presses the page's "Process Now...": the window it opens.</summary>
-    Private Shared Function OpenProcessNow(window As Form) As Form
-        Press(window, "cmdProcessNow2")
-        Return OpenForm("frmProcessNow")
-    End Function
-
-    ''' <summary>Chooses folder in Mono's folder browser, as its tree would, and presses OK.</summary>
-    Private Shared Sub BrowseTo(dialog As Form, folder As String)
-        Dim owner = dialog.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog)
-        DirectCast(owner, FolderBrowserDialog).SelectedPath = folder
-        ModalDriver.ClickButton(dialog, "OK")
-    End Sub
-
     <Fact>
     Public Sub OpensWithTheStoredFolderListAndSort()
         Using box As New Sandbox(), driver As New ModalDriver()

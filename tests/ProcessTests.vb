@@ -28,7 +28,7 @@ Public Class ProcessTests
             ConvertFiles(box, driver, "cmdGeneralConversions")
             ' 2 pages of the PDF, then one each for the text, the image, the HTML and the Word file.
             Assert.Equal({200.0, 200.0, 612.0, 612.0, 612.0, 612.0}, PageWidths(output))
-            Assert.NotEqual(Date.MinValue, StoredRule(MonolithicTag).DateLastUsed)
+            Assert.NotEqual(Date.MinValue, StoredRules().FindByTag(MonolithicTag).DateLastUsed)
         End Using
     End Sub
 
@@ -42,7 +42,7 @@ Public Class ProcessTests
                                    End Sub)
             ConvertFiles(box, driver, "cmdPDFPortfolioConversions")
             Assert.Equal({"a.pdf", "b.txt", "c.png", "d.html", "e.docx"}, EmbeddedNames(output))
-            Assert.NotEqual(Date.MinValue, StoredRule(PortfolioTag).DateLastUsed)
+            Assert.NotEqual(Date.MinValue, StoredRules().FindByTag(PortfolioTag).DateLastUsed)
         End Using
     End Sub
 
@@ -69,8 +69,8 @@ Public Class ProcessTests
             Dim suggested As New List(Of String)
             For i = 1 To 3
                 driver.Answer("Choose where to save the PDF file", Sub(f)
-                                                                       suggested.Add(FileNameBox(f).Text)
-                                                                       ModalDriver.ChooseFile(f, FileNameBox(f).Text)
+                                                                       suggested.Add(ModalDriver.FileNameBox(f).Text)
+                                                                       ModalDriver.ChooseFile(f, ModalDriver.FileNameBox(f).Text)
                                                                    End Sub).Click("Browse For Folder", "OK")
             Next
             driver.Answer("Save As PDF Pro", Sub(f) DontShowAgain(f))
@@ -107,7 +107,7 @@ Public Class ProcessTests
             Using window = host.CreateWindow()
                 window.Show()
                 Dim form = OpenProcessNow(window)
-                driver.Answer("Browse For Folder", Sub(f) ChooseFolder(f, files))
+                driver.Answer("Browse For Folder", Sub(f) BrowseTo(f, files))
                 driver.Answer("Save As PDF Pro", Sub(f) ModalDriver.ClickButton(f, "OK"))
                 Find.Control(Of TabControl)(form, "DockingTabProcessNow").SelectedIndex = 1
                 Find.Control(Of Button)(form, "cmdProcessNowMSGdirectory").PerformClick()
@@ -130,7 +130,7 @@ Public Class ProcessTests
     Public Sub JobsThatMustCompleteInOrderWaitForTheirTurn()
         Using box As New Sandbox()
             Dim singleFile = Path.Combine(box.Folder, "all.pdf")
-            Dim rule = NewRule(Sub(r)
+            Dim rule = RuleWith(Sub(r)
                                    r.PDFFileOptionsSaveFolder = Path.Combine(box.Folder, "pdf") & "/"
                                    r.PDFFileOptionsMonolithicFileWanted = True
                                    r.PDFFileOptionsMonolithicFileName = singleFile
@@ -179,7 +179,7 @@ Public Class ProcessTests
         Using box As New Sandbox()
             Dim folder = Path.Combine(box.Folder, "pdf")
             For Each native In {False, True}
-                Dim rule = NewRule(Sub(r)
+                Dim rule = RuleWith(Sub(r)
                                        r.PDFFileOptionsSaveAttachmentsWanted = True
                                        r.PDFFileOptionsSaveFolder = folder & "/" & native & "/"
                                        r.PDFFileOptionsNativeAttachmentsAlwaysWanted = native
@@ -197,7 +197,7 @@ Public Class ProcessTests
     Public Sub AllInOnePutsTheMailBeforeOrAfterItsAttachments()
         Using box As New Sandbox()
             For Each position In {"before", "after"}
-                Dim rule = NewRule(Sub(r)
+                Dim rule = RuleWith(Sub(r)
                                        r.PDFFileOptionsSaveAllAsOneWanted = True
                                        r.PDFFileOptionsSaveFolder = Path.Combine(box.Folder, position) & "/"
                                        r.PDFFileOptionsIncludeEmailPosition = position
@@ -215,7 +215,7 @@ Public Class ProcessTests
     Public Sub AFileThatCannotBeReadIsAnError()
         Using box As New Sandbox()
             Dim broken = ("scan.png", New Byte() {1, 2, 3, 4})
-            Dim rule = NewRule(Sub(r)
+            Dim rule = RuleWith(Sub(r)
                                    r.PDFFileOptionsSaveAllAsOneWanted = True
                                    r.PDFFileOptionsSaveFolder = Path.Combine(box.Folder, "pdf") & "/"
                                    r.ActionsCategoryFailureWanted = True
@@ -243,21 +243,13 @@ Public Class ProcessTests
 #Region "Helpers"
     ''' <summary>Adds a rule to the stored rules.</summary>
     Private Shared Sub SaveRule(tag As String, setup As Action(Of CRule))
-        Dim rules As New CRules()
-        rules.Load("")
-        Dim rule As New CRule() With {.Tag = tag, .Enabled = True, .RuleId = rules.Count + 1}
-        setup(rule)
-        rules.Add(rule)
-        rules.Save("")
+        Dim rule = RuleWith(setup)
+        rule.Tag = tag
+        rule.Enabled = True
+        StoreRules(rule)
     End Sub
 
-    Private Shared Function StoredRule(tag As String) As CRule
-        Dim rules As New CRules()
-        rules.Load("")
-        Return rules.FindByTag(tag)
-    End Function
-
-    Private Shared Function NewRule(setup As Action(Of CRule)) As CRule
+    Private Shared Function RuleWith(setup As Action(Of CRule)) As CRule
         Dim rule As New CRule()
         setup(rule)
         Return rule
@@ -340,16 +332,10 @@ Public Class ProcessTests
         Dim host = box.CreateHost()
         Using window = host.CreateWindow()
             window.Show()
-            ClickOnItsTab(Find.Control(Of Button)(window, button))
+            Press(window, button)
         End Using
         Assert.True(driver.Done)
     End Sub
-
-    ''' <summary>Opens Process Now from UC1's Batch Operations tab.</summary>
-    Private Shared Function OpenProcessNow(window As Form) As Form
-        ClickOnItsTab(Find.Control(Of Button)(window, "cmdProcessNow2"))
-        Return Application.OpenForms("frmProcessNow")
-    End Function
 
     ''' <summary>Process Now on the sandbox's Inbox, chosen as the folder list.</summary>
     Private Shared Function ProcessInbox(box As Sandbox, window As Form, Optional beforeClick As Action = Nothing) As Form
@@ -362,38 +348,6 @@ Public Class ProcessTests
         Find.Control(Of Button)(form, "cmdProcessNow").PerformClick()
         Return form
     End Function
-
-    ''' <summary>Shows the tab page a button is on, then clicks it.</summary>
-    Private Shared Sub ClickOnItsTab(button As Button)
-        Dim parent = button.Parent
-        Do While parent IsNot Nothing
-            If TypeOf parent Is TabPage Then DirectCast(parent.Parent, TabControl).SelectedTab = DirectCast(parent, TabPage)
-            parent = parent.Parent
-        Loop
-        button.PerformClick()
-    End Sub
-
-    Private Shared Function FileNameBox(dialog As Form) As ComboBox
-        Return ModalDriver.AllControls(dialog).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-    End Function
-
-    ''' <summary>Picks a folder in Mono's "Browse For Folder" tree, from the file system's root down, and presses OK.</summary>
-    Private Shared Sub ChooseFolder(dialog As Form, folder As String)
-        Dim tree = ModalDriver.AllControls(dialog).OfType(Of TreeView)().Single()
-        Dim parts = folder.Split({"/"c}, StringSplitOptions.RemoveEmptyEntries)
-        Dim computer = tree.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "My Computer")
-        computer.Expand()
-        Dim node = computer.Nodes.Cast(Of TreeNode)().First(Function(root)
-                                                                 root.Expand()
-                                                                 Return root.Nodes.Cast(Of TreeNode)().Any(Function(n) n.Text = parts(0))
-                                                             End Function)
-        For Each part In parts
-            node.Expand()
-            node = node.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = part)
-        Next
-        tree.SelectedNode = node
-        ModalDriver.ClickButton(dialog, "OK")
-    End Sub
 
     ''' <summary>Ticks "Don't show this again" in the closing box and presses OK.</summary>
     Private Shared Sub DontShowAgain(box As Form)

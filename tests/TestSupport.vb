@@ -195,10 +195,14 @@ Public Class ModalDriver
         AllControls(form).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
     End Sub
 
+    ''' <summary>A Mono file dialog's "File name" box.</summary>
+    Public Shared Function FileNameBox(form As Form) As ComboBox
+        Return AllControls(form).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+    End Function
+
     ''' <summary>Fills a Mono file dialog's "File name" box and presses its Open or Save button.</summary>
     Public Shared Sub ChooseFile(form As Form, fileName As String)
-        Dim nameBox = AllControls(form).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-        nameBox.Text = fileName
+        FileNameBox(form).Text = fileName
         AllControls(form).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
     End Sub
 
@@ -256,6 +260,19 @@ Public Module UserActions
         Next
         Assert.True(button.Enabled, name & " is disabled")
         button.PerformClick()
+    End Sub
+
+    ''' <summary>Presses the page's "Process Now...": the window it opens.</summary>
+    Public Function OpenProcessNow(window As Form) As Form
+        Press(window, "cmdProcessNow2")
+        Return OpenForm("frmProcessNow")
+    End Function
+
+    ''' <summary>Chooses folder in Mono's folder browser, as its tree would, and presses OK.</summary>
+    Public Sub BrowseTo(dialog As Form, folder As String)
+        Dim owner = dialog.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog)
+        DirectCast(owner, FolderBrowserDialog).SelectedPath = folder
+        ModalDriver.ClickButton(dialog, "OK")
     End Sub
 
     ''' <summary>
