@@ -8,6 +8,7 @@ Imports PdfSharp.Drawing
 Imports PdfSharp.Fonts
 Imports PdfSharp.Pdf
 Imports PdfSharp.Pdf.IO
+Imports BitMiracle.LibTiff.Classic
 Imports SaveAsPDFPro.SaveAsPDFShared
 Imports ElnetoShared.CYSUtil
 
@@ -43,6 +44,7 @@ Public Class CProcessPDF
     Private Shared m_folderPromptText As String = ""
 
     Private Const Margin As Double = 50
+    Private Const TiffDpi As Integer = 150
     Private Const BodyFont As String = "Arial"
 
 #Region "Mails"
@@ -110,8 +112,9 @@ Public Class CProcessPDF
                         Next
                     End If
                     If Not mailFirst Then AddMail(document, mail, rule)
-                    mailPdf = SaveDocument(document, folder & name, rule, info.BatesNumber)
-                    written.Add(mailPdf)
+                    Dim files = SaveFormats(document, folder & name, rule, info.BatesNumber)
+                    mailPdf = files(0)
+                    written.AddRange(files)
                 End Using
             End If
             If rule.PDFFileOptionsSaveAttachmentsWanted Then
@@ -120,7 +123,7 @@ Public Class CProcessPDF
                 Dim bates = info.BatesNumber
                 For Each file In attachments
                     If rule.PDFFileOptionsIncrementBatesAttachments Then bates = NextBates(bates, 1)
-                    written.Add(SaveAttachment(file, attachmentFolder, mail, rule, bates))
+                    written.AddRange(SaveAttachment(file, attachmentFolder, info, bates))
                 Next
             End If
         Finally
@@ -129,9 +132,11 @@ Public Class CProcessPDF
 
         info.SavedFileName = If(written.Count > 0, written(0), "")
 
-        ' The single large PDF takes the mail's PDF, or the attachments' PDFs when the mail has none.
+        ' The single large PDF takes the mail's PDF, or the attachments' PDFs when the mail has none;
+        ' their TIFFs when the rule saves TIFFs alone.
         If rule.PDFFileOptionsMonolithicFileWanted AndAlso rule.PDFFileOptionsMonolithicFileName <> "" Then
-            AppendToPdf(rule.PDFFileOptionsMonolithicFileName, If(mailPdf <> "", {mailPdf}, written.Where(Function(f) IsPdf(f))), rule)
+            Dim tifOnly = rule.PDFFileOptionsSaveAsTIFFormatWanted AndAlso Not rule.PDFFileOptionsSaveAsPDFFormatWanted
+            AppendToPdf(rule.PDFFileOptionsMonolithicFileName, If(mailPdf <> "", {mailPdf}, written.Where(Function(f) IsPdf(f) OrElse (tifOnly AndAlso IsTif(f)))), rule)
         End If
         If rule.PDFFileOptionsPortfolioWanted AndAlso rule.PortfolioSettingsPDFPortfolioFileName <> "" Then
             AddToPortfolio(rule.PortfolioSettingsPDFPortfolioFileName, written, rule)
@@ -143,9 +148,16 @@ Public Class CProcessPDF
         Return String.Equals(Trim(position), "after", StringComparison.OrdinalIgnoreCase)
     End Function
 
-    ''' <summary>Writes one attachment into the folder: as a PDF when it can be converted, else as it is.</summary>
-    Private Function SaveAttachment(file As String, folder As String, mail As Redemption.RDOMail, rule As CRule, bates As String) As String
-        If rule.PDFFileOptionsNativeAttachmentsAlwaysWanted OrElse Not CanConvert(file) Then Return CopyNative(file, folder, rule)
+    ''' <summary>
+    ''' Writes one attachment into the folder: in the rule's formats when it can be converted, else as
+    ''' it is; named by the rule's attachment template when the rule renames and the template gives a name.
+    ''' </summary>
+    Private Function SaveAttachment(file As String, folder As String, info As PassProccesStut, bates As String) As List(Of String)
+        Dim rule = info.Rule
+        Dim mail = info.RDOMail
+        Dim name = If(rule.PDFFileOptionsRenameWanted, Trim(RenameAttachment(mail, info, Path.GetFileName(file), bates)), "")
+        If name = "" Then name = Path.GetFileNameWithoutExtension(file)
+        If rule.PDFFileOptionsNativeAttachmentsAlwaysWanted OrElse Not CanConvert(file) Then Return New List(Of String) From {CopyNative(file, folder & name, rule)}
         Using document = NewDocument(rule)
             Dim mailBefore = rule.PDFFileOptionsIncludeEmailWithAttachments AndAlso Not IsAfter(rule.PDFFileOptionsIncludeEmailPosition)
             If mailBefore Then AddMail(document, mail, rule)
@@ -153,15 +165,16 @@ Public Class CProcessPDF
                 AddFile(document, file, rule)
             Catch ex As Exception When rule.ExceptionsIncludeFailedAttachmentsWanted
                 WriteToLog("CProcessPDF.SaveAttachment", "Keeping " & Path.GetFileName(file) & " as it is: " & ex.Message)
-                Return CopyNative(file, folder, rule)
+                Return New List(Of String) From {CopyNative(file, folder & name, rule)}
             End Try
             If rule.PDFFileOptionsIncludeEmailWithAttachments AndAlso Not mailBefore Then AddMail(document, mail, rule)
-            Return SaveDocument(document, folder & Path.GetFileNameWithoutExtension(file) & ".pdf", rule, bates)
+            Return SaveFormats(document, folder & name & ".pdf", rule, bates)
         End Using
     End Function
 
-    Private Shared Function CopyNative(file As String, folder As String, rule As CRule) As String
-        Dim target = ReserveFile(folder & Path.GetFileName(file), rule.PDFFileOptionsRenameOverwriteWanted)
+    ''' <summary>Copies the file as it is to the name given without extension, with the file's own extension.</summary>
+    Private Shared Function CopyNative(file As String, nameNoExt As String, rule As CRule) As String
+        Dim target = ReserveFile(nameNoExt & Path.GetExtension(file), rule.PDFFileOptionsRenameOverwriteWanted)
         System.IO.File.Copy(file, target, True)
         Return target
     End Function
@@ -442,20 +455,13 @@ Public Class CProcessPDF
 
 #Region "Files"
     ''' <summary>
-    ''' Writes the files, in order, into one new PDF: the pages of PDF files, images, text and HTML
-    ''' as text, Word files as their text. True when written; a file that can't be read or converted
-    ''' leaves nothing written and gives False.
+    ''' Appends the files, in order, to the PDF, which is made when missing: the pages of PDF files,
+    ''' images, text and HTML as text, Word files as their text. True when written; a file that can't
+    ''' be read or converted leaves the PDF as it was and gives False.
     ''' </summary>
     Public Function SaveToMonolithicPDFFile(pdfFileName As String, files As List(Of String)) As Boolean
         Try
-            Dim rule = If(ProcessInfo.Rule, New CRule())
-            Using document = NewDocument(rule)
-                For Each file In files
-                    AddFile(document, file, rule)
-                Next
-                If Path.GetDirectoryName(pdfFileName) <> "" Then Directory.CreateDirectory(Path.GetDirectoryName(pdfFileName))
-                SaveDocument(document, pdfFileName, rule, "", True)
-            End Using
+            AppendToPdf(pdfFileName, files, If(ProcessInfo.Rule, New CRule()))
             Return True
         Catch ex As Exception
             WriteToLog("CProcessPDF.SaveToMonolithicPDFFile", "Could not write " & pdfFileName & ": " & ex.Message)
@@ -464,19 +470,13 @@ Public Class CProcessPDF
     End Function
 
     ''' <summary>
-    ''' Writes a new PDF portfolio holding the files as they are, behind a cover page, in the rule's
-    ''' layout and with its password. True when written; a file that can't be read gives False.
+    ''' Adds the files as they are to the PDF portfolio, which is made when missing, behind a cover
+    ''' page, in the rule's layout and with its password. True when written; a file that can't be
+    ''' read gives False.
     ''' </summary>
     Public Function SaveToPDFPortfolio(portfolioFileName As String, files As List(Of String)) As Boolean
         Try
-            Dim rule = If(ProcessInfo.Rule, New CRule())
-            Using document = NewPortfolio(rule)
-                For Each file In files
-                    EmbedFile(document, file)
-                Next
-                If Path.GetDirectoryName(portfolioFileName) <> "" Then Directory.CreateDirectory(Path.GetDirectoryName(portfolioFileName))
-                document.Save(portfolioFileName)
-            End Using
+            AddToPortfolio(portfolioFileName, files, If(ProcessInfo.Rule, New CRule()))
             Return True
         Catch ex As Exception
             WriteToLog("CProcessPDF.SaveToPDFPortfolio", "Could not write " & portfolioFileName & ": " & ex.Message)
@@ -491,6 +491,10 @@ Public Class CProcessPDF
 
     Private Shared Function IsPdf(file As String) As Boolean
         Return Path.GetExtension(file).Equals(".pdf", StringComparison.OrdinalIgnoreCase)
+    End Function
+
+    Private Shared Function IsTif(file As String) As Boolean
+        Return Path.GetExtension(file).Equals(".tif", StringComparison.OrdinalIgnoreCase)
     End Function
 
     ''' <summary>
@@ -626,8 +630,51 @@ Public Class CProcessPDF
     ''' Puts the rule's watermark footer on every page and writes the document to a file of that
     ''' name, or to the next free "name (2).pdf" unless the rule overwrites. Answers the file written.
     ''' </summary>
-    Private Shared Function SaveDocument(document As PdfDocument, fileName As String, rule As CRule, bates As String, Optional overwrite As Boolean = False) As String
-        Dim target = If(overwrite, fileName, ReserveFile(fileName, rule.PDFFileOptionsRenameOverwriteWanted))
+    Private Shared Function SaveDocument(document As PdfDocument, fileName As String, rule As CRule, bates As String) As String
+        Dim target = ReserveFile(fileName, rule.PDFFileOptionsRenameOverwriteWanted)
+        AddFooters(document, target, rule, bates)
+        Try
+            document.Save(target)
+        Catch
+            File.Delete(target)
+            Throw
+        End Try
+        Return target
+    End Function
+
+    ''' <summary>
+    ''' Writes the document in the rule's formats: the PDF, a TIFF of its pages of the same name with
+    ''' the extension ".tif", or both; the PDF alone when the rule chooses neither. Answers the files
+    ''' written, the PDF first.
+    ''' </summary>
+    Private Shared Function SaveFormats(document As PdfDocument, fileName As String, rule As CRule, bates As String) As List(Of String)
+        Dim files As New List(Of String)
+        If rule.PDFFileOptionsSaveAsPDFFormatWanted OrElse Not rule.PDFFileOptionsSaveAsTIFFormatWanted Then files.Add(SaveDocument(document, fileName, rule, bates))
+        If rule.PDFFileOptionsSaveAsTIFFormatWanted Then
+            Dim target = ReserveFile(Path.ChangeExtension(fileName, ".tif"), rule.PDFFileOptionsRenameOverwriteWanted)
+            Try
+                Dim pdf As Byte()
+                If files.Count > 0 Then
+                    pdf = File.ReadAllBytes(files(0))
+                Else
+                    AddFooters(document, target, rule, bates)
+                    Using stream As New MemoryStream()
+                        document.Save(stream, False)
+                        pdf = stream.ToArray()
+                    End Using
+                End If
+                WriteTiff(pdf, target)
+            Catch
+                File.Delete(target)
+                Throw
+            End Try
+            files.Add(target)
+        End If
+        Return files
+    End Function
+
+    ''' <summary>Puts the rule's watermark footer on every page; its file name fields show target.</summary>
+    Private Shared Sub AddFooters(document As PdfDocument, target As String, rule As CRule, bates As String)
         If rule.ActionsWatermarkFooterWanted Then
             Dim size As Double
             If Not Double.TryParse(rule.ActionsWatermarkFooterFontSize, size) OrElse size <= 0 Then size = 10
@@ -646,13 +693,80 @@ Public Class CProcessPDF
                 End Using
             Next
         End If
-        Try
-            document.Save(target)
-        Catch
-            If Not overwrite Then File.Delete(target)
-            Throw
-        End Try
-        Return target
+    End Sub
+
+    ''' <summary>
+    ''' Writes the pages of the PDF into one TIFF, one RGB image a page at TiffDpi: the page's
+    ''' pictures and its text on white. LibTiff writes the pages, which libgdiplus can't.
+    ''' </summary>
+    Private Shared Sub WriteTiff(pdf As Byte(), fileName As String)
+        Using source = UglyToad.PdfPig.PdfDocument.Open(pdf), output = Tiff.Open(fileName, "w")
+            For Each page In source.GetPages()
+                Using image = RenderPage(page)
+                    output.SetField(TiffTag.IMAGEWIDTH, image.Width)
+                    output.SetField(TiffTag.IMAGELENGTH, image.Height)
+                    output.SetField(TiffTag.SAMPLESPERPIXEL, 3)
+                    output.SetField(TiffTag.BITSPERSAMPLE, 8)
+                    output.SetField(TiffTag.PHOTOMETRIC, Photometric.RGB)
+                    output.SetField(TiffTag.PLANARCONFIG, PlanarConfig.CONTIG)
+                    output.SetField(TiffTag.ORIENTATION, Orientation.TOPLEFT)
+                    output.SetField(TiffTag.COMPRESSION, Compression.LZW)
+                    output.SetField(TiffTag.ROWSPERSTRIP, 64)
+                    output.SetField(TiffTag.XRESOLUTION, CDbl(TiffDpi))
+                    output.SetField(TiffTag.YRESOLUTION, CDbl(TiffDpi))
+                    output.SetField(TiffTag.RESOLUTIONUNIT, ResUnit.INCH)
+                    output.SetField(TiffTag.SUBFILETYPE, FileType.PAGE)
+                    output.SetField(TiffTag.PAGENUMBER, page.Number - 1, source.NumberOfPages)
+                    Dim bits = image.LockBits(New Drawing.Rectangle(0, 0, image.Width, image.Height), Drawing.Imaging.ImageLockMode.ReadOnly, Drawing.Imaging.PixelFormat.Format24bppRgb)
+                    Dim row(bits.Stride - 1) As Byte
+                    For y = 0 To image.Height - 1
+                        Runtime.InteropServices.Marshal.Copy(bits.Scan0 + y * bits.Stride, row, 0, bits.Stride)
+                        For x = 0 To image.Width - 1
+                            ' GDI+ keeps its pixels as blue, green, red.
+                            Dim blue = row(3 * x)
+                            row(3 * x) = row(3 * x + 2)
+                            row(3 * x + 2) = blue
+                        Next
+                        output.WriteScanline(row, y)
+                    Next
+                    image.UnlockBits(bits)
+                    output.WriteDirectory()
+                End Using
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>A picture of one PDF page: its images where they stand, then its letters, in black, at their size.</summary>
+    Private Shared Function RenderPage(page As UglyToad.PdfPig.Content.Page) As Drawing.Bitmap
+        Dim scale = TiffDpi / 72.0
+        Dim image As New Drawing.Bitmap(CInt(page.Width * scale), CInt(page.Height * scale), Drawing.Imaging.PixelFormat.Format24bppRgb)
+        Dim fonts As New Dictionary(Of String, Drawing.Font)
+        Using gfx = Drawing.Graphics.FromImage(image)
+            gfx.Clear(Drawing.Color.White)
+            gfx.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
+            For Each picture In page.GetImages()
+                Dim png As Byte() = Nothing
+                If Not picture.TryGetPng(png) Then Continue For
+                Using bitmap = Drawing.Image.FromStream(New MemoryStream(png))
+                    Dim box = picture.Bounds
+                    gfx.DrawImage(bitmap, CSng(box.Left * scale), CSng((page.Height - box.Top) * scale), CSng(box.Width * scale), CSng(box.Height * scale))
+                End Using
+            Next
+            For Each letter In page.Letters
+                If letter.Value.Trim() = "" Then Continue For
+                Dim style = If(If(letter.FontName, "").IndexOf("Bold", StringComparison.OrdinalIgnoreCase) >= 0, Drawing.FontStyle.Bold, Drawing.FontStyle.Regular)
+                Dim size = CSng(Math.Max(1, letter.PointSize * scale))
+                Dim key = size & "/" & style
+                If Not fonts.ContainsKey(key) Then fonts(key) = New Drawing.Font(BodyFont, size, style, Drawing.GraphicsUnit.Pixel)
+                Dim font = fonts(key)
+                Dim ascent = font.Size * font.FontFamily.GetCellAscent(style) / font.FontFamily.GetEmHeight(style)
+                gfx.DrawString(letter.Value, font, Drawing.Brushes.Black, CSng(letter.StartBaseLine.X * scale), CSng((page.Height - letter.StartBaseLine.Y) * scale - ascent), Drawing.StringFormat.GenericTypographic)
+            Next
+        End Using
+        For Each font In fonts.Values
+            font.Dispose()
+        Next
+        Return image
     End Function
 
     ''' <summary>The text of one footer field ("Filename", "Page Number", "Custom Text 1"...); "" for "-None-".</summary>

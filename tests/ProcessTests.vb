@@ -18,7 +18,7 @@ Public Class ProcessTests
 
 #Region "Jobs"
     <Fact>
-    Public Sub ConvertWindowsFilesToOnePdfFileHoldsEveryChosenFile()
+    Public Sub ConvertWindowsFilesToOnePdfFileAppendsEveryChosenFile()
         Using box As New Sandbox(), driver As New ModalDriver()
             Dim output = Path.Combine(box.Folder, "out", "all.pdf")
             SaveRule(MonolithicTag, Sub(r)
@@ -26,14 +26,16 @@ Public Class ProcessTests
                                         r.PDFFileOptionsMonolithicFileName = output
                                     End Sub)
             ConvertFiles(box, driver, "cmdGeneralConversions")
-            ' 2 pages of the PDF, then one each for the text, the image, the HTML and the Word file.
-            Assert.Equal({200.0, 200.0, 612.0, 612.0, 612.0, 612.0}, PageWidths(output))
+            ConvertFiles(box, driver, "cmdGeneralConversions")
+            ' 2 pages of the PDF, then one each for the text, the image, the HTML and the Word file; twice.
+            Dim once = {200.0, 200.0, 612.0, 612.0, 612.0, 612.0}
+            Assert.Equal(once.Concat(once), PageWidths(output))
             Assert.NotEqual(Date.MinValue, StoredRules().FindByTag(MonolithicTag).DateLastUsed)
         End Using
     End Sub
 
     <Fact>
-    Public Sub ConvertWindowsFilesToPdfPortfolioEmbedsEveryChosenFile()
+    Public Sub ConvertWindowsFilesToPdfPortfolioAddsEveryChosenFile()
         Using box As New Sandbox(), driver As New ModalDriver()
             Dim output = Path.Combine(box.Folder, "out", "portfolio.pdf")
             SaveRule(PortfolioTag, Sub(r)
@@ -41,7 +43,9 @@ Public Class ProcessTests
                                        r.PortfolioSettingsPDFPortfolioFileName = output
                                    End Sub)
             ConvertFiles(box, driver, "cmdPDFPortfolioConversions")
-            Assert.Equal({"a.pdf", "b.txt", "c.png", "d.html", "e.docx"}, EmbeddedNames(output))
+            ConvertFiles(box, driver, "cmdPDFPortfolioConversions")
+            ' The portfolio lists its files by name.
+            Assert.Equal({"a.pdf", "b.txt", "c.png", "d.html", "e.docx"}.SelectMany(Function(n) {n, n}), EmbeddedNames(output))
             Assert.NotEqual(Date.MinValue, StoredRules().FindByTag(PortfolioTag).DateLastUsed)
         End Using
     End Sub
@@ -123,6 +127,51 @@ Public Class ProcessTests
             End Using
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ProcessNowNamesAttachmentsByTheAttachmentTemplate()
+        Using box As New Sandbox(), driver As New ModalDriver()
+            WriteEml(Path.Combine(box.Mailbox, "Inbox", "1.eml"), "Invoice", #3/1/2024#, ("invoice-2041.pdf", PdfBytes(200)), ("tickets.xlsx", {1, 2, 3}))
+            Dim attachmentFolder = Path.Combine(box.Folder, "attachments")
+            SaveRule(ProcessNowTag, Sub(r)
+                                        r.PDFFileOptionsSaveEmailWanted = True
+                                        r.PDFFileOptionsSaveAttachmentsWanted = True
+                                        r.PDFFileOptionsSaveFolder = Path.Combine(box.Folder, "pdf") & "/"
+                                        r.PDFFileOptionsSaveAttachmentsFolder = attachmentFolder & "/"
+                                        r.PDFFileOptionsRenameWanted = True
+                                        r.PDFFileOptionsAttachmentsRenameKeywords = "<sender name> - <attachment name no ext>"
+                                    End Sub)
+            driver.Answer("Save As PDF Pro", Sub(f) ModalDriver.ClickButton(f, "OK"))
+            Using window = box.CreateHost().CreateWindow()
+                window.Show()
+                ProcessInbox(box, window)
+            End Using
+            Assert.Equal({"Bob Jones - invoice-2041.pdf", "Bob Jones - tickets.xlsx"}, FileNames(attachmentFolder))
+            Assert.Equal({"Invoice.pdf"}, FileNames(Path.Combine(box.Folder, "pdf")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProcessNowSavesAsTifWithOnePictureAPage()
+        Using box As New Sandbox(), driver As New ModalDriver()
+            WriteEml(Path.Combine(box.Mailbox, "Inbox", "1.eml"), "Scanned", #3/1/2024#, ("notes.txt", Text.Encoding.UTF8.GetBytes(String.Join(vbLf, Enumerable.Range(1, 80)))))
+            Dim folder = Path.Combine(box.Folder, "pdf")
+            SaveRule(ProcessNowTag, Sub(r)
+                                        r.PDFFileOptionsSaveEmailWanted = True
+                                        r.PDFFileOptionsSaveAttachmentsWanted = True
+                                        r.PDFFileOptionsSaveFolder = folder & "/"
+                                        r.PDFFileOptionsSaveAsTIFFormatWanted = True
+                                    End Sub)
+            driver.Answer("Save As PDF Pro", Sub(f) ModalDriver.ClickButton(f, "OK"))
+            Using window = box.CreateHost().CreateWindow()
+                window.Show()
+                ProcessInbox(box, window)
+            End Using
+            Assert.Equal({"Scanned.tif", "notes.tif"}, FileNames(folder))
+            ' The 80 lines of the note take two pages; each page shows its text.
+            Assert.Equal({1, 2}, {InkedPages(Path.Combine(folder, "Scanned.tif")), InkedPages(Path.Combine(folder, "notes.tif"))})
+        End Using
+    End Sub
 #End Region
 
 #Region "Rules"
@@ -189,6 +238,46 @@ Public Class ProcessTests
                 Assert.Equal(1, job.ProcessInfo.ProgressCount)
                 Dim saved = Directory.GetFiles(folder & "/" & native).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n)
                 Assert.Equal(If(native, {"p.png", "s.xlsx", "t.txt"}, {"p.pdf", "s.xlsx", "t.pdf"}), saved)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AttachmentTemplatesTakeThePrimaryTemplateOnlyToAppendTo()
+        Using box As New Sandbox()
+            For Each template In {"<subject>_<attachment name>", "<append attachment name>", ""}
+                Dim folder = Path.Combine(box.Folder, template.Length.ToString())
+                Dim rule = RuleWith(Sub(r)
+                                       r.PDFFileOptionsSaveAttachmentsWanted = True
+                                       r.PDFFileOptionsSaveFolder = folder & "/"
+                                       r.PDFFileOptionsRenameWanted = True
+                                       r.PDFFileOptionsRenameKeywords = "<sender name>_"
+                                       r.PDFFileOptionsAttachmentsRenameKeywords = template
+                                   End Sub)
+                Processor(rule, MailWith(box, "Files", ("t.txt", {65})), 1).ProcessToPDF()
+                Assert.Equal(If(template = "", "t.pdf", If(template.StartsWith("<subject>"), "Files_t.txt.pdf", "Bob Jones_t.pdf")), FileNames(folder).Single())
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TifAndPdfAreBothWrittenAndTheSingleFileTakesTheTif()
+        Using box As New Sandbox()
+            For Each pdfToo In {True, False}
+                Dim folder = Path.Combine(box.Folder, pdfToo.ToString())
+                Dim rule = RuleWith(Sub(r)
+                                       r.PDFFileOptionsSaveAllAsOneWanted = True
+                                       r.PDFFileOptionsSaveFolder = folder & "/"
+                                       r.PDFFileOptionsSaveAsPDFFormatWanted = pdfToo
+                                       r.PDFFileOptionsSaveAsTIFFormatWanted = True
+                                       r.PDFFileOptionsMonolithicFileWanted = True
+                                       r.PDFFileOptionsMonolithicFileName = Path.Combine(folder, "all", "all.pdf")
+                                       r.EmailSettingsPaperSizeLetter = Microsoft.Office.Interop.Word.WdPaperSize.wdPaperA4
+                                   End Sub)
+                Processor(rule, MailWith(box, "Both", ("a.pdf", PdfBytes(200))), 1).ProcessToPDF()
+                Assert.Equal(If(pdfToo, {"Both.pdf", "Both.tif"}, {"Both.tif"}), FileNames(folder))
+                ' From the PDF its pages as they are; from the TIFF one picture a page, each on an A4 page.
+                Assert.Equal(If(pdfToo, {595.0, 200.0, 200.0}, {595.0, 595.0, 595.0}), PageWidths(Path.Combine(folder, "all", "all.pdf")))
             Next
         End Using
     End Sub
@@ -354,6 +443,30 @@ Public Class ProcessTests
         ModalDriver.AllControls(box).OfType(Of CheckBox)().Single().Checked = True
         ModalDriver.ClickButton(box, "OK")
     End Sub
+
+    Private Shared Function FileNames(folder As String) As String()
+        Return Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n, StringComparer.Ordinal).ToArray()
+    End Function
+
+    ''' <summary>The pages of a TIFF that hold more than a few dark pixels; throws when a page is blank.</summary>
+    Private Shared Function InkedPages(file As String) As Integer
+        Using image = Drawing.Image.FromFile(file)
+            Dim count = image.GetFrameCount(Drawing.Imaging.FrameDimension.Page)
+            For i = 0 To count - 1
+                image.SelectActiveFrame(Drawing.Imaging.FrameDimension.Page, i)
+                Using page As New Drawing.Bitmap(image)
+                    Dim dark = 0
+                    For y = 0 To page.Height - 1 Step 2
+                        For x = 0 To page.Width - 1 Step 2
+                            If page.GetPixel(x, y).GetBrightness() < 0.5 Then dark += 1
+                        Next
+                    Next
+                    Assert.True(dark > 20, "page " & (i + 1) & " is blank")
+                End Using
+            Next
+            Return count
+        End Using
+    End Function
 
     Private Shared Function PageWidths(file As String) As Double()
         Using document = PdfReader.Open(file, PdfDocumentOpenMode.Import)

@@ -55,9 +55,27 @@ Namespace SaveAsPDFShared
         ''' be read: the callers then use the subject. Runs on worker threads too, so it only logs.
         ''' </summary>
         Public Function RenameIt(mail As RDOMail, info As CProcessPDF.PassProccesStut, firstAttachmentNameNoExt As String) As String
+            Return FillTemplate(mail, info, info.Rule.PDFFileOptionsRenameKeywords, firstAttachmentNameNoExt, "", info.BatesNumber)
+        End Function
+
+        ''' <summary>
+        ''' The name, without extension, that info.Rule's attachment template gives one attachment, as
+        ''' the rename options' preview builds it: the primary template stands in front when the
+        ''' attachment template holds &lt;append attachment name&gt;; the mail's keywords are filled as
+        ''' RenameIt fills them, &lt;append attachment name&gt; and &lt;attachment name no ext&gt; by the
+        ''' attachment's name without extension, &lt;attachment name&gt; by its full name, and the Bates
+        ''' number by the attachment's own. "" when the template gives nothing.
+        ''' </summary>
+        Public Function RenameAttachment(mail As RDOMail, info As CProcessPDF.PassProccesStut, attachmentName As String, bates As String) As String
+            Dim template As String = If(info.Rule.PDFFileOptionsAttachmentsRenameKeywords, "")
+            If template.IndexOf("<append attachment name>", StringComparison.OrdinalIgnoreCase) <> -1 Then template = info.Rule.PDFFileOptionsRenameKeywords & template
+            Return FillTemplate(mail, info, template, Path.GetFileNameWithoutExtension(attachmentName), attachmentName, bates)
+        End Function
+
+        Private Function FillTemplate(mail As RDOMail, info As CProcessPDF.PassProccesStut, template As String, firstAttachmentNameNoExt As String, attachmentFileName As String, bates As String) As String
             Try
                 Dim rule As CRule = info.Rule
-                Dim fileName As String = If(rule.PDFFileOptionsRenameKeywords, "")
+                Dim fileName As String = If(template, "")
                 Dim truncate As Integer = 250
                 If rule.PDFFileOptionsRenameTruncateFields Then truncate = CInt(rule.PDFFileOptionsRenameTruncateFieldsCount)
                 WriteToLog("RenameIt", "Rename Keywords: " & fileName)
@@ -79,7 +97,8 @@ Namespace SaveAsPDFShared
                     fileName = ReplaceKeyword(fileName, "<append attachment name>", Function() attachmentName)
                     fileName = ReplaceKeyword(fileName, "<attachment name no ext>", Function() attachmentName)
                 End If
-                fileName = ReplaceKeyword(fileName, "<bates number>", Function() info.BatesNumber)
+                If attachmentFileName <> "" Then fileName = ReplaceKeyword(fileName, "<attachment name>", Function() ElnetoShared.CYSUtil.YSUtil_MakeValidFileName(attachmentFileName))
+                fileName = ReplaceKeyword(fileName, "<bates number>", Function() bates)
 
                 fileName = ElnetoShared.CYSUtil.YSUtil_MakeValidFileName(fileName)
                 If fileName.Length > 252 Then fileName = fileName.Substring(0, 251)
