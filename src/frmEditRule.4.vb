@@ -129,6 +129,7 @@ Partial Public Class frmEditRule
 
         intStep = 14
         m_rule.Enabled = chkEnabled.Checked
+        m_rule.EnabledTimedRuleWanted = chkEnabledTimedRuleWanted.Checked
         m_rule.Tag = txtRuleName.Text
         ' CType from String to Date follows the current culture. Text that does not parse raises
         ' an error, which lands in ErrorHandler after the earlier fields have been written.

@@ -432,7 +432,7 @@ PROC_ERR:
             If itemCount = 0 Then
                 MsgBox(ElnetoShared.CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 185), , "Save As PDF Pro")
                 Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("ProcessNow", "No Outlook folders chosen")
-                Exit Sub
+                GoTo PROC_READY
             End If
 
             counter = 26
@@ -574,7 +574,7 @@ PROC_ERR:
                                     Else
                                         processingRule = Nothing
                                         outlookFolder = Nothing
-                                        Exit Sub
+                                        GoTo PROC_READY
                                     End If
                                 End If
 
@@ -594,7 +594,7 @@ PROC_ERR:
                                     Else
                                         processingRule = Nothing
                                         outlookFolder = Nothing
-                                        Exit Sub
+                                        GoTo PROC_READY
                                     End If
                                 End If
 
@@ -614,7 +614,7 @@ PROC_ERR:
                                     Else
                                         processingRule = Nothing
                                         outlookFolder = Nothing
-                                        Exit Sub
+                                        GoTo PROC_READY
                                     End If
                                 End If
 
@@ -797,6 +797,7 @@ PROC_ERR:
             Me.TopMost = True
         End If
 
+PROC_READY:
         Me.TopMost = True
         cmdProcessNow.Enabled = True
         cmdCancel.Enabled = False

@@ -125,6 +125,22 @@ Public Class EditRuleTests
     End Sub
 
     <Fact>
+    Public Sub OkStoresAnUntickedTimedRule()
+        Using sandbox As New Sandbox()
+            Dim rule = NewRule(1, "Invoices")
+            rule.EnabledTimedRuleWanted = True
+            rule.ConditionSeriesInfo = New RecurrenceGenerator.HourlyRecurrenceSettings(#1/1/2000#).GetValues(7).GetSeriesInfo()
+            StoreRules(rule)
+            Using window = sandbox.ShowPage()
+                Dim editor = EditFirstRule(window)
+                Tick(editor, "chkEnabledTimedRuleWanted", False)
+                Press(editor, "cmdOk")
+                Assert.False(StoredRules()(0).EnabledTimedRuleWanted)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OkStoresTheOptionsOfEveryTab()
         Using sandbox As New Sandbox()
             StoreRules(NewRule(1, "Invoices"))

@@ -135,6 +135,28 @@ Public Class ProcessNowFolderTests
     End Sub
 
     <Fact>
+    Public Sub ProcessNowStoppedBeforeItsFirstMailLeavesTheWindowReady()
+        Using box As New Sandbox(), driver As New ModalDriver()
+            File.WriteAllText(Path.Combine(box.Mailbox, "Inbox", "1.eml"), "Subject: One" & vbCrLf & vbCrLf & "Body")
+            StoreRules(New CRule() With {.Tag = BatchRule, .Enabled = True, .PDFFileOptionsSaveAllAsOneWanted = True, .PDFFileOptionsPromptBeforeFolderSaveWanted = True})
+            Dim host = box.CreateHost()
+            Using window = host.CreateWindow()
+                window.Show()
+                Dim processNow = OpenProcessNow(window)
+                ' With no folder chosen, then with the save dialog cancelled.
+                driver.Click("Save As PDF Pro", "OK")
+                Press(processNow, "cmdProcessNow")
+                driver.Answer("Select the Outlook folders", Sub(f) PickFolder(f, "Inbox")).Click("Choose where to save the PDF file", "Cancel")
+                Press(processNow, "cmdSingleFolder")
+                Press(processNow, "cmdProcessNow")
+                driver.Check()
+                Assert.Equal({True, False}, {Find.Control(Of Button)(processNow, "cmdProcessNow").Enabled, Find.Control(Of Button)(processNow, "cmdCancel").Enabled})
+                Assert.Equal("Ready", host.Engine.ModuleStatus("SaveAsPDFPro"))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ProcessNowTakesEverySortChoiceTheWindowOffers()
         Using box As New Sandbox(), driver As New ModalDriver()
             StoreRules(New CRule() With {.Tag = BatchRule, .Enabled = True, .PDFFileOptionsSaveAllAsOneWanted = True})
