@@ -85,8 +85,8 @@ Public Class ProcessTests
 
                 Assert.True(driver.Done)
                 Assert.Equal({"Charlie", "Bravo", "Alpha"}, suggested)
-                Assert.Equal({"Alpha.pdf", "Bravo.pdf", "Charlie.pdf"}, Directory.GetFiles(pdfFolder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n))
-                Assert.Equal({"note.pdf"}, Directory.GetFiles(attachmentFolder).Select(Function(f) Path.GetFileName(f)))
+                Assert.Equal({"Alpha.pdf", "Bravo.pdf", "Charlie.pdf"}, FileNames(pdfFolder))
+                Assert.Equal({"note.pdf"}, FileNames(attachmentFolder))
                 Assert.Equal("Successfully saved 3 emails with 0 errors", Find.Control(Of Label)(form, "lblEmailAddress").Text)
                 Assert.Equal("True", box.Setting("ExceptionSuppressSuccessWanted"))
                 Assert.Equal("Ready", host.Engine.ModuleStatus("SaveAsPDFPro"))
@@ -141,9 +141,8 @@ Public Class ProcessTests
                                         r.PDFFileOptionsRenameWanted = True
                                         r.PDFFileOptionsAttachmentsRenameKeywords = "<sender name> - <attachment name no ext>"
                                     End Sub)
-            driver.Answer("Save As PDF Pro", Sub(f) ModalDriver.ClickButton(f, "OK"))
-            Using window = box.CreateHost().CreateWindow()
-                window.Show()
+            driver.Click("Save As PDF Pro", "OK")
+            Using window = box.ShowPage()
                 ProcessInbox(box, window)
             End Using
             Assert.Equal({"Bob Jones - invoice-2041.pdf", "Bob Jones - tickets.xlsx"}, FileNames(attachmentFolder))
@@ -162,9 +161,8 @@ Public Class ProcessTests
                                         r.PDFFileOptionsSaveFolder = folder & "/"
                                         r.PDFFileOptionsSaveAsTIFFormatWanted = True
                                     End Sub)
-            driver.Answer("Save As PDF Pro", Sub(f) ModalDriver.ClickButton(f, "OK"))
-            Using window = box.CreateHost().CreateWindow()
-                window.Show()
+            driver.Click("Save As PDF Pro", "OK")
+            Using window = box.ShowPage()
                 ProcessInbox(box, window)
             End Using
             Assert.Equal({"Scanned.tif", "notes.tif"}, FileNames(folder))
@@ -217,7 +215,7 @@ Public Class ProcessTests
                                              End If
                                          End Sub
                 Dim form = ProcessInbox(box, window, Sub() clicker.Start())
-                Assert.Equal({"Alpha.pdf"}, Directory.GetFiles(Path.Combine(box.Folder, "pdf")).Select(Function(f) Path.GetFileName(f)))
+                Assert.Equal({"Alpha.pdf"}, FileNames(Path.Combine(box.Folder, "pdf")))
                 Assert.Equal("Successfully saved 1 emails with 0 errors", Find.Control(Of Label)(form, "lblEmailAddress").Text)
             End Using
         End Using
@@ -236,7 +234,7 @@ Public Class ProcessTests
                 Dim job = Processor(rule, MailWith(box, "Files", ("p.png", PngBytes()), ("t.txt", {65}), ("s.xlsx", {1, 2, 3})), 1)
                 job.ProcessToPDF()
                 Assert.Equal(1, job.ProcessInfo.ProgressCount)
-                Dim saved = Directory.GetFiles(folder & "/" & native).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n)
+                Dim saved = FileNames(folder & "/" & native)
                 Assert.Equal(If(native, {"p.png", "s.xlsx", "t.txt"}, {"p.pdf", "s.xlsx", "t.pdf"}), saved)
             Next
         End Using
