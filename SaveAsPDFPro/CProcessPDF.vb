@@ -250,46 +250,24 @@ Public Class CProcessPDF
     ''' </summary>
     Private Shared Function FolderFromTemplate(mail As Redemption.RDOMail, rule As CRule) As String
         Dim limit = If(rule.PDFFileOptionsFolderTruncateFields, CInt(rule.PDFFileOptionsFolderTruncateFieldsCount), 32000)
-        Dim fit = Function(value As String) As String
-                      value = YSUtil_MakeValidFileName(If(value, "")).Trim()
-                      Return If(value.Length > limit, value.Substring(0, limit), value)
-                  End Function
+        Dim fit As Func(Of String, String) = Function(value As String) As String
+                                                 value = YSUtil_MakeValidFileName(If(value, "")).Trim()
+                                                 Return If(value.Length > limit, value.Substring(0, limit), value)
+                                             End Function
         Dim folder = rule.PDFFileOptionsFolderKeywords
-        For Each keyword In {"<received date", "<client submit date", "<today date"}
-            Dim at = folder.IndexOf(keyword, StringComparison.OrdinalIgnoreCase)
-            Do While at >= 0
-                Dim close = folder.IndexOf(">"c, at)
-                If close < 0 Then Exit Do
-                Dim instruction = folder.Substring(at, close - at + 1)
-                Dim parts = instruction.TrimEnd(">"c).Split(";"c)
-                Dim format = If(parts.Length = 2, parts(1), "")
-                Dim value As Date = If(keyword = "<received date", mail.ReceivedTime, If(keyword = "<client submit date", mail.SentOn, Now))
-                folder = Replace(folder, instruction, fit(value.ToString(format).Replace("/", "-").Replace(":", "-")), , , CompareMethod.Text)
-                at = folder.IndexOf(keyword, StringComparison.OrdinalIgnoreCase)
-            Loop
-        Next
-        If InStr(folder, "<mailbox name>", CompareMethod.Text) > 0 Then
-            folder = Replace(folder, "<mailbox name>", fit(MailboxOf(mail)), , , CompareMethod.Text)
-        End If
-        If InStr(folder, "<mimic outlook folder>", CompareMethod.Text) > 0 Then
-            Dim outlookFolder = String.Join("\", OutlookFolderOf(mail).Select(Function(f) fit(f)))
-            folder = Replace(folder, "<mimic outlook folder>", outlookFolder, , , CompareMethod.Text)
-        End If
-        If InStr(folder, "<conversation topic>", CompareMethod.Text) > 0 Then
-            folder = Replace(folder, "<conversation topic>", fit(mail.ConversationTopic), , , CompareMethod.Text)
-        End If
-        If InStr(folder, "<conversation id MD5 hash>", CompareMethod.Text) > 0 Then
-            Using md5 = System.Security.Cryptography.MD5.Create()
-                Dim hash = md5.ComputeHash(Text.Encoding.UTF8.GetBytes(If(mail.ConversationID, "")))
-                folder = Replace(folder, "<conversation id MD5 hash>", String.Concat(hash.Select(Function(b) b.ToString("x2"))), , , CompareMethod.Text)
-            End Using
-        End If
-        If InStr(folder, "<conversation id>", CompareMethod.Text) > 0 Then
-            folder = Replace(folder, "<conversation id>", fit(mail.ConversationID), , , CompareMethod.Text)
-        End If
-        If InStr(folder, "<prompt for text>", CompareMethod.Text) > 0 Then
-            folder = Replace(folder, "<prompt for text>", fit(FolderPromptText()), , , CompareMethod.Text)
-        End If
+        folder = ReplaceDateKeyword(folder, "<received date", mail.ReceivedTime, fit)
+        folder = ReplaceDateKeyword(folder, "<client submit date", mail.SentOn, fit)
+        folder = ReplaceDateKeyword(folder, "<today date", Now, fit)
+        folder = ReplaceKeyword(folder, "<mailbox name>", Function() fit(MailboxOf(mail)))
+        folder = ReplaceKeyword(folder, "<mimic outlook folder>", Function() String.Join("\", OutlookFolderOf(mail).Select(fit)))
+        folder = ReplaceKeyword(folder, "<conversation topic>", Function() fit(mail.ConversationTopic))
+        folder = ReplaceKeyword(folder, "<conversation id MD5 hash>", Function()
+                                                                          Using md5 = System.Security.Cryptography.MD5.Create()
+                                                                              Return String.Concat(md5.ComputeHash(Text.Encoding.UTF8.GetBytes(If(mail.ConversationID, ""))).Select(Function(b) b.ToString("x2")))
+                                                                          End Using
+                                                                      End Function)
+        folder = ReplaceKeyword(folder, "<conversation id>", Function() fit(mail.ConversationID))
+        folder = ReplaceKeyword(folder, "<prompt for text>", Function() fit(FolderPromptText()))
         Return folder
     End Function
 

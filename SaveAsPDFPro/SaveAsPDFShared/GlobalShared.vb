@@ -114,8 +114,9 @@ Namespace SaveAsPDFShared
         ''' Replaces each date keyword that starts with keyword, up to the first "&gt;" after it, by the
         ''' date in the keyword's format, e.g. "&lt;received date;yyyy/MM/dd&gt;" by "2024-03-05". One pass
         ''' per distinct keyword, each replacing all its copies; a keyword with no "&gt;" ends the search.
+        ''' fit, when given, makes the date's text fit a folder name.
         ''' </summary>
-        Private Function ReplaceDateKeyword(fileName As String, keyword As String, value As Date) As String
+        Friend Function ReplaceDateKeyword(fileName As String, keyword As String, value As Date, Optional fit As Func(Of String, String) = Nothing) As String
             Do While fileName.IndexOf(keyword, StringComparison.InvariantCultureIgnoreCase) >= 0
                 Dim instruction As String = fileName.Substring(fileName.IndexOf(keyword, StringComparison.InvariantCultureIgnoreCase))
                 instruction = instruction.Substring(0, instruction.IndexOf(">") + 1)
@@ -125,6 +126,7 @@ Namespace SaveAsPDFShared
                 Dim parts() As String = instruction.Split(";"c)
                 Dim format As String = If(parts.Length = 2, parts(1).Substring(0, parts(1).Length - 1), "")
                 Dim text As String = value.ToString(format).Replace("/", "-").Replace(":", "-")
+                If fit IsNot Nothing Then text = fit(text)
                 WriteToLog("RenameIt", instruction & " " & text)
                 fileName = Replace(fileName, instruction, text, , , CompareMethod.Text)
             Loop
@@ -132,7 +134,7 @@ Namespace SaveAsPDFShared
         End Function
 
         ''' <summary>Replaces every copy of keyword, in any case, by the value, read only when the keyword is there.</summary>
-        Private Function ReplaceKeyword(fileName As String, keyword As String, value As Func(Of String)) As String
+        Friend Function ReplaceKeyword(fileName As String, keyword As String, value As Func(Of String)) As String
             If InStr(1, fileName, keyword, CompareMethod.Text) = 0 Then Return fileName
             Dim text As String = If(value(), "")
             WriteToLog("RenameIt", keyword & " " & text)
