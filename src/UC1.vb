@@ -112,6 +112,7 @@ ErrorHandler:
         Exit Sub
 
 ErrorHandler:
+        m_initializing = False
         YSUtil_MsgBox("Error occurred at line " & theStep & ".  " & _
                "Reason: " & Err.Description, MsgBoxResult.Ok, "SaveAsPDFPro.Show")
 

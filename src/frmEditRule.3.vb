@@ -605,7 +605,7 @@ ErrHandler:
     Private Sub LoadWatermarkFont()
 
         FindItemInCombox(cboActionsWatermarkFooterFont, m_rule.ActionsWatermarkFooterFont)
-        FindItemInCombox(cboActionsWatermarkFooterFont, m_rule.ActionsWatermarkFooterFontSize)
+        FindItemInCombox(cboActionsWatermarkFooterFontSize, m_rule.ActionsWatermarkFooterFontSize)
         chkdActionsWatermarkFooterFontBold.Checked = m_rule.ActionsWatermarkFooterFontBold
         chkActionsWatermarkFooterFontItalic.Checked = m_rule.ActionsWatermarkFooterFontItalic
         cboActionsWatermarkFooterLeft.Text = m_rule.ActionsWatermarkFooterLeft

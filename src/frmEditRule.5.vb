@@ -483,10 +483,10 @@ HandleError:
             cboActionsWatermarkFooterFontSize.Text = sizeString
 
             ' Setting Checked in code does not raise Click, so these two assignments do not reach
-            ' chkBold_Click or chkItalic_Click. Only the combo Text changes above go through their
-            ' TextChanged handlers.
+            ' chkBold_Click or chkItalic_Click, and a style change alone is marked here.
             chkdActionsWatermarkFooterFontBold.Checked = FontDialog.Font.Bold
             chkActionsWatermarkFooterFontItalic.Checked = FontDialog.Font.Italic
+            SetDirty()
         End If
     End Sub
 

@@ -55,6 +55,9 @@ Public Class frmGridRules
 
     Private m_scrollToRow As Integer
     Private m_addingNewRule As Boolean
+    ' The copy of the rules file that Load made, and whether there was no rules file to copy.
+    Private m_backupFile As String
+    Private m_rulesFileMissingAtLoad As Boolean
 
     Private Sub frmGridRules_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Column 0 keeps a fixed width and is not saved. These keys must match the ones
@@ -90,21 +93,18 @@ Public Class frmGridRules
             m_lineNumber = 4
 
             Dim ActualFile As String = SaveAsPDFPro.SaveAsPDFShared.CRules.FetchRulesLocation()
-            ' The name must match the one built in Load. Both use DateTime.Today in yyyy-MM-dd
-            ' form, so a restore finds the backup only on the same calendar day the window was
-            ' opened.
-            Dim BackupFile As String = "Save As PDF Pro Rules Backup - " & DateTime.Today.ToString("yyyy-MM-dd") & ".xml"
-            BackupFile = ElnetoShared.CYSUtil.YSUtil_GetAppDataFolder() & BackupFile
+            ' The backup is the one Load made, so a restore finds it on any later day too. When
+            ' Load could not make it, the rules file is left as it is.
+            Dim BackupFile As String = m_backupFile
 
             m_lineNumber = 6
             If System.IO.File.Exists(BackupFile) Then
                 m_lineNumber = 8
                 System.IO.File.Copy(BackupFile, ActualFile, True)
-            Else
+            ElseIf m_rulesFileMissingAtLoad Then
                 m_lineNumber = 10
-                ' No backup for today means there was no rules file when the window opened, so
-                ' removing the file returns to that state. File.Delete does not fail when the file
-                ' is already gone.
+                ' There was no rules file when the window opened, so removing the file returns to
+                ' that state. File.Delete does not fail when the file is already gone.
                 System.IO.File.Delete(ActualFile)
             End If
         End If
@@ -137,6 +137,7 @@ Err_Handler:
         ' The backup is taken after the grid is filled. InitializeGrid and FillGrid handle their
         ' own errors, so a grid failure does not stop the backup.
         Dim ActualFile As String = SaveAsPDFPro.SaveAsPDFShared.CRules.FetchRulesLocation()
+        m_rulesFileMissingAtLoad = Not System.IO.File.Exists(ActualFile)
         If System.IO.File.Exists(ActualFile) Then
             m_lineNumber = 6
             Dim BackupFile As String = "Save As PDF Pro Rules Backup - " & DateTime.Today.ToString("yyyy-MM-dd") & ".xml"
@@ -146,6 +147,7 @@ Err_Handler:
             ' Overwrite is on, so opening the window again on the same day replaces the earlier
             ' backup with the file as it is now.
             System.IO.File.Copy(ActualFile, BackupFile, True)
+            m_backupFile = BackupFile
 
         End If
 
@@ -422,7 +424,8 @@ Err_Handler:
 
 
     Private Sub grdRules_DoubleClick(sender As Object, e As EventArgs) Handles grdRules.DoubleClick
-        cmdEdit_Click(sender, e)
+        ' Edit is disabled while the edit form is open, and a double-click must not bypass that.
+        If cmdEdit.Enabled Then cmdEdit_Click(sender, e)
     End Sub
 
     Private Sub cmdEdit_Click(sender As Object, e As EventArgs) Handles cmdEdit.Click

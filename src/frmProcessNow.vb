@@ -574,7 +574,7 @@ PROC_ERR:
                                     Else
                                         processingRule = Nothing
                                         outlookFolder = Nothing
-                                        GoTo PROC_READY
+                                        GoTo PROC_WAIT
                                     End If
                                 End If
 
@@ -594,7 +594,7 @@ PROC_ERR:
                                     Else
                                         processingRule = Nothing
                                         outlookFolder = Nothing
-                                        GoTo PROC_READY
+                                        GoTo PROC_WAIT
                                     End If
                                 End If
 
@@ -614,7 +614,7 @@ PROC_ERR:
                                     Else
                                         processingRule = Nothing
                                         outlookFolder = Nothing
-                                        GoTo PROC_READY
+                                        GoTo PROC_WAIT
                                     End If
                                 End If
 
@@ -670,6 +670,8 @@ PROC_ERR:
                                 ' cmdCancel_Click only through the DoEvents calls in this loop and
                                 ' in DoPDFQue.
                                 If _CancelConversion Then
+                                    ElnetoShared.CYSUtil.YSUtil_DestroyComObject(item)
+                                    ElnetoShared.CYSUtil.YSUtil_DestroyComObject(MailItemObject)
                                     Exit For
                                 End If
                                 If mailOK Then
@@ -720,6 +722,7 @@ PROC_ERR:
             Next
 
             ' wait for all threads to finish before releasing the pdfpro objects
+PROC_WAIT:
             _CancelConversion = True
             ' Every job already handed out must finish before DisposeCProcessPDF runs, because the
             ' workers still use their processor and the rule. Slots 5 to 10 are tested even when
@@ -743,7 +746,8 @@ PROC_ERR:
                 Thread.Sleep(100)
             End While
 
-            processingRule.DateLastUsed = Now
+            ' A cancelled save prompt has cleared processingRule.
+            If processingRule IsNot Nothing Then processingRule.DateLastUsed = Now
             Call rules.Save("")
 
             ' Disposal comes only after the wait loop above. The processor test inside it must see
@@ -2002,7 +2006,7 @@ PROC_ERR:
                         End If
                     Else
                         processingRule = Nothing
-                        Exit Sub
+                        GoTo PROC_WAIT
                     End If
 
                 End If
@@ -2021,7 +2025,7 @@ PROC_ERR:
                         End If
                     Else
                         processingRule = Nothing
-                        Exit Sub
+                        GoTo PROC_WAIT
                     End If
                 End If
 
@@ -2038,7 +2042,7 @@ PROC_ERR:
                         End If
                     Else
                         processingRule = Nothing
-                        Exit Sub
+                        GoTo PROC_WAIT
                     End If
                 End If
 
@@ -2110,6 +2114,7 @@ PROC_ERR:
                 End If
             Next
             ' Need to wait for all Pro Objects to finish
+PROC_WAIT:
             _CancelConversion = True
             While (_CProcessPDFBusy(1) Or _CProcessPDFBusy(2) Or _CProcessPDFBusy(3) Or _CProcessPDFBusy(4) Or _CProcessPDFBusy(5) Or _CProcessPDFBusy(6) Or _CProcessPDFBusy(7) Or _CProcessPDFBusy(8) Or _CProcessPDFBusy(9) Or _CProcessPDFBusy(10))
                 Dim busyList As String = String.Empty
@@ -2137,7 +2142,7 @@ PROC_ERR:
 
             Call DisposeCProcessPDF()
 
-            processingRule.DateLastUsed = Now
+            If processingRule IsNot Nothing Then processingRule.DateLastUsed = Now
             rules.Save("")
 
             'set the progress bars to min and max

@@ -734,10 +734,9 @@ Friend Class frmRenameOptions
             ' the keywords.
             ShowRenameIt = CYSUtil.YSUtil_MakeValidFileName(Filename)
 
-            ' Names longer than 252 characters are cut to 251 before the extension is added.
-            ' Example: 300 characters become 251, plus ".pdf" gives 255. A name of exactly 252 is
-            ' kept, giving 256.
-            If ShowRenameIt.Length > 252 Then
+            ' Names longer than 251 characters are cut to 251 before the extension is added.
+            ' Example: 300 characters become 251, plus ".pdf" gives 255.
+            If ShowRenameIt.Length > 251 Then
                 ShowRenameIt = ShowRenameIt.Substring(0, 251)
             End If
 

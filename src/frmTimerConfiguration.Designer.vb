@@ -124,7 +124,7 @@ Partial Class frmTimerConfiguration
 		Me.TabInterval.Controls.Add(Me.TabPageHourly)
 		Me.TabInterval.Location = New System.Drawing.Point(18, 16)
 		Me.TabInterval.Name = "TabInterval"
-		Me.TabInterval.SelectedIndex = 5
+		Me.TabInterval.SelectedIndex = 0
 		Me.TabInterval.Size = New System.Drawing.Size(533, 164)
 		Me.TabInterval.TabIndex = 17
 		Me.TabInterval.TabsSpacing = 5

@@ -662,6 +662,8 @@ ErrorHandler:
             End If
 
         ElseIf chkRepeatYearly.Checked = True Then
+            ' The yearly page has no time picker, so the series starts at midnight today.
+            selectedDate = DateTime.Today
             yearlyRecurrence = New RecurrenceGenerator.YearlyRecurrenceSettings(selectedDate)
 
             If optYearDate.Checked = True Then
@@ -681,7 +683,8 @@ ErrorHandler:
                 ' Only part three is shifted to a 1-based month. Parts one and two stay as raw
                 ' list indexes.
                 yearlyPatternPartThree = cboYearDayMonth.SelectedIndex + 1
-                adjustment = txtMonthlyAdjustment.Text
+                adjustment = txtYearlyAdjustment.Text
+                yearlyRecurrence.AdjustmentValue = adjustment
                 recurrenceValues = yearlyRecurrence.GetValues(yearlyPatternPartOne, yearlyPatternPartTwo, yearlyPatternPartThree)
 
             End If

@@ -110,7 +110,7 @@ Public Class GridRulesTests
     Public Sub DoubleClickEditsTheRuleOfTheRowAndStoresItOnOk()
         Using box As New Sandbox()
             StoreRules(NewRule(1, "Invoices"), NewRule(2, "Receipts"))
-            Using window = box.ShowPage()
+            Using window = box.ShowPage(), driver As New ModalDriver()
                 Dim grid = ShowRules(window)
                 SelectRows(grid, 2)
                 Dim view = Find.Control(Of C1FlexGrid)(grid, "grdRules")
@@ -122,6 +122,15 @@ Public Class GridRulesTests
 
                 Assert.Equal({"Invoices", "Receipts 2024"}, StoredTags())
                 Assert.Equal("Receipts 2024", Cell(grid, 2, 2))
+
+                ' While Add's editor is open, a double-click leaves the new rule in it.
+                editor = OpenEditor(grid, "cmdAdd")
+                GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(view, {EventArgs.Empty})
+                RuleName(editor).Text = "Quotes"
+                driver.Click("Save As PDF Pro", "OK")
+                Press(editor, "cmdOk")
+                driver.Check()
+                Assert.Equal({"Invoices", "Receipts 2024", "Quotes"}, StoredTags())
             End Using
         End Using
     End Sub
@@ -237,6 +246,16 @@ Public Class GridRulesTests
                 Press(grid, "cmdCancel")
 
                 Assert.True(grid.IsDisposed)
+                Assert.Equal({"Invoices"}, StoredTags())
+
+                ' The rules file could be neither read nor copied on opening: Cancel keeps it.
+                File.Delete(CRules.FetchRulesLocation().Replace("SaveAsPDFProRules.xml", "Save As PDF Pro Rules Backup - " & Date.Today.ToString("yyyy-MM-dd") & ".xml"))
+                driver.Click("Save As PDF Pro", "OK").Click("SaveAsPDFPro.frmGridRules.Load", "OK")
+                Using File.Open(CRules.FetchRulesLocation(), FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+                    grid = ShowRules(window)
+                End Using
+                Press(grid, "cmdCancel")
+                driver.Check()
                 Assert.Equal({"Invoices"}, StoredTags())
             End Using
         End Using

@@ -143,10 +143,10 @@ Public Class ProcessNowFolderTests
             Using window = host.CreateWindow()
                 window.Show()
                 Dim processNow = OpenProcessNow(window)
-                ' With no folder chosen, then with the save dialog cancelled.
+                ' With no folder chosen, then with the save dialog cancelled, which ends the batch with its count.
                 driver.Click("Save As PDF Pro", "OK")
                 Press(processNow, "cmdProcessNow")
-                driver.Answer("Select the Outlook folders", Sub(f) PickFolder(f, "Inbox")).Click("Choose where to save the PDF file", "Cancel")
+                driver.Answer("Select the Outlook folders", Sub(f) PickFolder(f, "Inbox")).Click("Choose where to save the PDF file", "Cancel").Click("Save As PDF Pro", "OK")
                 Press(processNow, "cmdSingleFolder")
                 Press(processNow, "cmdProcessNow")
                 driver.Check()

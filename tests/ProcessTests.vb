@@ -222,6 +222,47 @@ Public Class ProcessTests
     End Sub
 
     <Fact>
+    Public Sub ACancelledSavePromptEndsTheBatchOnEitherTabOnceTheMailsBeforeAreSaved()
+        Using box As New Sandbox(), driver As New ModalDriver()
+            Dim pdfFolder = Path.Combine(box.Folder, "pdf")
+            Dim files = Directory.CreateDirectory(Path.Combine(box.Folder, "mails")).FullName
+            For Each folder In {Path.Combine(box.Mailbox, "Inbox"), files}
+                WriteEml(Path.Combine(folder, "1.eml"), "Alpha", #3/1/2024#)
+                WriteEml(Path.Combine(folder, "2.eml"), "Bravo", #3/2/2024#)
+            Next
+            box.SetSetting("ExceptionSuppressSuccessWanted", "True")
+            Dim host = box.CreateHost()
+            Using window = host.CreateWindow()
+                window.Show()
+                Dim form As Form = Nothing
+                For Each tag In {ProcessNowTag, ProcessMsgTag}
+                    Directory.CreateDirectory(pdfFolder)
+                    SaveRule(tag, Sub(r)
+                                      r.PDFFileOptionsSaveFolder = pdfFolder & "/"
+                                      r.PDFFileOptionsPromptBeforeFolderSaveWanted = True
+                                  End Sub)
+                    If tag = ProcessMsgTag Then driver.Answer("Browse For Folder", Sub(f) BrowseTo(f, files))
+                    driver.Answer("Choose where to save the PDF file", Sub(f) ModalDriver.ChooseFile(f, ModalDriver.FileNameBox(f).Text)).Click("Choose where to save the PDF file", "Cancel")
+                    If tag = ProcessNowTag Then
+                        form = ProcessInbox(box, window)
+                    Else
+                        Find.Control(Of TabControl)(form, "DockingTabProcessNow").SelectedIndex = 1
+                        Press(form, "cmdProcessNowMSGdirectory")
+                        Press(form, "cmdProcessMsgNow")
+                    End If
+                    driver.Check()
+                    Assert.Equal(1, Directory.GetFiles(pdfFolder).Length)
+                    Directory.Delete(pdfFolder, True)
+                    Assert.Equal("Successfully saved 1 emails with 0 errors", Find.Control(Of Label)(form, If(tag = ProcessNowTag, "lblEmailAddress", "lblMsgProgress")).Text)
+                    Assert.True(Find.Control(Of Button)(form, If(tag = ProcessNowTag, "cmdProcessNow", "cmdProcessMsgNow")).Enabled)
+                    Assert.Equal("Ready", host.Engine.ModuleStatus("SaveAsPDFPro"))
+                Next
+                Assert.False(Directory.Exists(Path.Combine(Path.GetTempPath(), "EML")))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AttachmentsAreConvertedUnlessKeptNative()
         Using box As New Sandbox()
             Dim folder = Path.Combine(box.Folder, "pdf")

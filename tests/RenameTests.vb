@@ -278,7 +278,7 @@ Public Class RenameTests
             driver.Answer("Choose where to save the PDF file", Sub(f)
                                                                    offered = ModalDriver.AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text
                                                                    ModalDriver.ClickButton(f, "Cancel")
-                                                               End Sub)
+                                                               End Sub).Click("Save As PDF Pro", "OK")
             Using window = box.ShowPage()
                 Press(window, "cmdProcessNow2")
                 Press(OpenForm("frmProcessNow"), "cmdProcessNow")
@@ -353,8 +353,8 @@ Public Class RenameTests
     <Fact>
     Public Sub InvalidCharactersAreRemovedAndLongNamesCut()
         Assert.Equal("ab cd RE Budget Q1Q2", Rename("a*b? c|d <subject>"))
-        Assert.Equal(New String("x"c, 251), Rename(New String("x"c, 253)))
-        Assert.Equal(New String("x"c, 252), Rename(New String("x"c, 252)))
+        Assert.Equal(New String("x"c, 251), Rename(New String("x"c, 252)))
+        Assert.Equal(New String("x"c, 251), Rename(New String("x"c, 251)))
     End Sub
 
     <Fact>

@@ -209,20 +209,24 @@ Public Class TimerTests
                            Combo(f, "cboYearDayOccurrence").SelectedIndex = 0
                            Combo(f, "cboYearWeekday").SelectedIndex = 4
                            Combo(f, "cboYearDayMonth").SelectedIndex = 8
+                           Box(f, "txtYearlyAdjustment").Text = "2"
                            Press(f, "cmdOk")
                        End Sub)
             run.Dialog(Sub(f)
                            restored.Add(Opt(f, "optYearDay").Checked & " " & Combo(f, "cboYearDayOccurrence").SelectedIndex & " " &
-                                        Combo(f, "cboYearWeekday").SelectedIndex & " " & Combo(f, "cboYearDayMonth").SelectedIndex)
+                                        Combo(f, "cboYearWeekday").SelectedIndex & " " & Combo(f, "cboYearDayMonth").SelectedIndex & " " & Box(f, "txtYearlyAdjustment").Text)
                            Press(f, "cmdCancel")
                        End Sub)
             run.Run(sandbox, True)
 
             Assert.Equal(Shown(New DateTime(Date.Today.Year + 1, 1, 1)), run.Labels(1))
-            Dim monday = ShownDate(run.Labels(2))
-            Assert.True(monday > Date.Now AndAlso monday < Date.Now.AddYears(1), run.Labels(2))
+            Dim occurrence = ShownDate(run.Labels(2))
+            Assert.True(occurrence > Date.Now AndAlso occurrence < Date.Now.AddYears(1), run.Labels(2))
+            ' Two days after the first Monday, by the adjustment; the series starts today.
+            Dim monday = occurrence.AddDays(-2)
             Assert.Equal({DayOfWeek.Monday, 9, True}, {CObj(monday.DayOfWeek), monday.Month, monday.Day <= 7})
-            Assert.Equal({"True 0 0", "True 0 4 8"}, restored)
+            Assert.Equal({"True 0 0", "True 0 4 8 2"}, restored)
+            Assert.True(RecurrenceGenerator.RecurrenceHelper.GetRecurrenceValues(run.Rule.ConditionSeriesInfo).Values(0) >= Date.Today)
         End Using
     End Sub
 

@@ -51,7 +51,7 @@ Namespace SaveAsPDFShared
         ''' keyword matches in any letter case; the recipient lists stop before the rule's truncate count
         ''' (250 without truncation); the Bates number is info.BatesNumber; the attachment keywords take
         ''' firstAttachmentNameNoExt when there is one. The whole name is made a valid file name and cut
-        ''' to 251 characters when longer than 252. "" when the template gives nothing or the mail can't
+        ''' to 251 characters when longer. "" when the template gives nothing or the mail can't
         ''' be read: the callers then use the subject. Runs on worker threads too, so it only logs.
         ''' </summary>
         Public Function RenameIt(mail As RDOMail, info As CProcessPDF.PassProccesStut, firstAttachmentNameNoExt As String) As String
@@ -101,7 +101,7 @@ Namespace SaveAsPDFShared
                 fileName = ReplaceKeyword(fileName, "<bates number>", Function() bates)
 
                 fileName = ElnetoShared.CYSUtil.YSUtil_MakeValidFileName(fileName)
-                If fileName.Length > 252 Then fileName = fileName.Substring(0, 251)
+                If fileName.Length > 251 Then fileName = fileName.Substring(0, 251)
                 WriteToLog("RenameIt", "New Name: " & fileName)
                 Return fileName
             Catch ex As Exception

@@ -7,8 +7,8 @@
 '   W;203001150930;2;0100100          every 2 weeks on the days flagged Sunday to Saturday
 '   M;203001150930;1;D;31;0           every month on day 31 (a shorter month's last day), adjusted 0 days
 '   M;203001150930;2;P;Last;Friday;-1 every 2 months on the last Friday, 1 day earlier
-'   Y;000101010000;1;D;15;3           every year on 15 March
-'   Y;000101010000;1;P;First;Monday;September
+'   Y;203001150000;1;D;15;3           every year on 15 March
+'   Y;203001150000;1;P;First;Monday;September;2  every year on the first Monday of September, 2 days later
 '   H;203001150930;4                  every 4 hours from the start
 '   R;203001150930;0;203002011200,203003011200   on the listed date-times
 Imports System.Globalization
@@ -246,6 +246,9 @@ Public Class YearlyRecurrenceSettings
         m_startDate = startDate
     End Sub
 
+    ''' <summary>Days added to (or, when negative, taken from) the date of each occurrence of a pattern.</summary>
+    Public Property AdjustmentValue As Integer
+
     ''' <summary>Every year on day (1 to 31; the last day of a shorter month) of month (1 to 12).</summary>
     Public Function GetValues(day As Integer, month As Integer) As RecurrenceValues
         Return Series.Build(New RecurrenceInfo With {.RecurrenceType = RecurrenceType.Yearly, .StartDate = m_startDate,
@@ -257,7 +260,8 @@ Public Class YearlyRecurrenceSettings
     Public Function GetValues(partOne As YearlySpecificDatePartOne, partTwo As YearlySpecificDatePartTwo, partThree As YearlySpecificDatePartThree) As RecurrenceValues
         Return Series.Build(New RecurrenceInfo With {.RecurrenceType = RecurrenceType.Yearly, .StartDate = m_startDate,
                                                      .YearlyRegenType = YearlyRegenType.TheSpecific, .YearlySpecificDatePartOne = partOne,
-                                                     .YearlySpecificDatePartTwo = partTwo, .YearlySpecificDatePartThree = partThree})
+                                                     .YearlySpecificDatePartTwo = partTwo, .YearlySpecificDatePartThree = partThree,
+                                                     .AdjustmentValue = AdjustmentValue})
     End Function
 End Class
 
@@ -402,7 +406,7 @@ Friend Module Series
                 If info.YearlyRegenType = YearlyRegenType.SpecificDate Then
                     fields.AddRange({"D", CStr(info.SpecificDateDayValue), CStr(info.SpecificDateMonthValue)})
                 Else
-                    fields.AddRange({"P", info.YearlySpecificDatePartOne.ToString(), info.YearlySpecificDatePartTwo.ToString(), info.YearlySpecificDatePartThree.ToString()})
+                    fields.AddRange({"P", info.YearlySpecificDatePartOne.ToString(), info.YearlySpecificDatePartTwo.ToString(), info.YearlySpecificDatePartThree.ToString(), CStr(info.AdjustmentValue)})
                 End If
             Case RecurrenceType.Random
                 fields.Add(String.Join(",", info.RandomDates.OrderBy(Function(d) d).Select(AddressOf Stamp)))
@@ -454,6 +458,7 @@ Friend Module Series
                         info.YearlySpecificDatePartOne = CType([Enum].Parse(GetType(YearlySpecificDatePartOne), fields(4), True), YearlySpecificDatePartOne)
                         info.YearlySpecificDatePartTwo = CType([Enum].Parse(GetType(YearlySpecificDatePartTwo), fields(5), True), YearlySpecificDatePartTwo)
                         info.YearlySpecificDatePartThree = CType([Enum].Parse(GetType(YearlySpecificDatePartThree), fields(6), True), YearlySpecificDatePartThree)
+                        info.AdjustmentValue = Integer.Parse(fields(7), NumberStyles.AllowLeadingSign, CultureInfo.InvariantCulture)
                     End If
                 Case RecurrenceType.Hourly
                     info.HourlyRegenEveryXHours = every
