@@ -138,7 +138,7 @@ Err_Handler:
         ' own errors, so a grid failure does not stop the backup.
         Dim ActualFile As String = SaveAsPDFPro.SaveAsPDFShared.CRules.FetchRulesLocation()
         m_rulesFileMissingAtLoad = Not System.IO.File.Exists(ActualFile)
-        If System.IO.File.Exists(ActualFile) Then
+        If Not m_rulesFileMissingAtLoad Then
             m_lineNumber = 6
             Dim BackupFile As String = "Save As PDF Pro Rules Backup - " & DateTime.Today.ToString("yyyy-MM-dd") & ".xml"
             BackupFile = ElnetoShared.CYSUtil.YSUtil_GetAppDataFolder() & BackupFile
