@@ -1,4 +1,0 @@
-Partial Class frmEditRule
-    Inherits System.Windows.Forms.Form
-
-End Class
