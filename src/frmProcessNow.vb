@@ -334,10 +334,10 @@ PROC_ERR:
 
     Private Sub cmdProcessNow_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdProcessNow.Click
         Dim outlookFolder As Microsoft.Office.Interop.Outlook.MAPIFolder
-        Dim busItems As Microsoft.Office.Interop.Outlook.Items
+        Dim folderItems As Microsoft.Office.Interop.Outlook.Items
         Dim item As Microsoft.Office.Interop.Outlook.MailItem
         Dim oNS As Microsoft.Office.Interop.Outlook.NameSpace
-        Dim itemCount As Integer
+        Dim folderCount As Integer
         Dim MailItemObject As Object
         Dim mailOK As Boolean
         Dim index As Integer
@@ -354,12 +354,12 @@ PROC_ERR:
         Dim folderName As String
         Dim folderEntryId As String
         Dim folderStoreId As String
-        Dim counter As Integer
+        Dim lastLine As Integer
         Dim saveAttachmentFolder As String = String.Empty
         Dim idx As Integer
-        Dim sCounter As Integer
+        Dim nextJobIndex As Integer
         Dim sCount As Integer
-        Dim tagName As String
+        Dim renameKeywords As String
         Dim index1 As Integer
 
         ' Engine must be assigned before this handler runs. The busy notice right below, and the
@@ -376,10 +376,10 @@ PROC_ERR:
         'set the index
         index = 0
 
-        'holds the saveAs File Name
+        'holds the full path picked in a save dialog
         saveString = ""
 
-        'holds the email subject name
+        'holds the PDF file name, without folder, for the current email
         pdfFileName = ""
 
         'Set the value of the globl FolderPromptForText option
@@ -388,12 +388,12 @@ PROC_ERR:
         'hide the dialog box
         Me.TopMost = False
 
-        ' counter is a step marker that PROC_ERR reports as LastLineNumber. Its values are labels
+        ' lastLine is a step marker that PROC_ERR reports as LastLineNumber. Its values are labels
         ' and some are reused; they are not real line numbers.
-        counter = 2
+        lastLine = 2
 
         If m_olApp Is Nothing Then
-            counter = 3
+            lastLine = 3
             ' Used only when neither OutlookApplication nor Engine.olApp supplied Outlook.
             m_olApp = New Microsoft.Office.Interop.Outlook.Application
         End If
@@ -424,18 +424,18 @@ PROC_ERR:
             cmdProcessNow.Enabled = False
             cmdCancel.Enabled = True
 
-            itemCount = m_synchronizeFolderList.Count
+            folderCount = m_synchronizeFolderList.Count
             _NextIndexToComplete = 1
 
-            counter = 24
+            lastLine = 24
 
-            If itemCount = 0 Then
+            If folderCount = 0 Then
                 MsgBox(ElnetoShared.CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 185), , "Save As PDF Pro")
                 Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("ProcessNow", "No Outlook folders chosen")
                 GoTo PROC_READY
             End If
 
-            counter = 26
+            lastLine = 26
 
             '  Get the sync source folders
             oNS = m_olApp.GetNamespace("MAPI")
@@ -447,7 +447,7 @@ PROC_ERR:
             ' reported processors gives ten slots, otherwise four: 8 cores give 10 workers, 4
             ' cores give 4.
             Call InitCProcessPDF()
-            sCounter = 1
+            nextJobIndex = 1
             For Each combinedEntryName In m_synchronizeFolderList
                 singleFolder = combinedEntryName.Value
                 index = index + 1
@@ -455,7 +455,7 @@ PROC_ERR:
                 folderEntryId = singleFolder.EntryId
                 folderStoreId = singleFolder.StoreId
 
-                counter = 28
+                lastLine = 28
                 '  get the Outlook folder
                 On Error Resume Next
                 ' Errors are ignored for both lookups, so a deleted or moved folder is logged and
@@ -479,40 +479,40 @@ PROC_ERR:
                 'turn back on default handling of errors
                 On Error GoTo PROC_ERR
 
-                counter = 30
+                lastLine = 30
                 If Not outlookFolder Is Nothing Then
                     'Check to see if it's email outlookFolder has email in it
                     If outlookFolder.DefaultItemType = Microsoft.Office.Interop.Outlook.OlItemType.olMailItem Or outlookFolder.DefaultItemType = Microsoft.Office.Interop.Outlook.OlItemType.olPostItem Then
 
                         'check to see if it is an email type of Folder
-                        counter = 34
+                        lastLine = 34
                         ' Only folders whose default item type is mail or post reach this point;
                         ' other folders are passed over without a message. Items is fetched once
                         ' and sorted before Count and Item are read, so positions 1 to sCount
                         ' follow the chosen order. The sort key is the combo text in brackets, for
                         ' example [ReceivedTime], and ChkDescendingSort picks the direction.
-                        busItems = outlookFolder.Items
+                        folderItems = outlookFolder.Items
 
                         '            Compose a string to hold the [field]='criteria' order clause
 
-                        busItems.Sort("[" & Trim(CBSort.Text) & "]", ChkDescendingSort.Checked)
+                        folderItems.Sort("[" & Trim(CBSort.Text) & "]", ChkDescendingSort.Checked)
 
-                        counter = 35
+                        lastLine = 35
                         ProgressBar1.Minimum = 1
-                        counter = 36
+                        lastLine = 36
                         ' ProgressBar needs Maximum to be at least Minimum, and Value must stay
                         ' inside that range. With 0 or 1 items Maximum is held at 2, so Minimum 1
                         ' stays valid. With 250 items the bar runs from 1 to 250, and idx reaches
                         ' 250 on the last item.
-                        If busItems.Count > 1 Then
-                            ProgressBar1.Maximum = busItems.Count
+                        If folderItems.Count > 1 Then
+                            ProgressBar1.Maximum = folderItems.Count
                         Else
                             ProgressBar1.Maximum = 2
                         End If
 
                         ' roll through the items in this outlookFolder
                         idx = 1
-                        FrameFolder.Text = CStr(ElnetoShared.CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 186)) & CStr(index) & CStr(ElnetoShared.CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 187)) & CStr(itemCount) & ": " & outlookFolder.Name
+                        FrameFolder.Text = ElnetoShared.CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 186) & CStr(index) & ElnetoShared.CYSUtil.YSUtil_GetHelpForControl(m_langStrings, 187) & CStr(folderCount) & ": " & outlookFolder.Name
                         System.Windows.Forms.Application.DoEvents()
 
                         'For PDF Testing - Adds the fact that all email exists in Sent Items...
@@ -521,25 +521,25 @@ PROC_ERR:
                             mailOK = True
                         End If
 
-                        Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("ProcessNow", "Folder " & CStr(index) & " of " & CStr(itemCount) & ": " & outlookFolder.Name)
+                        Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("ProcessNow", "Folder " & CStr(index) & " of " & CStr(folderCount) & ": " & outlookFolder.Name)
 
                         '   roll through the items
-                        counter = 38
+                        lastLine = 38
                         ' Count is read once. The loop walks that many positions, starting at 1 as
                         ' Outlook collections do.
-                        sCount = busItems.Count
+                        sCount = folderItems.Count
                         Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("ProcessNow", "Preparing to roll through " & CStr(sCount) & " items")
                         For index1 = 1 To sCount
-                            MailItemObject = busItems.Item(index1)
+                            MailItemObject = folderItems.Item(index1)
                             '  provide some feedback
-                            counter = 39
+                            lastLine = 39
                             ProgressBar1.Value = idx
                             ProgressBar1.Refresh()
 
                             System.Windows.Forms.Application.DoEvents()
 
                             '   give feedback and process the email, will need to modify for other Outlook object types
-                            counter = 40
+                            lastLine = 40
                             Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("ProcessNow", "Item " & CStr(index1) & " of " & CStr(sCount) & ": " & MailItemObject.Subject)
 
                             ' Only MailItem objects are converted. Other item types found in a
@@ -599,11 +599,9 @@ PROC_ERR:
                                 End If
 
                                 If processingRule.PDFFileOptionsPromptBeforeFolderSavePortfolioWanted Then
-                                    Dim curPortfolioFileName As String
-                                    curPortfolioFileName = processingRule.PortfolioSettingsPDFPortfolioFileName
                                     ' The portfolio setting holds a full file path, unlike the
                                     ' per-email save folder above.
-                                    saveString = SaveAsPrompt(curPortfolioFileName, "Choose where to save Portfolio PDF file")
+                                    saveString = SaveAsPrompt(processingRule.PortfolioSettingsPDFPortfolioFileName, "Choose where to save Portfolio PDF file")
                                     If saveString <> String.Empty Then
                                         If processingRule.PortfolioSettingsPDFPortfolioFileName <> saveString Then
                                             processingRule.PortfolioSettingsPDFPortfolioFileName = saveString
@@ -620,7 +618,7 @@ PROC_ERR:
 
                                 ' This does the PDF generation in multiUser or Multicore mode as needed
                                 ' will sit in while loop until there is a PDFpro object available for use
-                                counter = 20
+                                lastLine = 20
                                 ' encapsulate process commands
                                 _WorkStutLock = True
                                 ' _WorkStut is one hand-off slot shared with the worker threads.
@@ -633,11 +631,11 @@ PROC_ERR:
                                 _WorkStut.Engine = m_engine
                                 _WorkStut.RdoSession = rdoSession
                                 _WorkStut.RDOMail = rdoMail
-                                ' sCounter numbers the jobs 1, 2, 3 and so on across all folders
+                                ' nextJobIndex numbers the jobs 1, 2, 3 and so on across all folders
                                 ' in this run. _NextIndexToComplete also starts at 1, so the first
                                 ' job submitted is the first one due.
-                                _WorkStut.index = sCounter
-                                sCounter += 1
+                                _WorkStut.index = nextJobIndex
+                                nextJobIndex += 1
 
                                 'Is Monoloitic file need to be generated?
                                 If (processingRule.PDFFileOptionsMonolithicFileWanted Or processingRule.PDFFileOptionsPortfolioWanted Or processingRule.ActionsPrintWanted Or processingRule.ActionsExecuteProgramWanted) Then
@@ -648,8 +646,8 @@ PROC_ERR:
                                     ' it False.
                                     _WorkStut.CompleteInOrder = True
                                 Else
-                                    tagName = processingRule.PDFFileOptionsRenameKeywords & processingRule.PDFFileOptionsAttachmentsRenameKeywords
-                                    If tagName.IndexOf("<bates number>", StringComparison.OrdinalIgnoreCase) <> -1 Then
+                                    renameKeywords = processingRule.PDFFileOptionsRenameKeywords & processingRule.PDFFileOptionsAttachmentsRenameKeywords
+                                    If renameKeywords.IndexOf("<bates number>", StringComparison.OrdinalIgnoreCase) <> -1 Then
                                         _WorkStut.CompleteInOrder = True
                                     Else
                                         _WorkStut.CompleteInOrder = False
@@ -685,13 +683,13 @@ PROC_ERR:
                             End If
 
                             ' released the item
-                            counter = 56
+                            lastLine = 56
                             ' Every item read from the collection is released here, whether it was
                             ' converted or not.
                             ElnetoShared.CYSUtil.YSUtil_DestroyComObject(MailItemObject)
                             MailItemObject = Nothing
 
-                            counter = 62
+                            lastLine = 62
                             ' m_keepGoing is cleared by either Cancel button. It is checked after
                             ' the current item has been released.
                             If Not m_keepGoing Then
@@ -699,20 +697,20 @@ PROC_ERR:
                                 Exit For
                             End If
 
-                            counter = 64
+                            lastLine = 64
                             idx = idx + 1
                         Next index1
-                        counter = 68
-                        Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("ProcessNow", "Completed rolling through " & CStr(busItems.Count) & " items")
-                        'UPGRADE_NOTE: Object busItems may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
-                        busItems = Nothing
+                        lastLine = 68
+                        Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("ProcessNow", "Completed rolling through " & CStr(folderItems.Count) & " items")
+                        'UPGRADE_NOTE: Object folderItems may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
+                        folderItems = Nothing
                     End If ' If outlookFolder.DefaultItemType=olMailItem Then
                     ' release the Folder
                     'UPGRADE_NOTE: Object outlookFolder may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
                     outlookFolder = Nothing
                 End If ' If Not outlookFolder Is Nothing Then
                 ' give feedback
-                counter = 42
+                lastLine = 42
                 ' The same check at folder level, so a cancel also skips the remaining folders.
                 If Not m_keepGoing Then
                     Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("ProcessNow", "keepGoing: " & m_keepGoing)
@@ -755,7 +753,7 @@ PROC_WAIT:
             Call DisposeCProcessPDF()
 
             'set the progress bars to min and max
-            counter = 30
+            lastLine = 30
             ' These totals come from UpdateFileCount. The okCounter and badCounter values kept in
             ' the item loop are not part of this text.
             lblEmailAddress.Text = "Successfully saved " & CStr(_TotalPDFCount) & " emails with " & CStr(_TotalPDFErrorCount) & " errors"
@@ -814,15 +812,15 @@ PROC_READY:
         oNS = Nothing
         'UPGRADE_NOTE: Object MailItemObject may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
         MailItemObject = Nothing
-        'UPGRADE_NOTE: Object busItems may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
-        busItems = Nothing
+        'UPGRADE_NOTE: Object folderItems may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
+        folderItems = Nothing
         Exit Sub
 PROC_ERR:
         cmdProcessNow.Enabled = True
         cmdCancel.Enabled = False
         ' This makes sure that the Engine API QueueID isn't broadcasting simultaneously
         Engine.YSSendMessageToModule("EngineQueue", "SaveAsPDFPro; Status:Ready")
-        ElnetoShared.CYSUtil.YSUtil_MsgBox("Error occurred.  LastLineNumber: " & counter & ";  Reason: " & Err.Description, CType(0, MsgBoxResult), "ProcessNow")
+        ElnetoShared.CYSUtil.YSUtil_MsgBox("Error occurred.  LastLineNumber: " & lastLine & ";  Reason: " & Err.Description, CType(0, MsgBoxResult), "ProcessNow")
     End Sub
 
     ''' <summary>
@@ -833,12 +831,11 @@ PROC_ERR:
     ''' </summary>
     Private Sub EditButtonRule(ByVal ruleName As String)
         Dim cRules As SaveAsPDFPro.SaveAsPDFShared.CRules
-        Dim testRule As SaveAsPDFPro.SaveAsPDFShared.CRule
+        Dim buttonRule As SaveAsPDFPro.SaveAsPDFShared.CRule
         Dim counter As Integer
         Dim lastLine As Integer
         Dim ruleIsNew As Boolean
         Dim isFound As Boolean
-        Dim ruleEngine As ElnetoInterfaceEngine.IEngineAPI
         Dim frmEdit As frmEditRule
         Dim tmpResult As System.Windows.Forms.DialogResult
 
@@ -847,42 +844,41 @@ PROC_ERR:
         lastLine = 2
         cRules = New SaveAsPDFPro.SaveAsPDFShared.CRules
         If cRules.Load("") Then
-            testRule = Nothing
+            buttonRule = Nothing
             ruleIsNew = False
             isFound = False
             For counter = 0 To cRules.Count - 1
-                testRule = cRules.Item(counter)
-                If testRule.Tag = ruleName Then
+                buttonRule = cRules.Item(counter)
+                If buttonRule.Tag = ruleName Then
                     isFound = True
                     Exit For
                 End If
-                testRule = Nothing
+                buttonRule = Nothing
             Next
             If Not isFound Then
-                testRule = New SaveAsPDFPro.SaveAsPDFShared.CRule
-                testRule.Enabled = True
+                buttonRule = New SaveAsPDFPro.SaveAsPDFShared.CRule
+                buttonRule.Enabled = True
                 ' The new RuleId is the count of loaded rules plus one: 5 when four already exist.
-                testRule.RuleId = cRules.Count + 1
-                testRule.Tag = ruleName
+                buttonRule.RuleId = cRules.Count + 1
+                buttonRule.Tag = ruleName
                 ruleIsNew = True
             End If
 
-            Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("EditButtonRule", "Rule: " & testRule.Tag & "; IsNew: " & ruleIsNew)
+            Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("EditButtonRule", "Rule: " & buttonRule.Tag & "; IsNew: " & ruleIsNew)
 
             'set up the interprocess communication object
             frmEdit = New frmEditRule
-            ruleEngine = Me.Engine
             frmEdit.LangStrings = m_langStrings
-            frmEdit.Engine = ruleEngine
-            frmEdit.Rule = testRule
+            frmEdit.Engine = Me.Engine
+            frmEdit.Rule = buttonRule
             frmEdit.RuleIsNew = ruleIsNew
 
             tmpResult = frmEdit.ShowDialog()
             If tmpResult = System.Windows.Forms.DialogResult.OK Or frmEdit.Result = MsgBoxResult.Ok Then
                 If ruleIsNew Then
-                    cRules.Add(testRule)
+                    cRules.Add(buttonRule)
                 End If
-                testRule.DateModified = Now()
+                buttonRule.DateModified = Now()
                 cRules.Save("")
             End If
         End If
@@ -957,14 +953,14 @@ PROC_ERR:
         If Rule.PDFFileOptionsRenameWanted Then
             lastLine = 108
             'modify the filename if the user wishes to customize it
-            Dim myAttachment As Redemption.RDOAttachments = myRDOEmail.Attachments
+            Dim attachments As Redemption.RDOAttachments = myRDOEmail.Attachments
 
             Dim firstAttachmentFileName As String = String.Empty
 
-            If (myAttachment IsNot Nothing) Then
-                If myAttachment.Count > 0 Then
+            If (attachments IsNot Nothing) Then
+                If attachments.Count > 0 Then
                     ' Redemption attachment collections start at 1.
-                    firstAttachmentFileName = System.IO.Path.GetFileNameWithoutExtension(myAttachment.Item(1).FileName)
+                    firstAttachmentFileName = System.IO.Path.GetFileNameWithoutExtension(attachments.Item(1).FileName)
                 End If
             End If
 
@@ -1013,17 +1009,17 @@ PROC_ERR:
             _TotalPDFCount = 0
             _TotalPDFErrorCount = 0
             _CancelConversion = False
-            _CProcessPDFPro1 = New SaveAsPDFPro.CProcessPDF
-            _CProcessPDFPro2 = New SaveAsPDFPro.CProcessPDF
-            _CProcessPDFPro3 = New SaveAsPDFPro.CProcessPDF
-            _CProcessPDFPro4 = New SaveAsPDFPro.CProcessPDF
+            CProcessPDFPro1 = New SaveAsPDFPro.CProcessPDF
+            CProcessPDFPro2 = New SaveAsPDFPro.CProcessPDF
+            CProcessPDFPro3 = New SaveAsPDFPro.CProcessPDF
+            CProcessPDFPro4 = New SaveAsPDFPro.CProcessPDF
             If SaveAsPDFPro.SaveAsPDFShared.GlobalShared.m_ProcessorCount > 4 Then
-                _CProcessPDFPro5 = New SaveAsPDFPro.CProcessPDF
-                _CProcessPDFPro6 = New SaveAsPDFPro.CProcessPDF
-                _CProcessPDFPro7 = New SaveAsPDFPro.CProcessPDF
-                _CProcessPDFPro8 = New SaveAsPDFPro.CProcessPDF
-                _CProcessPDFPro9 = New SaveAsPDFPro.CProcessPDF
-                _CProcessPDFPro10 = New SaveAsPDFPro.CProcessPDF
+                CProcessPDFPro5 = New SaveAsPDFPro.CProcessPDF
+                CProcessPDFPro6 = New SaveAsPDFPro.CProcessPDF
+                CProcessPDFPro7 = New SaveAsPDFPro.CProcessPDF
+                CProcessPDFPro8 = New SaveAsPDFPro.CProcessPDF
+                CProcessPDFPro9 = New SaveAsPDFPro.CProcessPDF
+                CProcessPDFPro10 = New SaveAsPDFPro.CProcessPDF
             End If
 
 
@@ -1040,17 +1036,17 @@ PROC_ERR:
     ''' </summary>
     Private Function DisposeCProcessPDF() As Boolean
         Try
-            _CProcessPDFPro1.Dispose()
-            _CProcessPDFPro2.Dispose()
-            _CProcessPDFPro3.Dispose()
-            _CProcessPDFPro4.Dispose()
+            CProcessPDFPro1.Dispose()
+            CProcessPDFPro2.Dispose()
+            CProcessPDFPro3.Dispose()
+            CProcessPDFPro4.Dispose()
             If SaveAsPDFPro.SaveAsPDFShared.GlobalShared.m_ProcessorCount > 4 Then
-                _CProcessPDFPro5.Dispose()
-                _CProcessPDFPro6.Dispose()
-                _CProcessPDFPro7.Dispose()
-                _CProcessPDFPro8.Dispose()
-                _CProcessPDFPro9.Dispose()
-                _CProcessPDFPro10.Dispose()
+                CProcessPDFPro5.Dispose()
+                CProcessPDFPro6.Dispose()
+                CProcessPDFPro7.Dispose()
+                CProcessPDFPro8.Dispose()
+                CProcessPDFPro9.Dispose()
+                CProcessPDFPro10.Dispose()
             End If
         Catch ex As Exception
             ElnetoShared.CYSUtil.YSUtil_MsgBox("Error occurred.  Reason: " & ex.Message, , "SaveAsPDFPro.DisposeCProcessPDF")
@@ -1411,7 +1407,7 @@ PROC_ERR:
     Private Sub DoPDFWork_2()
         Dim myCProcessPDF As SaveAsPDFPro.CProcessPDF
         Try
-            myCProcessPDF = _CProcessPDFPro2
+            myCProcessPDF = CProcessPDFPro2
             myCProcessPDF.ProcessInfo.Rule = _WorkStut.Rule
             myCProcessPDF.ProcessInfo.SavedFileName = _WorkStut.SavedFileName
             myCProcessPDF.ProcessInfo.Engine = _WorkStut.Engine
@@ -1445,7 +1441,7 @@ PROC_ERR:
     Private Sub DoPDFWork_3()
         Dim myCProcessPDF As SaveAsPDFPro.CProcessPDF
         Try
-            myCProcessPDF = _CProcessPDFPro3
+            myCProcessPDF = CProcessPDFPro3
             myCProcessPDF.ProcessInfo.Rule = _WorkStut.Rule
             myCProcessPDF.ProcessInfo.SavedFileName = _WorkStut.SavedFileName
             myCProcessPDF.ProcessInfo.Engine = _WorkStut.Engine
@@ -1479,7 +1475,7 @@ PROC_ERR:
     Private Sub DoPDFWork_4()
         Dim myCProcessPDF As SaveAsPDFPro.CProcessPDF
         Try
-            myCProcessPDF = _CProcessPDFPro4
+            myCProcessPDF = CProcessPDFPro4
             myCProcessPDF.ProcessInfo.Rule = _WorkStut.Rule
             myCProcessPDF.ProcessInfo.SavedFileName = _WorkStut.SavedFileName
             myCProcessPDF.ProcessInfo.Engine = _WorkStut.Engine
@@ -1513,7 +1509,7 @@ PROC_ERR:
     Private Sub DoPDFWork_5()
         Dim myCProcessPDF As SaveAsPDFPro.CProcessPDF
         Try
-            myCProcessPDF = _CProcessPDFPro5
+            myCProcessPDF = CProcessPDFPro5
             myCProcessPDF.ProcessInfo.Rule = _WorkStut.Rule
             myCProcessPDF.ProcessInfo.SavedFileName = _WorkStut.SavedFileName
             myCProcessPDF.ProcessInfo.Engine = _WorkStut.Engine
@@ -1547,7 +1543,7 @@ PROC_ERR:
     Private Sub DoPDFWork_6()
         Dim myCProcessPDF As SaveAsPDFPro.CProcessPDF
         Try
-            myCProcessPDF = _CProcessPDFPro6
+            myCProcessPDF = CProcessPDFPro6
             myCProcessPDF.ProcessInfo.Rule = _WorkStut.Rule
             myCProcessPDF.ProcessInfo.SavedFileName = _WorkStut.SavedFileName
             myCProcessPDF.ProcessInfo.Engine = _WorkStut.Engine
@@ -1580,7 +1576,7 @@ PROC_ERR:
     Private Sub DoPDFWork_7()
         Dim myCProcessPDF As SaveAsPDFPro.CProcessPDF
         Try
-            myCProcessPDF = _CProcessPDFPro7
+            myCProcessPDF = CProcessPDFPro7
             myCProcessPDF.ProcessInfo.Rule = _WorkStut.Rule
             myCProcessPDF.ProcessInfo.SavedFileName = _WorkStut.SavedFileName
             myCProcessPDF.ProcessInfo.Engine = _WorkStut.Engine
@@ -1613,7 +1609,7 @@ PROC_ERR:
     Private Sub DoPDFWork_8()
         Dim myCProcessPDF As SaveAsPDFPro.CProcessPDF
         Try
-            myCProcessPDF = _CProcessPDFPro8
+            myCProcessPDF = CProcessPDFPro8
             myCProcessPDF.ProcessInfo.Rule = _WorkStut.Rule
             myCProcessPDF.ProcessInfo.SavedFileName = _WorkStut.SavedFileName
             myCProcessPDF.ProcessInfo.Engine = _WorkStut.Engine
@@ -1646,7 +1642,7 @@ PROC_ERR:
     Private Sub DoPDFWork_9()
         Dim myCProcessPDF As SaveAsPDFPro.CProcessPDF
         Try
-            myCProcessPDF = _CProcessPDFPro9
+            myCProcessPDF = CProcessPDFPro9
             myCProcessPDF.ProcessInfo.Rule = _WorkStut.Rule
             myCProcessPDF.ProcessInfo.SavedFileName = _WorkStut.SavedFileName
             myCProcessPDF.ProcessInfo.Engine = _WorkStut.Engine
@@ -1679,7 +1675,7 @@ PROC_ERR:
     Private Sub DoPDFWork_10()
         Dim myCProcessPDF As SaveAsPDFPro.CProcessPDF
         Try
-            myCProcessPDF = _CProcessPDFPro10
+            myCProcessPDF = CProcessPDFPro10
             myCProcessPDF.ProcessInfo.Rule = _WorkStut.Rule
             myCProcessPDF.ProcessInfo.SavedFileName = _WorkStut.SavedFileName
             myCProcessPDF.ProcessInfo.Engine = _WorkStut.Engine
@@ -1718,17 +1714,17 @@ PROC_ERR:
     Private Function UpdateCurrentIndex(ByVal index As Integer) As Boolean
         Try
             _NextIndexToComplete = index + 1
-            _CProcessPDFPro1.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
-            _CProcessPDFPro2.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
-            _CProcessPDFPro3.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
-            _CProcessPDFPro4.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
+            CProcessPDFPro1.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
+            CProcessPDFPro2.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
+            CProcessPDFPro3.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
+            CProcessPDFPro4.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
             If SaveAsPDFPro.SaveAsPDFShared.GlobalShared.m_ProcessorCount > 4 Then
-                _CProcessPDFPro5.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
-                _CProcessPDFPro6.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
-                _CProcessPDFPro7.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
-                _CProcessPDFPro8.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
-                _CProcessPDFPro9.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
-                _CProcessPDFPro10.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
+                CProcessPDFPro5.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
+                CProcessPDFPro6.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
+                CProcessPDFPro7.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
+                CProcessPDFPro8.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
+                CProcessPDFPro9.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
+                CProcessPDFPro10.ProcessInfo.NextIndexToComplete = _NextIndexToComplete
             End If
         Catch ex As Exception
             ElnetoShared.CYSUtil.YSUtil_MsgBox("Error occurred.  Reason: " & ex.Message, , "SaveAsPDFPro.UpdateCurrentIndex")
@@ -1774,12 +1770,10 @@ PROC_ERR:
 
     Private Sub cmdProcessNowMSGdirectory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdProcessNowMSGdirectory.Click
         On Error GoTo PROC_ERR
-        Dim numFiles As Integer
         If (FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK) Then
             ' Processing later reads the file list, not this folder.
             m_MsgSourceFolder = FolderBrowserDialog1.SelectedPath
-            numFiles = DirectoryScan(m_MsgSourceFolder)
-            lblMsgProgress.Text = "Total Email Files = " & numFiles.ToString
+            lblMsgProgress.Text = "Total Email Files = " & DirectoryScan(m_MsgSourceFolder).ToString
         End If
         Exit Sub
 PROC_ERR:
@@ -1867,13 +1861,13 @@ PROC_ERR:
         Dim rules As SaveAsPDFPro.SaveAsPDFShared.CRules
         Dim rdoSession As Redemption.RDOSession
         Dim rdoMail As Redemption.RDOMail
-        Dim counter As Integer
+        Dim lastLine As Integer
         Dim saveAttachmentFolder As String = String.Empty
-        Dim sCounter As Integer
+        Dim nextJobIndex As Integer
         Dim okCounter As Integer
         Dim badCounter As Integer
-        Dim tagName As String
-        Dim strTempEMLFilePath As String = String.Empty
+        Dim renameKeywords As String
+        Dim tempEmlFolder As String = String.Empty
         Dim ExceptionSuppressWarningsWanted As Boolean
         Dim ExceptionSuppressSuccessWanted As Boolean
 
@@ -1888,10 +1882,10 @@ PROC_ERR:
         SaveAsPDFPro.SaveAsPDFShared.GlobalShared.m_FolderPromptForText = True
 
         Me.TopMost = False
-        counter = 2
+        lastLine = 2
 
         If m_olApp Is Nothing Then
-            counter = 3
+            lastLine = 3
             m_olApp = New Microsoft.Office.Interop.Outlook.Application
         End If
         oNS = m_olApp.GetNamespace("MAPI")
@@ -1913,42 +1907,42 @@ PROC_ERR:
             cmdProcessMsgNow.Enabled = False
             cmdMSGCancel.Enabled = True
             _NextIndexToComplete = 1
-            counter = 24
-            counter = 26
+            lastLine = 24
+            lastLine = 26
             oNS = m_olApp.GetNamespace("MAPI")
 
             ' Initialize Process PDF Components Once for all Messages Files
             SaveAsPDFPro.SaveAsPDFShared.GlobalShared.m_ProcessorCount = Environment.ProcessorCount
             Call InitCProcessPDF()
 
-            sCounter = 1
-            counter = 28
-            counter = 34
-            counter = 35
+            nextJobIndex = 1
+            lastLine = 28
+            lastLine = 34
+            lastLine = 35
             ProgressBar2.Minimum = 1
-            counter = 36
+            lastLine = 36
             ' With an empty file list Maximum becomes 0. The WinForms ProgressBar lowers Minimum
             ' to match, and the loop below does not run.
             ProgressBar2.Maximum = lstProcessNowFileList.ListCount
             'Now getting MSG item into Outlook folder for processing
             System.Windows.Forms.Application.DoEvents()
             Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("ProcessMSGNow", "Preparing to roll through " & CStr(lstProcessNowFileList.ListCount) & " items")
-            counter = 38
+            lastLine = 38
 
             ' zero based loop
             For index = 0 To lstProcessNowFileList.ListCount - 1
-                counter = 39
+                lastLine = 39
                 ' List rows start at 0 and bar positions at 1, so the third file (index 2) shows
                 ' as 3.
                 ProgressBar2.Value = index + 1
                 ProgressBar2.Refresh()
                 System.Windows.Forms.Application.DoEvents()
-                counter = 40
+                lastLine = 40
                 Dim myMsgItemPathAndName As String
                 myMsgItemPathAndName = lstProcessNowFileList.GetItemText(index, 0).ToString
-                Dim mySaveExtension As String = System.IO.Path.GetExtension(myMsgItemPathAndName)
-                mySaveExtension = mySaveExtension.ToLower
-                If (mySaveExtension = ".msg") Then
+                Dim fileExtension As String = System.IO.Path.GetExtension(myMsgItemPathAndName)
+                fileExtension = fileExtension.ToLower
+                If (fileExtension = ".msg") Then
                     ' A .msg file is opened straight from disk, and every other file in the list
                     ' is treated as EML. The extension is lower-cased first, so .MSG counts as
                     ' .msg.
@@ -1961,16 +1955,16 @@ PROC_ERR:
                     ' the install folder, because GetMessageFromMsgFile needs an existing MSG
                     ' file. A worker may still be reading a copy after the loop moves on, so
                     ' copies are neither reused nor deleted before the final wait.
-                    counter = 14
+                    lastLine = 14
                     Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.MyDeleteFile(strTempEMLFile) ' First Delete the File
-                    counter = 16
+                    lastLine = 16
                     ' Replace changes every ".tmp" in the whole path, not only the extension.
                     strTempEMLFile = strTempEMLFile.Replace(".tmp", ".msg") ' Change extension
-                    strTempEMLFilePath = System.IO.Path.GetDirectoryName(strTempEMLFile) & "\EML\"
-                    If Not System.IO.Directory.Exists(strTempEMLFilePath) Then
-                        My.Computer.FileSystem.CreateDirectory(System.IO.Path.GetDirectoryName(strTempEMLFilePath))
+                    tempEmlFolder = System.IO.Path.GetDirectoryName(strTempEMLFile) & "\EML\"
+                    If Not System.IO.Directory.Exists(tempEmlFolder) Then
+                        My.Computer.FileSystem.CreateDirectory(System.IO.Path.GetDirectoryName(tempEmlFolder))
                     End If
-                    strTempEMLFile = strTempEMLFilePath & System.IO.Path.GetFileName(strTempEMLFile) ' rebuild the save path with ext msg
+                    strTempEMLFile = tempEmlFolder & System.IO.Path.GetFileName(strTempEMLFile) ' rebuild the save path with ext msg
                     ' CopyFile does not overwrite, so a leftover file with the same name raises an
                     ' error into PROC_ERR.
                     My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\EML.Msg", strTempEMLFile)
@@ -2030,9 +2024,7 @@ PROC_ERR:
                 End If
 
                 If processingRule.PDFFileOptionsPromptBeforeFolderSavePortfolioWanted Then
-                    Dim curPortfolioFileName As String
-                    curPortfolioFileName = processingRule.PortfolioSettingsPDFPortfolioFileName
-                    saveString = SaveAsPrompt(curPortfolioFileName, "Choose where to save Portfolio PDF file")
+                    saveString = SaveAsPrompt(processingRule.PortfolioSettingsPDFPortfolioFileName, "Choose where to save Portfolio PDF file")
                     If saveString <> String.Empty Then
                         If processingRule.PortfolioSettingsPDFPortfolioFileName <> saveString Then
                             processingRule.PortfolioSettingsPDFPortfolioFileName = saveString
@@ -2046,7 +2038,7 @@ PROC_ERR:
                     End If
                 End If
 
-                counter = 20
+                lastLine = 20
                 ' Encapsulated process mail messages
                 _WorkStutLock = True
                 ' Same hand-off rules as the folder loop: the fields must stay untouched until the
@@ -2056,16 +2048,16 @@ PROC_ERR:
                 _WorkStut.Engine = m_engine
                 _WorkStut.RdoSession = rdoSession
                 _WorkStut.RDOMail = rdoMail
-                _WorkStut.index = sCounter
-                sCounter += 1
+                _WorkStut.index = nextJobIndex
+                nextJobIndex += 1
 
 
                 'Is Monoloitic file need to be generated?
                 If (processingRule.PDFFileOptionsMonolithicFileWanted Or processingRule.PDFFileOptionsPortfolioWanted Or processingRule.ActionsPrintWanted Or processingRule.ActionsExecuteProgramWanted) Then
                     _WorkStut.CompleteInOrder = True
                 Else
-                    tagName = processingRule.PDFFileOptionsRenameKeywords & processingRule.PDFFileOptionsAttachmentsRenameKeywords
-                    If tagName.IndexOf("<bates number>", StringComparison.OrdinalIgnoreCase) <> -1 Then
+                    renameKeywords = processingRule.PDFFileOptionsRenameKeywords & processingRule.PDFFileOptionsAttachmentsRenameKeywords
+                    If renameKeywords.IndexOf("<bates number>", StringComparison.OrdinalIgnoreCase) <> -1 Then
                         _WorkStut.CompleteInOrder = True
                     Else
                         _WorkStut.CompleteInOrder = False
@@ -2093,21 +2085,21 @@ PROC_ERR:
                     badCounter = badCounter + 1
                 End If
 
-                counter = 56
+                lastLine = 56
 
-                counter = 62
+                lastLine = 62
 
                 If Not m_keepGoing Then
                     Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("ProcessMSGNow", "KeepGoing: " & m_keepGoing)
                     Exit For
                 End If
-                counter = 64
+                lastLine = 64
 
 
-                counter = 68
+                lastLine = 68
                 Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("ProcessMSGNow", "Completed rolling through " & CStr(index) & " items")
 
-                counter = 42
+                lastLine = 42
                 If Not m_keepGoing Then
                     Call SaveAsPDFPro.SaveAsPDFShared.GlobalShared.WriteToLog("ProcessMSGNow", "keepGoing: " & m_keepGoing)
                     Exit For
@@ -2134,10 +2126,10 @@ PROC_WAIT:
             End While
 
             ' The EML temp folder is removed only after every worker has finished, because queued
-            ' jobs read their MSG copies from it. strTempEMLFilePath stays empty when no EML file
+            ' jobs read their MSG copies from it. tempEmlFolder stays empty when no EML file
             ' was in the list, and then nothing is deleted.
-            If strTempEMLFilePath <> "" Then
-                Call ElnetoShared.CYSUtil.YSUtil_RecursiveDeleteFolder(strTempEMLFilePath, False)
+            If tempEmlFolder <> "" Then
+                Call ElnetoShared.CYSUtil.YSUtil_RecursiveDeleteFolder(tempEmlFolder, False)
             End If
 
             Call DisposeCProcessPDF()
@@ -2146,7 +2138,7 @@ PROC_WAIT:
             rules.Save("")
 
             'set the progress bars to min and max
-            counter = 30
+            lastLine = 30
             lblMsgProgress.Text = "Successfully saved " & CStr(_TotalPDFCount) & " emails with " & CStr(_TotalPDFErrorCount) & " errors"
             ' The folder tab's label is cleared too, because UpdateFileName writes to both labels.
             lblEmailAddress.Text = ""
@@ -2195,7 +2187,7 @@ PROC_ERR:
         cmdMSGCancel.Enabled = False
         ' This makes sure that the Engine API QueueID isn't broadcasting simultaneously
         Engine.YSSendMessageToModule("EngineQueue", "SaveAsPDFPro; Status:Ready")
-        ElnetoShared.CYSUtil.YSUtil_MsgBox("Error occurred.  LastLineNumber: " & counter & ";  Reason: " & Err.Description, CType(0, MsgBoxResult), "ProcessMSGNow")
+        ElnetoShared.CYSUtil.YSUtil_MsgBox("Error occurred.  LastLineNumber: " & lastLine & ";  Reason: " & Err.Description, CType(0, MsgBoxResult), "ProcessMSGNow")
 
     End Sub
 End Class
