@@ -257,46 +257,32 @@ Friend Class frmRenameOptions
     End Sub
 
     Private Sub SetControlsWithLocalStrings()
-        Dim strCntrlName As String
-        ' The numeric key is passed as a string, for example CStr(151) gives "151".
-        strCntrlName = CStr(151)
-        Me.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, strCntrlName)
+        ' The numeric key is passed as a string, for example "151".
+        Me.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "151")
 
-        strCntrlName = CStr(152)
-        Me.cmdExit.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, strCntrlName)
+        Me.cmdExit.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "152")
 
-        strCntrlName = CStr(154)
-        Me.lblInstructions.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, strCntrlName)
+        Me.lblInstructions.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "154")
 
-        strCntrlName = CStr(155)
-        Me.lblTemplateFilename.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, strCntrlName)
+        Me.lblTemplateFilename.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "155")
 
-        strCntrlName = CStr(156)
-        Me.FrameKeywords.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, strCntrlName)
+        Me.FrameKeywords.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "156")
 
-        strCntrlName = CStr(163)
-        Me.FrameExamples.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, strCntrlName)
+        Me.FrameExamples.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "163")
 
-        strCntrlName = CStr(167)
-        Me.txtExampleTemplateFilename.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, strCntrlName)
+        Me.txtExampleTemplateFilename.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "167")
 
-        strCntrlName = CStr(168)
-        Me.lblExample1ResultingFileName.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, strCntrlName)
+        Me.lblExample1ResultingFileName.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "168")
 
-        strCntrlName = CStr(279)
-        Me.chkOverwriteWanted.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, strCntrlName)
+        Me.chkOverwriteWanted.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "279")
 
-        strCntrlName = CStr(281)
-        Me.btnValidateRenameFormat.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, strCntrlName)
+        Me.btnValidateRenameFormat.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "281")
 
-        strCntrlName = CStr(287)
-        Me.lblDateFormat.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, strCntrlName)
+        Me.lblDateFormat.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "287")
 
-        strCntrlName = CStr(288)
-        Me.lblTimeFormat.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, strCntrlName)
+        Me.lblTimeFormat.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "288")
 
-        strCntrlName = CStr(289)
-        Me.grpDateTimeFormat.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, strCntrlName)
+        Me.grpDateTimeFormat.Text = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "289")
     End Sub
 
 
@@ -305,8 +291,8 @@ Friend Class frmRenameOptions
     ''' stops every other typed character from reaching the box.
     ''' </summary>
     Private Sub txtBates_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBates.KeyPress
-        If (Asc(e.KeyChar) <> 8) Then
-            If (Asc(e.KeyChar) < 48) Or (Asc(e.KeyChar) > 57) Then
+        If (Asc(e.KeyChar) <> Keys.Back) Then
+            If (Asc(e.KeyChar) < Keys.D0) Or (Asc(e.KeyChar) > Keys.D9) Then
                 e.Handled = True
             End If
         End If
@@ -360,17 +346,17 @@ Friend Class frmRenameOptions
         ' Index 0 is the primary file name tab. Any other index writes into the attachment
         ' template.
         If DockingTabRename.SelectedIndex = 0 Then
-            Dim DialogLoc As Integer = txtTemplateFileName.SelectionStart
+            Dim caretPos As Integer = txtTemplateFileName.SelectionStart
 
-            txtTemplateFileName.Text = txtTemplateFileName.Text.Insert(DialogLoc, sString)
+            txtTemplateFileName.Text = txtTemplateFileName.Text.Insert(caretPos, sString)
             ' Moves the caret past the inserted keyword, so keywords added one after another stay
             ' in order.
-            txtTemplateFileName.SelectionStart = DialogLoc + (sString.Length)
+            txtTemplateFileName.SelectionStart = caretPos + (sString.Length)
         Else
-            Dim AttachDialogLoc As Integer = txtTemplateAttachmentFileName.SelectionStart
+            Dim attachCaretPos As Integer = txtTemplateAttachmentFileName.SelectionStart
 
-            txtTemplateAttachmentFileName.Text = txtTemplateAttachmentFileName.Text.Insert(AttachDialogLoc, sString)
-            txtTemplateAttachmentFileName.SelectionStart = AttachDialogLoc + (sString.Length)
+            txtTemplateAttachmentFileName.Text = txtTemplateAttachmentFileName.Text.Insert(attachCaretPos, sString)
+            txtTemplateAttachmentFileName.SelectionStart = attachCaretPos + (sString.Length)
         End If
 
 
@@ -379,10 +365,10 @@ Friend Class frmRenameOptions
     ''' Returns everything before the first "&gt;" with "&gt;" added back. Text that has no "&gt;"
     ''' comes back whole with "&gt;" appended.
     ''' </summary>
-    Private Function SplitKeyword(ByVal SorceText As String) As String
+    Private Function SplitKeyword(ByVal sourceText As String) As String
         ' Use a string array to hold the pieces returned from the method Split
         Dim sReturn As String = String.Empty
-        Dim sArrayStrings() As String = SorceText.Split(">")
+        Dim sArrayStrings() As String = sourceText.Split(">")
         sReturn = sArrayStrings(0) & ">"
 
         Return sReturn
@@ -393,10 +379,10 @@ Friend Class frmRenameOptions
     ''' Returns the text before the first ";". For "&lt;today date;date/time format&gt;" that is
     ''' "&lt;today date".
     ''' </summary>
-    Private Function SplitDateTime(ByVal SorceText As String) As String
+    Private Function SplitDateTime(ByVal sourceText As String) As String
         ' Use a string array to hold the pieces returned from the method Split
         Dim sReturn As String = String.Empty
-        Dim sArrayStrings() As String = SorceText.Split(";")
+        Dim sArrayStrings() As String = sourceText.Split(";")
         sReturn = sArrayStrings(0)
 
         Return sReturn
@@ -411,16 +397,16 @@ Friend Class frmRenameOptions
     Public Function ShowRenameIt() As String
 
         Dim Filename As String
-        Dim MyArray As New System.Collections.ObjectModel.Collection(Of String)
+        Dim sampleAddresses As New System.Collections.ObjectModel.Collection(Of String)
         Dim iTruncate As Integer
         Dim LastLineNumber As Integer
-        Dim sSender As String
+        Dim replacement As String
         Dim InstPos As Integer
         Dim iCounter As Integer
         Dim strBates As String
         Dim AttachmentName As String = String.Empty
         Dim SaveFolder As String
-        Dim blnFound As Boolean
+        Dim noKeywordLeft As Boolean
 
         On Error GoTo PROC_ERR
         ShowRenameIt = ""
@@ -465,10 +451,10 @@ Friend Class frmRenameOptions
             LastLineNumber = 6
 
 
-            blnFound = False
+            noKeywordLeft = False
 
             'Parse for the date received
-            Do While blnFound = False
+            Do While noKeywordLeft = False
                 ' Each pass handles the first remaining keyword and replaces every identical copy
                 ' of it. The loop ends when none are left, so several keywords with different
                 ' formats are all handled.
@@ -494,18 +480,18 @@ Friend Class frmRenameOptions
                     ' Sample received date: one month before now.
                     dtprocessDate = dtprocessDate.AddMonths(-1)
                     GlobalShared.WriteToLog("ShowRenameIt", "Replacement Date: " & dtprocessDate.ToString(sDateFormat))
-                    sSender = dtprocessDate.ToString(sDateFormat)
+                    replacement = dtprocessDate.ToString(sDateFormat)
                     ' "/" and ":" cannot appear in a Windows file name, so both become "-". For
                     ' example, HH:mm shows 09:30 as 09-30.
-                    sSender = Replace(sSender, "/", "-")
-                    sSender = Replace(sSender, ":", "-")
+                    replacement = Replace(replacement, "/", "-")
+                    replacement = Replace(replacement, ":", "-")
 
                     ' CompareMethod.Text makes the replacement case-insensitive, to match the
                     ' case-insensitive IndexOf above.
-                    Filename = Replace(Filename, sInstruction, sSender, , , CompareMethod.Text)
+                    Filename = Replace(Filename, sInstruction, replacement, , , CompareMethod.Text)
 
                 Else
-                    blnFound = True
+                    noKeywordLeft = True
 
                 End If
             Loop
@@ -513,9 +499,9 @@ Friend Class frmRenameOptions
 
             LastLineNumber = 8
 
-            blnFound = False
+            noKeywordLeft = False
             'Parse for client submit date
-            Do While blnFound = False
+            Do While noKeywordLeft = False
                 If Not Filename.IndexOf("<client submit date", StringComparison.InvariantCultureIgnoreCase) < 0 Then
                     Dim iInstruct As Integer
                     Dim sInstruction As String
@@ -533,21 +519,21 @@ Friend Class frmRenameOptions
                     ' Sample submit date, also one month before now.
                     dtprocessDate = dtprocessDate.AddMonths(-1)
                     GlobalShared.WriteToLog("ShowRenameIt", "Replacement Date: " & dtprocessDate.ToString(sDateFormat))
-                    sSender = dtprocessDate.ToString(sDateFormat)
-                    sSender = Replace(sSender, "/", "-")
-                    sSender = Replace(sSender, ":", "-")
+                    replacement = dtprocessDate.ToString(sDateFormat)
+                    replacement = Replace(replacement, "/", "-")
+                    replacement = Replace(replacement, ":", "-")
 
-                    Filename = Replace(Filename, sInstruction, sSender, , , CompareMethod.Text)
+                    Filename = Replace(Filename, sInstruction, replacement, , , CompareMethod.Text)
 
                 Else
-                    blnFound = True
+                    noKeywordLeft = True
                 End If
             Loop
 
             LastLineNumber = 10
-            blnFound = False
+            noKeywordLeft = False
             'Parse for today's date
-            Do While blnFound = False
+            Do While noKeywordLeft = False
                 If Not Filename.IndexOf("<today date", StringComparison.InvariantCultureIgnoreCase) < 0 Then
                     Dim iInstruct As Integer
                     Dim sInstruction As String
@@ -564,14 +550,14 @@ Friend Class frmRenameOptions
                     ' Today's date is the real current time, with no offset.
                     dtprocessDate = System.DateTime.Now
                     GlobalShared.WriteToLog("ShowRenameIt", "Replacement Date: " & dtprocessDate.ToString(sDateFormat))
-                    sSender = dtprocessDate.ToString(sDateFormat)
-                    sSender = Replace(sSender, "/", "-")
-                    sSender = Replace(sSender, ":", "-")
+                    replacement = dtprocessDate.ToString(sDateFormat)
+                    replacement = Replace(replacement, "/", "-")
+                    replacement = Replace(replacement, ":", "-")
 
-                    Filename = Replace(Filename, sInstruction, sSender, , , CompareMethod.Text)
+                    Filename = Replace(Filename, sInstruction, replacement, , , CompareMethod.Text)
 
                 Else
-                    blnFound = True
+                    noKeywordLeft = True
                 End If
             Loop
 
@@ -580,103 +566,103 @@ Friend Class frmRenameOptions
             ' The plain keywords below are each replaced wherever they occur, case-insensitively.
             ' These run after the date loops.
             If Not InStr(1, Filename, "<sender name>", CompareMethod.Text) = 0 Then
-                sSender = "Bob Jones"
-                GlobalShared.WriteToLog("ShowRenameIt", "Sender Name: " & sSender)
-                Filename = Replace(Filename, "<sender name>", sSender, , , CompareMethod.Text)
+                replacement = "Bob Jones"
+                GlobalShared.WriteToLog("ShowRenameIt", "Sender Name: " & replacement)
+                Filename = Replace(Filename, "<sender name>", replacement, , , CompareMethod.Text)
             End If
             If Not InStr(1, Filename, "<sender address>", CompareMethod.Text) = 0 Then
-                sSender = "bob.jones@mycompany.com"
-                GlobalShared.WriteToLog("ShowRenameIt", "Sender Address: " & sSender)
-                Filename = Replace(Filename, "<sender address>", sSender, , , CompareMethod.Text)
+                replacement = "bob.jones@mycompany.com"
+                GlobalShared.WriteToLog("ShowRenameIt", "Sender Address: " & replacement)
+                Filename = Replace(Filename, "<sender address>", replacement, , , CompareMethod.Text)
             End If
             LastLineNumber = 14
 
             If Not InStr(1, Filename, "<to name>", CompareMethod.Text) = 0 Then
-                sSender = ""
+                replacement = ""
 
                 Dim seps As String() = {"; "}
                 ' The sample list is split on "; ". Empty entries are dropped.
                 Dim toNames() As String = "John Smith; Jenny Johnson; Don Williams; Rebbeca Brown".Split(seps, StringSplitOptions.RemoveEmptyEntries)
 
                 For iCounter = 0 To toNames.GetLength(0) - 1
-                    If sSender.Length = 0 Then
-                        sSender = toNames(iCounter)
+                    If replacement.Length = 0 Then
+                        replacement = toNames(iCounter)
                     Else
                         ' A name is added only while the current length plus the next name stays
                         ' under iTruncate, and the two-character separator is not counted.
                         ' Example: with iTruncate 30, a 20-character list and a 10-character name
                         ' give 30, which is not under 30, so the loop stops. The first name is
                         ' always taken, whatever its length.
-                        If sSender.Length + toNames(iCounter).Length < iTruncate Then
-                            sSender = sSender & "; " & toNames(iCounter)
+                        If replacement.Length + toNames(iCounter).Length < iTruncate Then
+                            replacement = replacement & "; " & toNames(iCounter)
                         Else
                             Exit For
                         End If
                     End If
                 Next
 
-                GlobalShared.WriteToLog("ShowRenameIt", "To Name: " & sSender)
-                Filename = Replace(Filename, "<to name>", sSender, , , CompareMethod.Text)
+                GlobalShared.WriteToLog("ShowRenameIt", "To Name: " & replacement)
+                Filename = Replace(Filename, "<to name>", replacement, , , CompareMethod.Text)
 
             End If
 
             LastLineNumber = 16
             If Not InStr(1, Filename, "<to address>", CompareMethod.Text) = 0 Then
-                sSender = ""
-                MyArray.Add("john.smith@mycompany.com")
-                MyArray.Add("jenny.johnson@mycompany.com")
-                MyArray.Add("don.williams@mycompany.com")
-                MyArray.Add("rebbeca.brown@mycompany.com")
+                replacement = ""
+                sampleAddresses.Add("john.smith@mycompany.com")
+                sampleAddresses.Add("jenny.johnson@mycompany.com")
+                sampleAddresses.Add("don.williams@mycompany.com")
+                sampleAddresses.Add("rebbeca.brown@mycompany.com")
 
 
-                For iCounter = 0 To MyArray.Count - 1
-                    If sSender.Length = 0 Then
-                        sSender = MyArray(iCounter)
+                For iCounter = 0 To sampleAddresses.Count - 1
+                    If replacement.Length = 0 Then
+                        replacement = sampleAddresses(iCounter)
                     Else
-                        Dim sDisplayname As String
-                        sDisplayname = MyArray(iCounter)
+                        Dim address As String
+                        address = sampleAddresses(iCounter)
                         ' Same length rule as for <to name>, applied to the sample addresses.
-                        If sSender.Length + sDisplayname.Length < iTruncate Then
-                            sSender = sSender & "; " & sDisplayname
+                        If replacement.Length + address.Length < iTruncate Then
+                            replacement = replacement & "; " & address
                         Else
                             Exit For
                         End If
                     End If
                 Next
 
-                GlobalShared.WriteToLog("ShowRenameIt", "To Address: " & sSender)
-                Filename = Replace(Filename, "<to address>", sSender, , , CompareMethod.Text)
+                GlobalShared.WriteToLog("ShowRenameIt", "To Address: " & replacement)
+                Filename = Replace(Filename, "<to address>", replacement, , , CompareMethod.Text)
 
             End If
 
             LastLineNumber = 18
             If Not InStr(1, Filename, "<sent on behalf of name>", CompareMethod.Text) = 0 Then
-                sSender = "Tom Davis"
-                GlobalShared.WriteToLog("ShowRenameIt", "Sent On Behalf Of Name: " & sSender)
-                Filename = Replace(Filename, "<sent on behalf of name>", sSender, , , CompareMethod.Text)
+                replacement = "Tom Davis"
+                GlobalShared.WriteToLog("ShowRenameIt", "Sent On Behalf Of Name: " & replacement)
+                Filename = Replace(Filename, "<sent on behalf of name>", replacement, , , CompareMethod.Text)
             End If
             LastLineNumber = 20
             If Not InStr(1, Filename, "<sent on behalf of address>", CompareMethod.Text) = 0 Then
-                sSender = "tom.davis@mycompany.com"
-                GlobalShared.WriteToLog("ShowRenameIt", "Sent On Behalf Of Address: " & sSender)
-                Filename = Replace(Filename, "<sent on behalf of address>", sSender, , , CompareMethod.Text)
+                replacement = "tom.davis@mycompany.com"
+                GlobalShared.WriteToLog("ShowRenameIt", "Sent On Behalf Of Address: " & replacement)
+                Filename = Replace(Filename, "<sent on behalf of address>", replacement, , , CompareMethod.Text)
             End If
 
             LastLineNumber = 22
             If Not InStr(1, Filename, "<subject>", CompareMethod.Text) = 0 Then
-                sSender = "RE: Here is the expense report for last month"
+                replacement = "RE: Here is the expense report for last month"
                 'replace any bad characters with nothing
-                sSender = CYSUtil.YSUtil_MakeValidFileName(sSender)
-                GlobalShared.WriteToLog("ShowRenameIt", "Subject: " & sSender)
-                Filename = Replace(Filename, "<subject>", sSender, , , CompareMethod.Text)
+                replacement = CYSUtil.YSUtil_MakeValidFileName(replacement)
+                GlobalShared.WriteToLog("ShowRenameIt", "Subject: " & replacement)
+                Filename = Replace(Filename, "<subject>", replacement, , , CompareMethod.Text)
             End If
 
             If Not InStr(1, Filename, "<conversation topic>", CompareMethod.Text) = 0 Then
                 ' Marker value only, reported if this step fails.
                 LastLineNumber = 4380
-                sSender = "Need expense report from last month"
-                GlobalShared.WriteToLog("ShowFoldersFromData", "Conversation Topic: " & sSender)
-                Filename = Replace(Filename, "<conversation topic>", sSender, , , CompareMethod.Text)
+                replacement = "Need expense report from last month"
+                GlobalShared.WriteToLog("ShowFoldersFromData", "Conversation Topic: " & replacement)
+                Filename = Replace(Filename, "<conversation topic>", replacement, , , CompareMethod.Text)
 
             End If
 
@@ -687,10 +673,10 @@ Friend Class frmRenameOptions
                 InstPos = Filename.IndexOf("<append attachment name>", StringComparison.OrdinalIgnoreCase)
                 If InstPos <> -1 Then
                     'remove any illegal characters for a file name
-                    sSender = CYSUtil.YSUtil_MakeValidFileName(System.IO.Path.GetFileNameWithoutExtension(AttachmentName))
-                    GlobalShared.WriteToLog("ShowRenameIt", "Replacement attachment save: " & sSender)
+                    replacement = CYSUtil.YSUtil_MakeValidFileName(System.IO.Path.GetFileNameWithoutExtension(AttachmentName))
+                    GlobalShared.WriteToLog("ShowRenameIt", "Replacement attachment save: " & replacement)
                     'The only step left is to replace the keyword with the attachment name regular method
-                    Filename = Replace(Filename, "<append attachment name>", sSender, , , CompareMethod.Text)
+                    Filename = Replace(Filename, "<append attachment name>", replacement, , , CompareMethod.Text)
                 End If
             End If
 
@@ -700,10 +686,10 @@ Friend Class frmRenameOptions
                 InstPos = Filename.IndexOf("<attachment name no ext>", StringComparison.OrdinalIgnoreCase)
                 If InstPos <> -1 Then
                     'remove any illegal characters for a file name
-                    sSender = CYSUtil.YSUtil_MakeValidFileName(System.IO.Path.GetFileNameWithoutExtension(AttachmentName))
-                    GlobalShared.WriteToLog("ShowRenameIt", "Replacement attachment save: " & sSender)
+                    replacement = CYSUtil.YSUtil_MakeValidFileName(System.IO.Path.GetFileNameWithoutExtension(AttachmentName))
+                    GlobalShared.WriteToLog("ShowRenameIt", "Replacement attachment save: " & replacement)
                     'The only step left is to replace the keyword with the attachment name regular method
-                    Filename = Replace(Filename, "<attachment name no ext>", sSender, , , CompareMethod.Text)
+                    Filename = Replace(Filename, "<attachment name no ext>", replacement, , , CompareMethod.Text)
                 End If
             End If
             LastLineNumber = 26
@@ -712,10 +698,10 @@ Friend Class frmRenameOptions
                 If InstPos <> -1 Then
 
                     'remove any illegal characters for a file name
-                    sSender = CYSUtil.YSUtil_MakeValidFileName(AttachmentName)
-                    GlobalShared.WriteToLog("ShowRenameIt", "Replacement attachment save: " & sSender)
+                    replacement = CYSUtil.YSUtil_MakeValidFileName(AttachmentName)
+                    GlobalShared.WriteToLog("ShowRenameIt", "Replacement attachment save: " & replacement)
                     'The only step left is to replace the keyword with the attachment name regular method
-                    Filename = Replace(Filename, "<attachment name>", sSender, , , CompareMethod.Text)
+                    Filename = Replace(Filename, "<attachment name>", replacement, , , CompareMethod.Text)
                 End If
             End If
             LastLineNumber = 28
@@ -793,9 +779,9 @@ PROC_ERR:
         GlobalShared.WriteToLog("ShowFoldersFromData", "ShowFoldersFromData Keywords: " & NewDir)
 
         LastLineNumber = 4
-        Dim blnFound As Boolean = False
+        Dim noKeywordLeft As Boolean = False
         'Parse for the date received
-        Do While blnFound = False
+        Do While noKeywordLeft = False
             If Not NewDir.IndexOf("<received date", StringComparison.InvariantCultureIgnoreCase) < 0 Then
                 Dim iInstruct As Integer
                 Dim sInstruction As String
@@ -826,16 +812,16 @@ PROC_ERR:
                 NewDir = Replace(NewDir, sInstruction, sReplacement, , , CompareMethod.Text)
 
             Else
-                blnFound = True
+                noKeywordLeft = True
             End If
         Loop
 
 
         LastLineNumber = 6
 
-        blnFound = False
+        noKeywordLeft = False
         'Parse for client submit date
-        Do While blnFound = False
+        Do While noKeywordLeft = False
             If Not NewDir.IndexOf("<client submit date", StringComparison.InvariantCultureIgnoreCase) < 0 Then
                 Dim iInstruct As Integer
                 Dim sInstruction As String
@@ -860,16 +846,16 @@ PROC_ERR:
                 NewDir = Replace(NewDir, sInstruction, sReplacement, , , CompareMethod.Text)
 
             Else
-                blnFound = True
+                noKeywordLeft = True
             End If
         Loop
 
 
         LastLineNumber = 8
 
-        blnFound = False
+        noKeywordLeft = False
         'Parse for today's date
-        Do While blnFound = False
+        Do While noKeywordLeft = False
             If Not NewDir.IndexOf("<today date", StringComparison.InvariantCultureIgnoreCase) < 0 Then
                 Dim iInstruct As Integer
                 Dim sInstruction As String
@@ -893,7 +879,7 @@ PROC_ERR:
                 NewDir = Replace(NewDir, sInstruction, sReplacement, , , CompareMethod.Text)
 
             Else
-                blnFound = True
+                noKeywordLeft = True
             End If
         Loop
 
@@ -964,10 +950,10 @@ PROC_ERR:
     ''' date;yyyyMMdd&gt;" gives "yyyyMMdd". With no ";" or more than one, it returns an empty
     ''' string, and DateTime.ToString then uses the general format.
     ''' </summary>
-    Private Function GetDateTimeFormat(ByVal SorceText As String) As String
+    Private Function GetDateTimeFormat(ByVal sourceText As String) As String
         ' Use a string array to hold the pieces returned from the method Split
         Dim sReturn As String = String.Empty
-        Dim sArrayStrings() As String = SorceText.Split(";")
+        Dim sArrayStrings() As String = sourceText.Split(";")
 
         If sArrayStrings.GetLength(0) = 2 Then
             sReturn = sArrayStrings(1)
@@ -982,10 +968,10 @@ PROC_ERR:
     ''' Returns the MD5 of the UTF-8 bytes of the text as lowercase hex, two characters per byte, so
     ''' 16 bytes give 32 characters.
     ''' </summary>
-    Private Function GetMD5FromString(ByVal MD5Str As String) As String
+    Private Function GetMD5FromString(ByVal plainText As String) As String
         Dim md5Obj As New MD5CryptoServiceProvider()
 
-        Dim bytesToHash() As Byte = Encoding.UTF8.GetBytes(MD5Str)
+        Dim bytesToHash() As Byte = Encoding.UTF8.GetBytes(plainText)
 
         'Compute hash from text
         bytesToHash = md5Obj.ComputeHash(bytesToHash)
@@ -1124,15 +1110,14 @@ PROC_ERR:
         End If
 
         On Error Resume Next
-        Dim Answer As MsgBoxResult
         Err.Clear()
 
         sNow = Now.ToString(sTestFormat)
 
         If Err.Number <> 0 Then
-            Answer = MsgBox("This is an invalid format.  Please refer to the help file to learn about the different formats.", vbOKOnly, "Invalid Format")
+            MsgBox("This is an invalid format.  Please refer to the help file to learn about the different formats.", vbOKOnly, "Invalid Format")
         Else
-            Answer = MsgBox("This is a valid format.  Current date and time in that format: " & sNow, vbOKOnly, "Valid Format")
+            MsgBox("This is a valid format.  Current date and time in that format: " & sNow, vbOKOnly, "Valid Format")
 
         End If
         Err.Clear()
@@ -1164,15 +1149,14 @@ PROC_ERR:
         End If
 
         On Error Resume Next
-        Dim Answer As MsgBoxResult
         Err.Clear()
 
         sNow = Now.ToString(sTestFormat)
 
         If Err.Number <> 0 Then
-            Answer = MsgBox("This is an invalid format.  Please refer to the help file to learn about the different formats.", vbOKOnly, "Invalid Format")
+            MsgBox("This is an invalid format.  Please refer to the help file to learn about the different formats.", vbOKOnly, "Invalid Format")
         Else
-            Answer = MsgBox("This is a valid format.  Current date and time in that format: " & sNow, vbOKOnly, "Valid Format")
+            MsgBox("This is a valid format.  Current date and time in that format: " & sNow, vbOKOnly, "Valid Format")
 
         End If
         Err.Clear()
@@ -1213,10 +1197,10 @@ PROC_ERR:
             End If
         End If
 
-        Dim DialogLoc As Integer = txtTemplateFolder.SelectionStart
+        Dim caretPos As Integer = txtTemplateFolder.SelectionStart
 
-        txtTemplateFolder.Text = txtTemplateFolder.Text.Insert(DialogLoc, sString)
+        txtTemplateFolder.Text = txtTemplateFolder.Text.Insert(caretPos, sString)
         ' Moves the caret past the inserted text, so the next keyword follows it.
-        txtTemplateFolder.SelectionStart = DialogLoc + (sString.Length)
+        txtTemplateFolder.SelectionStart = caretPos + (sString.Length)
     End Sub
 End Class

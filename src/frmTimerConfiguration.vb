@@ -373,7 +373,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
         LoadMonthDay()
 
-        LoadMonthWeekdayOccurence()
+        LoadMonthWeekdayOccurrence()
 
         LoadMonthWeekday()
 
@@ -411,7 +411,7 @@ ErrorHandler:
         cboMonthDay.SelectedIndex = selectedIndex - 1
     End Sub
 
-    Private Sub LoadMonthWeekdayOccurence()
+    Private Sub LoadMonthWeekdayOccurrence()
         cboMonthWeekdayOccurrence.Items.Clear()
         cboMonthWeekdayOccurrence.Items.Add("first")
         cboMonthWeekdayOccurrence.Items.Add("second")
@@ -575,8 +575,7 @@ ErrorHandler:
         If nextOccurrence > DateAndTime.Now Then
             Return nextOccurrence.ToShortDateString & " " & nextOccurrence.ToShortTimeString
         End If
-        Dim nextOccurence1 As String = RecurrenceGenerator.RecurrenceHelper.GetNextDateIfNotExpired(nextOccurrence, seriesInfo)
-        Return nextOccurence1
+        Return RecurrenceGenerator.RecurrenceHelper.GetNextDateIfNotExpired(nextOccurrence, seriesInfo)
 
 ErrorHandler:
         Dim msg As String = "Error occurred.  Reason: " & Err.Description
@@ -601,8 +600,8 @@ ErrorHandler:
         Dim customDate As New DateTime
         Dim repeatNum As Integer
         Dim adjustment As Integer
-        Dim monthlyPatterOnes As RecurrenceGenerator.MonthlySpecificDatePartOne
-        Dim monthlyPatterTwos As RecurrenceGenerator.MonthlySpecificDatePartTwo
+        Dim monthlyPatternPartOne As RecurrenceGenerator.MonthlySpecificDatePartOne
+        Dim monthlyPatternPartTwo As RecurrenceGenerator.MonthlySpecificDatePartTwo
         Dim delimiter As String() = {vbCrLf}
 
         If chkRepeatDaily.Checked = True Then
@@ -625,7 +624,7 @@ ErrorHandler:
             regenDateTime = dtpWeekyTime.Value
             selectedDate = New DateTime(regenDateTime.Year, regenDateTime.Month, regenDateTime.Day, regenDateTime.Hour, regenDateTime.Minute, 0)
             weeklyRecurrence = New RecurrenceGenerator.WeeklyRecurrenceSettings(selectedDate)
-            Dim par1 As Integer
+            Dim everyXWeeks As Integer
             selectedDays = New RecurrenceGenerator.SelectedDayOfWeekValues
             selectedDays.Monday = chkWeekMonday.Checked
             selectedDays.Tuesday = chkWeekTuesday.Checked
@@ -635,8 +634,8 @@ ErrorHandler:
             selectedDays.Saturday = chkWeekSaturday.Checked
             selectedDays.Sunday = chkWeekSunday.Checked
 
-            par1 = txtWeekOccurrence.Text
-            recurrenceValues = weeklyRecurrence.GetValues(par1, selectedDays)
+            everyXWeeks = txtWeekOccurrence.Text
+            recurrenceValues = weeklyRecurrence.GetValues(everyXWeeks, selectedDays)
 
         ElseIf chkRepeatMonthly.Checked = True Then
             regenDateTime = dtpMonthyTime.Value
@@ -644,21 +643,21 @@ ErrorHandler:
             monthlyRecurrence = New RecurrenceGenerator.MonthlyRecurrenceSettings(selectedDate)
             If optMonthDay.Checked = True Then
                 Dim monthOccurrence As Integer
-                Dim daysInCycle As Integer
+                Dim dayOfMonth As Integer
                 monthOccurrence = txtMonthOccurrence.Text
                 ' The day of the month comes from the combo text, so "15" gives 15.
-                daysInCycle = cboMonthDay.Text
-                recurrenceValues = monthlyRecurrence.GetValues(daysInCycle, monthOccurrence)
+                dayOfMonth = cboMonthDay.Text
+                recurrenceValues = monthlyRecurrence.GetValues(dayOfMonth, monthOccurrence)
             Else
                 Dim monthOccurrence As Integer
                 monthOccurrence = txtMonthOccurrence.Text
                 ' The combo index is cast directly to the enum. This is the same mapping Load uses
                 ' when it sets SelectedIndex.
-                monthlyPatterOnes = cboMonthWeekdayOccurrence.SelectedIndex
-                monthlyPatterTwos = cboMonthWeekday.SelectedIndex
+                monthlyPatternPartOne = cboMonthWeekdayOccurrence.SelectedIndex
+                monthlyPatternPartTwo = cboMonthWeekday.SelectedIndex
                 adjustment = txtMonthlyAdjustment.Text
                 monthlyRecurrence.AdjustmentValue = adjustment
-                recurrenceValues = monthlyRecurrence.GetValues(monthlyPatterOnes, monthlyPatterTwos, monthOccurrence)
+                recurrenceValues = monthlyRecurrence.GetValues(monthlyPatternPartOne, monthlyPatternPartTwo, monthOccurrence)
             End If
 
         ElseIf chkRepeatYearly.Checked = True Then
