@@ -153,16 +153,16 @@ ErrorHandler:
 
             On Error GoTo ErrorHandler
 
-            Dim tmpObject As Object
+            Dim childControl As Object
             Dim theStep As Integer
 
             theStep = 2
 
             '' enable and disable controls as appropriate.
-            For Each tmpObject In Me.Controls
+            For Each childControl In Me.Controls
                 ' Only direct children are touched. Here that is vsIndexTab1, and disabling it
                 ' disables every tab page and button inside it.
-                tmpObject.Enabled = Value
+                childControl.Enabled = Value
             Next
 
             Exit Property
@@ -233,9 +233,9 @@ ErrorHandler:
         End If
 
         If theMessage = "ModuleConfiguredCorrectly" Then
-            Dim tmp1 As String
-            tmp1 = GetSetting(YSUtil_GetAppTitle(), "SaveAsPDFPro", "SavePath", "")
-            If Trim(tmp1) = "" Then
+            Dim savePath As String
+            savePath = GetSetting(YSUtil_GetAppTitle(), "SaveAsPDFPro", "SavePath", "")
+            If Trim(savePath) = "" Then
                 SendPropMessage = "yes"
             End If
             Exit Function
@@ -272,8 +272,8 @@ ErrorHandler:
     ''' </summary>
     Private Sub EditButtonRule(ruleName As String)
         Dim iRule As Integer
-        Dim tmpRule As SaveAsPDFShared.CRule
-        Dim tmpRules As SaveAsPDFShared.CRules
+        Dim rule As SaveAsPDFShared.CRule
+        Dim rules As SaveAsPDFShared.CRules
         Dim theRuleExists As Boolean
         Dim theRuleIsNew As Boolean
 
@@ -281,49 +281,49 @@ ErrorHandler:
 
         Dim theStep As Integer = 2
 
-        tmpRules = New SaveAsPDFShared.CRules
-        If tmpRules.Load("") = False Then
+        rules = New SaveAsPDFShared.CRules
+        If rules.Load("") = False Then
             Exit Sub
         End If
 
-        tmpRule = Nothing
+        rule = Nothing
         theRuleIsNew = False
         theRuleExists = False
 
-        ' If two rules share a tag, the first one wins. tmpRule is reset on each miss, so it is
+        ' If two rules share a tag, the first one wins. rule is reset on each miss, so it is
         ' Nothing after the loop unless a match was found.
-        For iRule = 0 To tmpRules.Count - 1
+        For iRule = 0 To rules.Count - 1
 
-            tmpRule = tmpRules.Item(iRule)
-            If tmpRule.Tag = ruleName Then
+            rule = rules.Item(iRule)
+            If rule.Tag = ruleName Then
                 theRuleExists = True
                 Exit For
             End If
-            tmpRule = Nothing
+            rule = Nothing
 
         Next iRule
 
         If Not theRuleExists Then
-            tmpRule = New SaveAsPDFShared.CRule
-            tmpRule.Enabled = True
+            rule = New SaveAsPDFShared.CRule
+            rule.Enabled = True
             ' The new id is one past the current count, e.g. 3 stored rules give RuleId 4.
-            tmpRule.RuleId = tmpRules.Count + 1
-            tmpRule.Tag = ruleName
+            rule.RuleId = rules.Count + 1
+            rule.Tag = ruleName
             ' Each button's rule starts with the output mode that button stands for; all other
             ' options are left as a new CRule has them. A tag not listed here gets no mode flag
             ' set.
             If ruleName = "Save As PDF (toolbar button)" Then
-                tmpRule.PDFFileOptionsSaveAllAsOneWanted = True
+                rule.PDFFileOptionsSaveAllAsOneWanted = True
             Else
                 If ruleName = "Save As PDF Portfolio (toolbar button)" Then
-                    tmpRule.PDFFileOptionsSaveAllAsOneWanted = False
-                    tmpRule.PDFFileOptionsPortfolioWanted = True
+                    rule.PDFFileOptionsSaveAllAsOneWanted = False
+                    rule.PDFFileOptionsPortfolioWanted = True
                 Else
                     If ruleName = "Windows Monolithic Conversion (options button)" Then
-                        tmpRule.PDFFileOptionsMonolithicFileWanted = True
+                        rule.PDFFileOptionsMonolithicFileWanted = True
                     Else
                         If ruleName = "Windows PDF Portfolio Conversion (options button)" Then
-                            tmpRule.PDFFileOptionsPortfolioWanted = True
+                            rule.PDFFileOptionsPortfolioWanted = True
                         End If
                     End If
                 End If
@@ -331,33 +331,31 @@ ErrorHandler:
             theRuleIsNew = True
         End If
 
-        WriteToLog("EditButtonRule", "Rule: " & tmpRule.Tag & "; IsNew: " & theRuleIsNew)
+        WriteToLog("EditButtonRule", "Rule: " & rule.Tag & "; IsNew: " & theRuleIsNew)
 
         '// put SaveAsPDFPro in edit mode
         Dim frmEditRule As frmEditRule = New frmEditRule()
-        Dim tmpEngine As ElnetoInterfaceEngine.IEngineAPI
         Dim tmpResult As System.Windows.Forms.DialogResult
+        frmEditRule.LangStrings = m_langStrings
         ' m_host must already be set by SetHost; if it is Nothing this late-bound call raises and
         ' the handler shows the error.
-        tmpEngine = m_host.engine
-        frmEditRule.LangStrings = m_langStrings
-        frmEditRule.Engine = tmpEngine
+        frmEditRule.Engine = m_host.engine
 
-        frmEditRule.Rule = tmpRule
+        frmEditRule.Rule = rule
         frmEditRule.RuleIsNew = theRuleIsNew
 
         tmpResult = frmEditRule.ShowDialog()
 
         ' Either the standard dialog result or the form's own Result counts as acceptance. A new
         ' rule joins the collection only here, so cancelling a new rule stores nothing. Edits to
-        ' an existing rule are also not stored on cancel, because tmpRules is loaded fresh into a
+        ' an existing rule are also not stored on cancel, because rules is loaded fresh into a
         ' local on each call and only saved here.
         If tmpResult = Windows.Forms.DialogResult.OK Or frmEditRule.Result = MsgBoxResult.Ok Then
             If theRuleIsNew Then
-                tmpRules.Add(tmpRule)
+                rules.Add(rule)
             End If
 
-            tmpRules.Save("")
+            rules.Save("")
         End If
 
         Exit Sub
@@ -679,8 +677,8 @@ ErrorHandler:
             SaveFileDialog1.InitialDirectory = suggestedFolder
         End If
 
-        Dim openDlgResult As System.Windows.Forms.DialogResult = SaveFileDialog1.ShowDialog
-        If openDlgResult = Windows.Forms.DialogResult.OK Then
+        Dim saveDlgResult As System.Windows.Forms.DialogResult = SaveFileDialog1.ShowDialog
+        If saveDlgResult = Windows.Forms.DialogResult.OK Then
             SaveAsXML = SaveFileDialog1.FileName
             mruFolderPath = System.IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
             SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDFPro", "SaveAsMRUPath", mruFolderPath)

@@ -16,11 +16,11 @@ Partial Public Class frmEditRule
         ' Any Outlook error jumps to the message box. Rule fields assigned before the failing line
         ' keep their new values.
         On Error GoTo HandleError
-        Dim myOlbNameSpace As Outlook.NameSpace
+        Dim outlookNamespace As Outlook.NameSpace
         Dim myFolder As Outlook.MAPIFolder
 
-        myOlbNameSpace = m_olApp.GetNamespace("MAPI")
-        myFolder = myOlbNameSpace.PickFolder()
+        outlookNamespace = m_olApp.GetNamespace("MAPI")
+        myFolder = outlookNamespace.PickFolder()
 
         ' PickFolder returns Nothing when the user cancels. In that case the rule and the text box
         ' stay unchanged.
@@ -38,7 +38,7 @@ Partial Public Class frmEditRule
             SetDirty()
         End If
         myFolder = Nothing
-        myOlbNameSpace = Nothing
+        outlookNamespace = Nothing
 
         Exit Sub
 HandleError:
@@ -118,22 +118,19 @@ HandleError:
         SetDirty()
     End Sub
 
-    ''' <summary>
-    ''' The Handles clause, not the method name, binds these handlers to the footer font controls.
-    ''' </summary>
-    Private Sub cmbFontName_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboActionsWatermarkFooterFont.TextChanged
+    Private Sub cboActionsWatermarkFooterFont_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboActionsWatermarkFooterFont.TextChanged
         SetDirty()
     End Sub
 
-    Private Sub cmbSize_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboActionsWatermarkFooterFontSize.TextChanged
+    Private Sub cboActionsWatermarkFooterFontSize_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboActionsWatermarkFooterFontSize.TextChanged
         SetDirty()
     End Sub
 
-    Private Sub chkBold_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkdActionsWatermarkFooterFontBold.Click
+    Private Sub chkdActionsWatermarkFooterFontBold_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkdActionsWatermarkFooterFontBold.Click
         SetDirty()
     End Sub
 
-    Private Sub chkItalic_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkActionsWatermarkFooterFontItalic.Click
+    Private Sub chkActionsWatermarkFooterFontItalic_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkActionsWatermarkFooterFontItalic.Click
         SetDirty()
     End Sub
 
@@ -236,7 +233,7 @@ HandleError:
     End Sub
 
     Private Sub cmdPDFFileOptionsMonolithicFileWanted_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPDFFileOptionsMonolithicFileWanted.Click
-        Dim strResult As DialogResult
+        Dim dlgResult As DialogResult
         Dim PathOnly As String = String.Empty
         Dim FileOnly As String = String.Empty
         Dim NewFile As String
@@ -265,8 +262,8 @@ HandleError:
         ' created.
         OpenFileDialog1.CheckFileExists = False
 
-        strResult = OpenFileDialog1.ShowDialog()
-        If strResult = DialogResult.OK Then
+        dlgResult = OpenFileDialog1.ShowDialog()
+        If dlgResult = DialogResult.OK Then
             NewFile = OpenFileDialog1.FileName
         End If
 
@@ -340,7 +337,7 @@ HandleError:
     End Sub
 
     Private Sub cmdPortfolioSettingsChooseFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPortfolioSettingsChooseFile.Click
-        Dim strResult As DialogResult
+        Dim dlgResult As DialogResult
         Dim PathOnly As String = String.Empty
         Dim FileOnly As String = String.Empty
         Dim NewFile As String
@@ -365,8 +362,8 @@ HandleError:
         OpenFileDialog1.Filter = "PDF Files (*.pdf)|*.pdf|All Files (*.*)|*.*"
         OpenFileDialog1.CheckFileExists = False
 
-        strResult = OpenFileDialog1.ShowDialog()
-        If strResult = DialogResult.OK Then
+        dlgResult = OpenFileDialog1.ShowDialog()
+        If dlgResult = DialogResult.OK Then
             NewFile = OpenFileDialog1.FileName
         End If
 
@@ -379,7 +376,7 @@ HandleError:
     End Sub
 
     Private Sub cmdActionsExecuteCustom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdActionsExecuteCustom.Click
-        Dim strResult As DialogResult
+        Dim dlgResult As DialogResult
         Dim sFile As String
 
         sFile = ""
@@ -398,8 +395,8 @@ HandleError:
         ' Unlike the PDF pickers, the program must already exist.
         OpenFileDialog1.CheckFileExists = True
 
-        strResult = OpenFileDialog1.ShowDialog()
-        If strResult = DialogResult.OK Then
+        dlgResult = OpenFileDialog1.ShowDialog()
+        If dlgResult = DialogResult.OK Then
             sFile = OpenFileDialog1.FileName
         End If
 
@@ -437,11 +434,11 @@ HandleError:
 
     Private Sub cmdExceptionsChooseFolder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdExceptionsChooseFolder.Click
         On Error GoTo HandleError
-        Dim myOlbNameSpace As Outlook.NameSpace
+        Dim outlookNamespace As Outlook.NameSpace
         Dim myFolder As Outlook.MAPIFolder
 
-        myOlbNameSpace = m_olApp.GetNamespace("MAPI")
-        myFolder = myOlbNameSpace.PickFolder()
+        outlookNamespace = m_olApp.GetNamespace("MAPI")
+        myFolder = outlookNamespace.PickFolder()
 
         If Not (myFolder Is Nothing) Then
             m_rule.ExceptionsMoveToFolderName = myFolder.FolderPath
@@ -451,7 +448,7 @@ HandleError:
             SetDirty()
         End If
         myFolder = Nothing
-        myOlbNameSpace = Nothing
+        outlookNamespace = Nothing
 
         Exit Sub
 HandleError:
@@ -468,7 +465,7 @@ HandleError:
             Dim fontName As String = FontDialog.Font.Name
             ' Items.IndexOf needs an exact, case-sensitive match. A name differing only in case is
             ' added as a separate entry.
-            If FindItemInCombox(cboActionsWatermarkFooterFont, fontName) = False Then
+            If FindItemInComboBox(cboActionsWatermarkFooterFont, fontName) = False Then
                 cboActionsWatermarkFooterFont.Items.Add(fontName)
             End If
             cboActionsWatermarkFooterFont.Text = fontName
@@ -477,20 +474,21 @@ HandleError:
             ' of 10.5 becomes "10" and 11.5 becomes "12", so the size combo only ever holds whole
             ' numbers.
             Dim sizeString As String = CInt(FontDialog.Font.Size).ToString()
-            If FindItemInCombox(cboActionsWatermarkFooterFontSize, sizeString) = False Then
+            If FindItemInComboBox(cboActionsWatermarkFooterFontSize, sizeString) = False Then
                 cboActionsWatermarkFooterFontSize.Items.Add(sizeString)
             End If
             cboActionsWatermarkFooterFontSize.Text = sizeString
 
             ' Setting Checked in code does not raise Click, so these two assignments do not reach
-            ' chkBold_Click or chkItalic_Click, and a style change alone is marked here.
+            ' chkdActionsWatermarkFooterFontBold_Click or chkActionsWatermarkFooterFontItalic_Click,
+            ' and a style change alone is marked here.
             chkdActionsWatermarkFooterFontBold.Checked = FontDialog.Font.Bold
             chkActionsWatermarkFooterFontItalic.Checked = FontDialog.Font.Italic
             SetDirty()
         End If
     End Sub
 
-    Private Function FindItemInCombox(ByVal cmb As ToolStripComboBox, ByVal item As String) As Boolean
+    Private Function FindItemInComboBox(ByVal cmb As ToolStripComboBox, ByVal item As String) As Boolean
         Dim itemIndex = cmb.Items.IndexOf(item)
         If itemIndex >= 0 Then
             'Found
@@ -501,7 +499,7 @@ HandleError:
         End If
     End Function
 
-    Private Sub btnTimerConfiguration_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdTimerConfiguration.Click
+    Private Sub cmdTimerConfiguration_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdTimerConfiguration.Click
         Dim myFrmTimerConfiguration As New frmTimerConfiguration
         myFrmTimerConfiguration.Rule = m_rule
         myFrmTimerConfiguration.ShowDialog()
@@ -525,7 +523,7 @@ HandleError:
         SetDirty()
     End Sub
 
-    Private Sub txt_CustomActionsURL_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustomActionsURL.TextChanged
+    Private Sub txtCustomActionsURL_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustomActionsURL.TextChanged
         SetDirty()
     End Sub
 

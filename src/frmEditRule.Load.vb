@@ -190,7 +190,6 @@ Partial Public Class frmEditRule
             chkPDFFileOptionsAutomaticRenameWanted.Checked = m_rule.PDFFileOptionsRenameWanted
             chkPDFFileOptionsAutomaticFoldersWanted.Checked = m_rule.PDFFileOptionsFolderWanted
 
-            ' DIRECTIVE 80 - COMPLETED
             chkPDFFileOptionsNativeAttachmentsAlwaysWanted.Checked = m_rule.PDFFileOptionsNativeAttachmentsAlwaysWanted
 
             chkPDFFileOptionsSaveAsPDFWanted.Checked = m_rule.PDFFileOptionsSaveAsPDFFormatWanted
@@ -277,7 +276,7 @@ Partial Public Class frmEditRule
                     End If
                 End If
                 chkActionsCategorySuccessfulWanted.Checked = m_rule.ActionsCategorySuccessfulWanted
-                cboActionsCategoriesSuccessful.Text = m_rule.ActionsCategoriesSuccessful ' Directive #229
+                cboActionsCategoriesSuccessful.Text = m_rule.ActionsCategoriesSuccessful
 
                 chkActionsCategoryFailureWanted.Checked = m_rule.ActionsCategoryFailureWanted
                 cboActionsCategoryFailure.Text = m_rule.ActionsCategoriesFailure
@@ -304,7 +303,7 @@ Partial Public Class frmEditRule
 
             ' A font missing from the list is added first, so that the stored name can be shown as
             ' the current text.
-            If FindItemInCombox(Me.cboActionsWatermarkFooterFont, m_rule.ActionsWatermarkFooterFont) = False Then
+            If FindItemInComboBox(Me.cboActionsWatermarkFooterFont, m_rule.ActionsWatermarkFooterFont) = False Then
                 cboActionsWatermarkFooterFont.Items.Add(m_rule.ActionsWatermarkFooterFont)
             End If
 
@@ -520,8 +519,8 @@ ErrHandler:
         cboActionsWatermarkFooterLeft.AddItem("-None-")
         cboActionsWatermarkFooterLeft.AddItem("Filename")
         cboActionsWatermarkFooterLeft.AddItem("Filename + Ext")
-        cboActionsWatermarkFooterLeft.AddItem("Page Number")                'Directive 74
-        cboActionsWatermarkFooterLeft.AddItem("Page Text + Page Number")    'Directive 74
+        cboActionsWatermarkFooterLeft.AddItem("Page Number")
+        cboActionsWatermarkFooterLeft.AddItem("Page Text + Page Number")
         cboActionsWatermarkFooterLeft.AddItem("Bates Number")
         cboActionsWatermarkFooterLeft.AddItem("Custom Text 1")
         cboActionsWatermarkFooterLeft.AddItem("Custom Text 2")
@@ -535,12 +534,12 @@ ErrHandler:
         cboActionsWatermarkFooterCenter.AddItem("-None-")
         cboActionsWatermarkFooterCenter.AddItem("Filename")
         cboActionsWatermarkFooterCenter.AddItem("Filename + ext")
-        cboActionsWatermarkFooterCenter.AddItem("Page Number")              'Directive 74
-        cboActionsWatermarkFooterCenter.AddItem("Page Text + Page Number")  'Directive 74
+        cboActionsWatermarkFooterCenter.AddItem("Page Number")
+        cboActionsWatermarkFooterCenter.AddItem("Page Text + Page Number")
         cboActionsWatermarkFooterCenter.AddItem("Bates Number")
         cboActionsWatermarkFooterCenter.AddItem("Custom Text 1")
         cboActionsWatermarkFooterCenter.AddItem("Custom Text 2")
-        cboActionsWatermarkFooterCenter.Text = m_rule.ActionsWatermarkFooterCenter  'Directive 122
+        cboActionsWatermarkFooterCenter.Text = m_rule.ActionsWatermarkFooterCenter
 
     End Sub
 
@@ -550,12 +549,12 @@ ErrHandler:
         cboActionsWatermarkFooterRight.AddItem("-None-")
         cboActionsWatermarkFooterRight.AddItem("Filename")
         cboActionsWatermarkFooterRight.AddItem("Filename + ext")
-        cboActionsWatermarkFooterRight.AddItem("Page Number")             'Directive 74
-        cboActionsWatermarkFooterRight.AddItem("Page Text + Page Number") 'Directive 74
+        cboActionsWatermarkFooterRight.AddItem("Page Number")
+        cboActionsWatermarkFooterRight.AddItem("Page Text + Page Number")
         cboActionsWatermarkFooterRight.AddItem("Bates Number")
         cboActionsWatermarkFooterRight.AddItem("Custom Text 1")
         cboActionsWatermarkFooterRight.AddItem("Custom Text 2")
-        cboActionsWatermarkFooterRight.Text = m_rule.ActionsWatermarkFooterRight    'Directive 122
+        cboActionsWatermarkFooterRight.Text = m_rule.ActionsWatermarkFooterRight
 
     End Sub
 
@@ -604,8 +603,8 @@ ErrHandler:
 
     Private Sub LoadWatermarkFont()
 
-        FindItemInCombox(cboActionsWatermarkFooterFont, m_rule.ActionsWatermarkFooterFont)
-        FindItemInCombox(cboActionsWatermarkFooterFontSize, m_rule.ActionsWatermarkFooterFontSize)
+        FindItemInComboBox(cboActionsWatermarkFooterFont, m_rule.ActionsWatermarkFooterFont)
+        FindItemInComboBox(cboActionsWatermarkFooterFontSize, m_rule.ActionsWatermarkFooterFontSize)
         chkdActionsWatermarkFooterFontBold.Checked = m_rule.ActionsWatermarkFooterFontBold
         chkActionsWatermarkFooterFontItalic.Checked = m_rule.ActionsWatermarkFooterFontItalic
         cboActionsWatermarkFooterLeft.Text = m_rule.ActionsWatermarkFooterLeft

@@ -149,20 +149,20 @@ Partial Public Class frmEditRule
         ' A new collection replaces the old one, so folders removed in the picker do not survive
         ' the save.
         Dim monitoredFolderList = New COutlookFolders
-        Dim listMonitorKey As KeyValuePair(Of String, CFolder)
-        Dim listMonitorValue As CFolder
+        Dim folderEntry As KeyValuePair(Of String, CFolder)
+        Dim folder As CFolder
         Dim olFolder As COutlookFolder  'folder being saved
         ' i is the row index into lstFolderName and starts at 0. Row i must belong to the i-th
         ' entry of m_synchronizeFolderList. This holds because both folder pickers refill the list
         ' in that same enumeration order, so any other way of filling lstFolderName must keep the
         ' two in step.
-        For Each listMonitorKey In m_synchronizeFolderList
-            listMonitorValue = listMonitorKey.Value
+        For Each folderEntry In m_synchronizeFolderList
+            folder = folderEntry.Value
 
             olFolder = New COutlookFolder
-            olFolder.Name = listMonitorValue.Name
-            olFolder.StoreId = listMonitorValue.StoreId
-            olFolder.EntryId = listMonitorValue.EntryId
+            olFolder.Name = folder.Name
+            olFolder.StoreId = folder.StoreId
+            olFolder.EntryId = folder.EntryId
             olFolder.FullPathName = lstFolderName.GetItemText(i, 0)
             monitoredFolderList.Add(olFolder)
             olFolder = Nothing
@@ -259,9 +259,9 @@ Partial Public Class frmEditRule
         m_rule.ActionsCategoriesFailure = cboActionsCategoryFailure.Text
         ' Mark as read stores 0. Any other choice stores 1.
         If optActionsPostProcessMarkAsRead.Checked Then
-            m_rule.ActionsPostProcessEmail = 0
+            m_rule.ActionsPostProcessEmail = OutlookEmailProcessingStatus.MarkAsRead
         Else
-            m_rule.ActionsPostProcessEmail = 1
+            m_rule.ActionsPostProcessEmail = OutlookEmailProcessingStatus.MarkAsUnread
         End If
         m_rule.ActionsPrintWanted = chkActionsPrintWanted.Checked
         m_rule.ActionsAutoPrintProRule = cboActionsAutoPrintProRules.Text
@@ -341,10 +341,10 @@ ErrorHandler:
         Dim strTitle = "Select the folder to monitor:"
         ' The grid is rebuilt only when the picker returns True. On False, lstFolderName,
         ' m_warningPromptWanted and the dirty state are left unchanged.
-        Dim doSubFolders = pf.PickOutlookFolders(m_olApp, False, m_synchronizeFolderList, strTitle, "")
+        Dim foldersPicked = pf.PickOutlookFolders(m_olApp, False, m_synchronizeFolderList, strTitle, "")
         pf = Nothing
 
-        If doSubFolders Then
+        If foldersPicked Then
 
             intStep = 4
             'Fill the monitored folders list
@@ -381,7 +381,7 @@ ErrorHandler:
         Exit Sub
 
 ErrorHandler:
-        CYSUtil.YSUtil_MsgBox("Error occurred at line " & CStr(intStep) & ".  Reason: " & Err.Description,
+        CYSUtil.YSUtil_MsgBox("Error occurred at line " & intStep & ".  Reason: " & Err.Description,
                               0, "SaveAsPDFPro.ChooseSingleFolderClick")
     End Sub
     Private Sub cmdChooseMultiFolder_Click(sender As Object, e As EventArgs) Handles cmdChooseMultiFolder.Click
@@ -390,11 +390,11 @@ ErrorHandler:
         Dim strTitle = "Select the folders to monitor:"
         ' Same as the single-folder picker, but with multi-select and without logging when a
         ' folder cannot be fetched.
-        Dim doWork = pf.PickOutlookFolders(m_olApp, True, m_synchronizeFolderList, strTitle, "")
+        Dim foldersPicked = pf.PickOutlookFolders(m_olApp, True, m_synchronizeFolderList, strTitle, "")
         pf = Nothing
 
         'Do the work of retrieving info if the selection returned True
-        If doWork Then
+        If foldersPicked Then
 
             lstFolderName.ClearItems()
 

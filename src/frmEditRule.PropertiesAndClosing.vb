@@ -95,7 +95,7 @@ Partial Public Class frmEditRule
                         End If
 
                     Case MsgBoxResult.No
-                        'CORE-85 tell our parent the form has been closed by the user.
+                        'tell our parent the form has been closed by the user.
                         m_result = MsgBoxResult.Cancel
                         RaiseEvent AllDone(m_result)
 
@@ -107,7 +107,7 @@ Partial Public Class frmEditRule
 
                 End Select
             Else
-                'CORE-85 tell our parent the form has been closed by the user.
+                'tell our parent the form has been closed by the user.
                 m_result = MsgBoxResult.Cancel
                 RaiseEvent AllDone(m_result)
             End If

@@ -80,7 +80,7 @@ Public Class frmGridRules
 
 
     Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
-        Dim m_lineNumber As Integer = 2
+        Dim lineNumber As Integer = 2
 
         'Cancel any changes necessary
 
@@ -90,19 +90,19 @@ Public Class frmGridRules
         ' to put the opening copy back rather than just close. The restore runs only while OK is
         ' enabled.
         If Me.cmdOk.Enabled Then
-            m_lineNumber = 4
+            lineNumber = 4
 
             Dim ActualFile As String = SaveAsPDFPro.SaveAsPDFShared.CRules.FetchRulesLocation()
             ' The backup is the one Load made, so a restore finds it on any later day too. When
             ' Load could not make it, the rules file is left as it is.
             Dim BackupFile As String = m_backupFile
 
-            m_lineNumber = 6
+            lineNumber = 6
             If System.IO.File.Exists(BackupFile) Then
-                m_lineNumber = 8
+                lineNumber = 8
                 System.IO.File.Copy(BackupFile, ActualFile, True)
             ElseIf m_rulesFileMissingAtLoad Then
-                m_lineNumber = 10
+                lineNumber = 10
                 ' There was no rules file when the window opened, so removing the file returns to
                 ' that state. File.Delete does not fail when the file is already gone.
                 System.IO.File.Delete(ActualFile)
@@ -116,34 +116,34 @@ Public Class frmGridRules
         Exit Sub
 
 Err_Handler:
-        Dim m_errMssg As String = "Error occurred at line " & m_lineNumber & ".  Reason: " & Err.Description
-        ElnetoShared.CYSUtil.YSUtil_MsgBox(m_errMssg, MsgBoxResult.Ok, "SaveAsPDFPro.frmGridRules.Load")
+        Dim errMsg As String = "Error occurred at line " & lineNumber & ".  Reason: " & Err.Description
+        ElnetoShared.CYSUtil.YSUtil_MsgBox(errMsg, MsgBoxResult.Ok, "SaveAsPDFPro.frmGridRules.Load")
     End Sub
 
     Private Sub frmGridRules_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Dim m_lineNumber As Integer
+        Dim lineNumber As Integer
 
         On Error GoTo Err_Handler
 
         ElnetoShared.CYSUtil.YSUtil_SetTheme(Me)
 
-        m_lineNumber = 2
+        lineNumber = 2
         InitializeGrid()
 
         FillGrid()
 
-        m_lineNumber = 4
+        lineNumber = 4
 
         ' The backup is taken after the grid is filled. InitializeGrid and FillGrid handle their
         ' own errors, so a grid failure does not stop the backup.
         Dim ActualFile As String = SaveAsPDFPro.SaveAsPDFShared.CRules.FetchRulesLocation()
         m_rulesFileMissingAtLoad = Not System.IO.File.Exists(ActualFile)
         If Not m_rulesFileMissingAtLoad Then
-            m_lineNumber = 6
+            lineNumber = 6
             Dim BackupFile As String = "Save As PDF Pro Rules Backup - " & DateTime.Today.ToString("yyyy-MM-dd") & ".xml"
             BackupFile = ElnetoShared.CYSUtil.YSUtil_GetAppDataFolder() & BackupFile
 
-            m_lineNumber = 8
+            lineNumber = 8
             ' Overwrite is on, so opening the window again on the same day replaces the earlier
             ' backup with the file as it is now.
             System.IO.File.Copy(ActualFile, BackupFile, True)
@@ -155,8 +155,8 @@ Err_Handler:
         Exit Sub
 
 Err_Handler:
-        Dim m_errMssg As String = "Error occurred at line " & m_lineNumber & ".  Reason: " & Err.Description
-        ElnetoShared.CYSUtil.YSUtil_MsgBox(m_errMssg, MsgBoxResult.Ok, "SaveAsPDFPro.frmGridRules.Load")
+        Dim errMsg As String = "Error occurred at line " & lineNumber & ".  Reason: " & Err.Description
+        ElnetoShared.CYSUtil.YSUtil_MsgBox(errMsg, MsgBoxResult.Ok, "SaveAsPDFPro.frmGridRules.Load")
     End Sub
 
     Private Sub InitializeGrid()
@@ -165,7 +165,7 @@ Err_Handler:
         grdRules.Clear(C1.Win.C1FlexGrid.ClearFlags.UserData)
         ' This must equal m_colLast + 1, because the column constants index straight into this
         ' collection.
-        grdRules.Cols.Count = 8
+        grdRules.Cols.Count = m_colLast + 1
         grdRules.Rows.Count = 1
         grdRules.Rows.Fixed = 1
 
@@ -235,8 +235,8 @@ Err_Handler:
         Exit Sub
 
 Err_Handler:
-        Dim m_errMssg As String = "Error occurred.  Reason: " & Err.Description
-        ElnetoShared.CYSUtil.YSUtil_MsgBox(m_errMssg, MsgBoxResult.Ok, "SaveAsPDFProfrmGridRules.InitializeGrid")
+        Dim errMsg As String = "Error occurred.  Reason: " & Err.Description
+        ElnetoShared.CYSUtil.YSUtil_MsgBox(errMsg, MsgBoxResult.Ok, "SaveAsPDFProfrmGridRules.InitializeGrid")
     End Sub
 
 
@@ -256,33 +256,33 @@ Err_Handler:
             ' Row 0 is the fixed header, so rule index i sits in row i + 1 and the row count is
             ' the rule count plus one.
             grdRules.Rows.Count = m_rules.Count() + 1
-            Dim m_rule As SaveAsPDFPro.SaveAsPDFShared.CRule
-            For RulesCount = 0 To m_rules.Count() - 1
-                m_rule = m_rules.Item(RulesCount)
-                Dim m_row As Integer = RulesCount + 1
+            Dim rule As SaveAsPDFPro.SaveAsPDFShared.CRule
+            For ruleIndex = 0 To m_rules.Count() - 1
+                rule = m_rules.Item(ruleIndex)
+                Dim row As Integer = ruleIndex + 1
                 ' This shows the zero-based index while loading. Refresh forces the label to paint
                 ' inside the loop.
-                lblStatus.Text() = "Rule Count: " & RulesCount
+                lblStatus.Text() = "Rule Count: " & ruleIndex
                 lblStatus.Refresh()
 
                 ' The grid shows the stored RuleId plus one, and every lookup from a grid row
                 ' subtracts one again. A stored id of 0 shows as 1.
-                grdRules(m_row, m_colRuleId) = m_rule.RuleId + 1
-                grdRules(m_row, m_colEnabled) = m_rule.Enabled
-                grdRules(m_row, m_colTag) = m_rule.Tag
-                grdRules(m_row, m_colDateCreated) = m_rule.DateCreated
+                grdRules(row, m_colRuleId) = rule.RuleId + 1
+                grdRules(row, m_colEnabled) = rule.Enabled
+                grdRules(row, m_colTag) = rule.Tag
+                grdRules(row, m_colDateCreated) = rule.DateCreated
                 ' The default Date value marks a rule that has never run.
-                If m_rule.DateLastUsed = CDate("1/1/0001 12:00:00 AM") Then
-                    grdRules(m_row, m_colDateLastUsed) = "Never"
+                If rule.DateLastUsed = CDate("1/1/0001 12:00:00 AM") Then
+                    grdRules(row, m_colDateLastUsed) = "Never"
                 Else
-                    grdRules(m_row, m_colDateLastUsed) = m_rule.DateLastUsed
+                    grdRules(row, m_colDateLastUsed) = rule.DateLastUsed
                 End If
-                grdRules(m_row, m_colFolderName) = m_rule.MonitoredFolderListAsText()
-                grdRules(m_row, m_colConditions) = m_rule.ConditionsAsText
-                grdRules(m_row, m_colActions) = m_rule.ActionsAsText
+                grdRules(row, m_colFolderName) = rule.MonitoredFolderListAsText()
+                grdRules(row, m_colConditions) = rule.ConditionsAsText
+                grdRules(row, m_colActions) = rule.ActionsAsText
 
-                m_rule = Nothing
-            Next RulesCount
+                rule = Nothing
+            Next ruleIndex
         End If
 
         cmdAdd.Enabled = True
@@ -309,15 +309,15 @@ Err_Handler:
         Return True
 
 Err_Handler:
-        Dim m_errMssg As String = "Error occurred.  Reason: " & Err.Description
-        ElnetoShared.CYSUtil.YSUtil_MsgBox(m_errMssg, MsgBoxResult.Ok, "SaveAsPDFProfrmGridRules.FillGrid")
+        Dim errMsg As String = "Error occurred.  Reason: " & Err.Description
+        ElnetoShared.CYSUtil.YSUtil_MsgBox(errMsg, MsgBoxResult.Ok, "SaveAsPDFProfrmGridRules.FillGrid")
         Exit Function
     End Function
 
     Private Sub cmdAdd_Click(sender As Object, e As EventArgs) Handles cmdAdd.Click
         On Error GoTo Err_Handler
 
-        Dim m_lineNumber As Integer = 2
+        Dim lineNumber As Integer = 2
 
         ' The edit form is shown non-modally, so this grid stays usable. Disabling the buttons
         ' keeps a second Add or Edit from replacing m_rule before AllDone enables them again.
@@ -329,7 +329,7 @@ Err_Handler:
         ' This lets the disabled buttons repaint before the rule is built.
         System.Windows.Forms.Application.DoEvents()
 
-        m_lineNumber = 4
+        lineNumber = 4
 
         'create the new rule
         m_rule = New SaveAsPDFPro.SaveAsPDFShared.CRule
@@ -348,10 +348,10 @@ Err_Handler:
             m_rule.PDFFileOptionsSaveAllAsOneWanted = True
 
             'set default folder 'inbox'
-            Dim m_of As SaveAsPDFPro.SaveAsPDFShared.COutlookFolder = New SaveAsPDFPro.SaveAsPDFShared.COutlookFolder
-            m_of.Name = "Inbox"
-            Dim m_ol As Microsoft.Office.Interop.Outlook.MAPIFolder = m_of.FetchOutlookFolder(m_olApp)
-            m_rule.MonitoredFolderList.Add(m_of)
+            Dim inboxFolder As SaveAsPDFPro.SaveAsPDFShared.COutlookFolder = New SaveAsPDFPro.SaveAsPDFShared.COutlookFolder
+            inboxFolder.Name = "Inbox"
+            Dim inboxMapiFolder As Microsoft.Office.Interop.Outlook.MAPIFolder = inboxFolder.FetchOutlookFolder(m_olApp)
+            m_rule.MonitoredFolderList.Add(inboxFolder)
 
             'set default for Failure category
             m_rule.ActionsCategoryFailureWanted = True
@@ -367,7 +367,7 @@ Err_Handler:
         ' and this stores 4; after the refill adds a row, 4 + 2 = 6 is the new rule's row.
         m_scrollToRow = grdRules.Rows.Count - 2
 
-        m_lineNumber = 6
+        lineNumber = 6
 
         'We are creating a new rule.  Ensure it gets added to the existing rules.
         m_addingNewRule = True
@@ -384,42 +384,42 @@ Err_Handler:
         Exit Sub
 
 Err_Handler:
-        Dim m_errMssg As String = "Error occurred at line number " & m_lineNumber & ".  Reason: " & Err.Description
-        ElnetoShared.CYSUtil.YSUtil_MsgBox(m_errMssg, MsgBoxResult.Ok, "SaveAsPDFProProp.frmGridRules.cmdAdd")
+        Dim errMsg As String = "Error occurred at line number " & lineNumber & ".  Reason: " & Err.Description
+        ElnetoShared.CYSUtil.YSUtil_MsgBox(errMsg, MsgBoxResult.Ok, "SaveAsPDFProProp.frmGridRules.cmdAdd")
     End Sub
 
     Private Sub cmdCopyAdd_Click(sender As Object, e As EventArgs) Handles cmdCopyAdd.Click
         On Error GoTo Err_Handler
 
 
-        Dim m_rows As C1.Win.C1FlexGrid.RowCollection = grdRules.Rows.Selected
-        If m_rows.Count > 0 Then
+        Dim selectedRows As C1.Win.C1FlexGrid.RowCollection = grdRules.Rows.Selected
+        If selectedRows.Count > 0 Then
             Dim x As Integer
             ' The loop runs backwards, but Exit For ends it after one pass, so only the last
             ' selected row is copied.
-            For x = m_rows.Count - 1 To 0 Step -1
-                Dim m_row As C1.Win.C1FlexGrid.Row = m_rows(x)
+            For x = selectedRows.Count - 1 To 0 Step -1
+                Dim row As C1.Win.C1FlexGrid.Row = selectedRows(x)
                 ' Column 0 holds the displayed id, which is one more than the stored RuleId.
-                Dim m_ruleId As Integer = m_row(0)
+                Dim displayedRuleId As Integer = row(m_colRuleId)
 
                 'Copy the selected rule.  It will needs to be added and the new description edited
-                m_copyAddRule = m_rules.Find(m_ruleId - 1)
+                m_copyAddRule = m_rules.Find(displayedRuleId - 1)
                 cmdAdd_Click(sender, e)
 
-                m_row = Nothing
+                row = Nothing
                 Exit For
 
             Next x
         Else
             MsgBox("One rule must be selected to be copied before continuing.", vbOKOnly, "Save As PDF Pro")
         End If
-        m_rows = Nothing
+        selectedRows = Nothing
 
         Exit Sub
 
 Err_Handler:
-        Dim m_errMssg As String = "Error occurred.  Reason: " & Err.Description
-        ElnetoShared.CYSUtil.YSUtil_MsgBox(m_errMssg, MsgBoxResult.Ok, "SaveAsPDFProProp.cmdCopyAdd.Click")
+        Dim errMsg As String = "Error occurred.  Reason: " & Err.Description
+        ElnetoShared.CYSUtil.YSUtil_MsgBox(errMsg, MsgBoxResult.Ok, "SaveAsPDFProProp.cmdCopyAdd.Click")
     End Sub
 
 
@@ -429,19 +429,19 @@ Err_Handler:
     End Sub
 
     Private Sub cmdEdit_Click(sender As Object, e As EventArgs) Handles cmdEdit.Click
-        Dim m_lineNumber As Integer
+        Dim lineNumber As Integer
 
         On Error GoTo Err_Handler
 
         'Get the selected rule id
-        Dim m_ruleId As Integer = grdRules(grdRules.RowSel, m_colRuleId)
+        Dim displayedRuleId As Integer = grdRules(grdRules.RowSel, m_colRuleId)
 
         ' ScrollEditedRowIntoView adds 2 to this, so after the refill it scrolls to two rows below
         ' the edited one. That keeps the edited row on screen.
         m_scrollToRow = grdRules.RowSel
 
         'Find the rule and get it ready to edit
-        m_rule = m_rules.Find(m_ruleId - 1)
+        m_rule = m_rules.Find(displayedRuleId - 1)
         ' This returns before any button is disabled, so the grid stays fully usable after the
         ' message.
         If m_rule.RuleLocked Then
@@ -468,8 +468,8 @@ Err_Handler:
         Exit Sub
 
 Err_Handler:
-        Dim m_errMssg As String = "Error occurred at line number " & m_lineNumber & ".  Reason: " & Err.Description
-        ElnetoShared.CYSUtil.YSUtil_MsgBox(m_errMssg, MsgBoxResult.Ok, "SaveAsPDFProProp.frmGridRules.cmdAdd")
+        Dim errMsg As String = "Error occurred at line number " & lineNumber & ".  Reason: " & Err.Description
+        ElnetoShared.CYSUtil.YSUtil_MsgBox(errMsg, MsgBoxResult.Ok, "SaveAsPDFProProp.frmGridRules.cmdAdd")
     End Sub
 
     Private Sub m_frmEditRule_AllDone(results As MsgBoxResult) Handles m_frmEditRule.AllDone
@@ -508,96 +508,96 @@ Err_Handler:
         Exit Sub
 
 Err_Handler:
-        Dim m_errMssg As String = "Error occurred. Reason: " & Err.Description
-        ElnetoShared.CYSUtil.YSUtil_MsgBox(m_errMssg, MsgBoxResult.Ok, "TEO.frmGridRules.Done")
+        Dim errMsg As String = "Error occurred. Reason: " & Err.Description
+        ElnetoShared.CYSUtil.YSUtil_MsgBox(errMsg, MsgBoxResult.Ok, "TEO.frmGridRules.Done")
     End Sub
 
     Private Sub ScrollEditedRowIntoView()
         On Error GoTo Err_Handler
 
-        Dim m_lineNumber As Integer
+        Dim lineNumber As Integer
 
         m_scrollToRow += 2
 
-        m_lineNumber = 0
+        lineNumber = 0
         ' Editing one of the last rows pushes the target past the end, so it is clamped to the
         ' last row. For example, row 5 of 6 rows gives 7, which becomes 5.
         If m_scrollToRow >= grdRules.Rows.Count Then
-            m_lineNumber += 10
+            lineNumber += 10
             m_scrollToRow = grdRules.Rows.Count - 1
         End If
 
         ' Rows up to 2 are already visible at the top, so no scroll is needed for them.
         If m_scrollToRow > 2 Then
-            m_lineNumber += 2
+            lineNumber += 2
             grdRules.ShowCell(m_scrollToRow, m_colFirst)
         End If
 
         Exit Sub
 
 Err_Handler:
-        Dim m_errMssg As String = "Error occurred at line " & m_lineNumber & ".  Reason: " & Err.Description
-        ElnetoShared.CYSUtil.YSUtil_MsgBox(m_errMssg, Nothing, "SaveAsPDFPro.frmGrdRules.ScrollEditedRowIntoView")
-        m_errMssg = "More information: Grid Rows=>" & grdRules.Rows.Count & "; row to scroll to: " & m_scrollToRow
-        ElnetoShared.CYSUtil.YSUtil_MsgBox(m_errMssg, Nothing, "SaveAsPDFPro.frmGrdRules.ScrollEditedRowIntoView")
+        Dim errMsg As String = "Error occurred at line " & lineNumber & ".  Reason: " & Err.Description
+        ElnetoShared.CYSUtil.YSUtil_MsgBox(errMsg, Nothing, "SaveAsPDFPro.frmGrdRules.ScrollEditedRowIntoView")
+        errMsg = "More information: Grid Rows=>" & grdRules.Rows.Count & "; row to scroll to: " & m_scrollToRow
+        ElnetoShared.CYSUtil.YSUtil_MsgBox(errMsg, Nothing, "SaveAsPDFPro.frmGrdRules.ScrollEditedRowIntoView")
 
     End Sub
 
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDelete.Click
-        Dim m_lineNumber As Integer = 2
+        Dim lineNumber As Integer = 2
 
         On Error GoTo Err_Handler
 
-        Dim m_rows As C1.Win.C1FlexGrid.RowCollection = grdRules.Rows.Selected
+        Dim selectedRows As C1.Win.C1FlexGrid.RowCollection = grdRules.Rows.Selected
 
-        If m_rows.Count > 0 Then
+        If selectedRows.Count > 0 Then
             Dim results As MsgBoxResult
 
-            m_lineNumber = 4
+            lineNumber = 4
             results = MsgBox("Are you sure you want to delete the selected rules?", MsgBoxStyle.YesNoCancel, "Confirm Delete")
 
-            m_lineNumber = 6
+            lineNumber = 6
             ' No and Cancel both leave the rules untouched.
             If results = MsgBoxResult.Yes Then
-                m_lineNumber = 8
+                lineNumber = 8
                 Dim x As Integer
                 ' Rules are removed from the collection only. The grid rows, and the ids read from
                 ' them, stay unchanged until the refill after Save.
-                For x = m_rows.Count - 1 To 0 Step -1
-                    m_lineNumber = 10
-                    Dim m_row As C1.Win.C1FlexGrid.Row = m_rows(x)
+                For x = selectedRows.Count - 1 To 0 Step -1
+                    lineNumber = 10
+                    Dim row As C1.Win.C1FlexGrid.Row = selectedRows(x)
 
-                    m_lineNumber = 12
-                    Dim m_id As Integer = m_row(0)
+                    lineNumber = 12
+                    Dim displayedRuleId As Integer = row(m_colRuleId)
 
-                    m_lineNumber = 14
-                    m_rule = m_rules.Find(m_id - 1)
+                    lineNumber = 14
+                    m_rule = m_rules.Find(displayedRuleId - 1)
 
-                    m_lineNumber = 16
+                    lineNumber = 16
                     ' Locked rules and rules whose Tag contains "(toolbar button)" are skipped
                     ' with a message for each row. The rest of the selection is still deleted.
                     If m_rule.RuleLocked Then
-                        m_lineNumber = 18
+                        lineNumber = 18
                         MsgBox("This rule is locked.  Please choose another rule.", vbOKOnly, "Locked Rule")
                     ElseIf m_rule.Tag.Contains("(toolbar button)") Then
                         'can't delete reserved toolbar button rule
                         MsgBox("This rule is for a toolbar button.  Please choose another rule.", vbOKOnly, "Locked Rule")
                     Else
-                        m_lineNumber = 20
-                        m_rules.RemoveByRuleId(m_id - 1)
+                        lineNumber = 20
+                        m_rules.RemoveByRuleId(displayedRuleId - 1)
                     End If
 
-                    m_lineNumber = 22
-                    m_row = Nothing
+                    lineNumber = 22
+                    row = Nothing
                 Next x
-                m_lineNumber = 24
+                lineNumber = 24
                 ' The file is saved once after all removals, then the grid is rebuilt from it.
                 m_rules.Save()
 
                 InitializeGrid()
                 FillGrid()
 
-                m_lineNumber = 16
+                lineNumber = 16
                 If grdRules.Rows.Count = 1 Then
                     cmdEdit.Enabled = False
                     cmdDelete.Enabled = False
@@ -610,8 +610,8 @@ Err_Handler:
         Exit Sub
 
 Err_Handler:
-        Dim m_errMssg As String = "Error occurred at line " & m_lineNumber & ".  Reason: " & Err.Description
-        ElnetoShared.CYSUtil.YSUtil_MsgBox(m_errMssg, Nothing, "SaveAsPDFProProp.frmGridRules.cmdDelete")
+        Dim errMsg As String = "Error occurred at line " & lineNumber & ".  Reason: " & Err.Description
+        ElnetoShared.CYSUtil.YSUtil_MsgBox(errMsg, Nothing, "SaveAsPDFProProp.frmGridRules.cmdDelete")
 
     End Sub
 
@@ -619,33 +619,33 @@ Err_Handler:
         On Error GoTo Err_Handler
 
 
-        Dim m_rows As C1.Win.C1FlexGrid.RowCollection = grdRules.Rows.Selected
-        If m_rows.Count > 0 Then
+        Dim selectedRows As C1.Win.C1FlexGrid.RowCollection = grdRules.Rows.Selected
+        If selectedRows.Count > 0 Then
             Dim x As Integer
-            For x = m_rows.Count - 1 To 0 Step -1
-                Dim m_row As C1.Win.C1FlexGrid.Row = m_rows(x)
-                Dim m_ruleId As Integer = m_row(0)
+            For x = selectedRows.Count - 1 To 0 Step -1
+                Dim row As C1.Win.C1FlexGrid.Row = selectedRows(x)
+                Dim displayedRuleId As Integer = row(m_colRuleId)
 
                 'Copy the selected rule.  It will needs to be added and the new description edited
-                m_copyAddRule = m_rules.Find(m_ruleId - 1)
+                m_copyAddRule = m_rules.Find(displayedRuleId - 1)
                 ' This follows the same path as Copy Add: the last selected rule becomes the copy
                 ' source for a new rule.
                 cmdAdd_Click(sender, e)
 
-                m_row = Nothing
+                row = Nothing
                 Exit For
 
             Next x
         Else
             MsgBox("One rule must be selected to be copied before continuing.", vbOKOnly, "Save As PDF Pro")
         End If
-        m_rows = Nothing
+        selectedRows = Nothing
 
         Exit Sub
 
 Err_Handler:
-        Dim m_errMssg As String = "Error occurred.  Reason: " & Err.Description
-        ElnetoShared.CYSUtil.YSUtil_MsgBox(m_errMssg, MsgBoxResult.Ok, "SaveAsPDFProProp.cmdMultiRuleEdit.Click")
+        Dim errMsg As String = "Error occurred.  Reason: " & Err.Description
+        ElnetoShared.CYSUtil.YSUtil_MsgBox(errMsg, MsgBoxResult.Ok, "SaveAsPDFProProp.cmdMultiRuleEdit.Click")
     End Sub
 
     Private Sub cmdAdd_MouseEnter(sender As Object, e As EventArgs) Handles cmdAdd.MouseEnter
