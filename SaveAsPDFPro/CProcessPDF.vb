@@ -41,7 +41,7 @@ Public Class CProcessPDF
     Private Shared ReadOnly FontLock As New Object()
     Private Shared ReadOnly PromptLock As New Object()
     ''' <summary>The text asked for the folder keyword &lt;prompt for text&gt;, asked once per batch.</summary>
-    Private Shared m_folderPromptText As String = ""
+    Private Shared m_folderPromptAnswer As String = ""
 
     Private Const Margin As Double = 50
     Private Const TiffDpi As Integer = 150
@@ -275,10 +275,10 @@ Public Class CProcessPDF
     Private Shared Function FolderPromptText() As String
         SyncLock PromptLock
             If m_FolderPromptForText Then
-                m_folderPromptText = InputBox("Text to add to the folder path:", "Save As PDF Pro", m_folderPromptText)
+                m_folderPromptAnswer = InputBox("Text to add to the folder path:", "Save As PDF Pro", m_folderPromptAnswer)
                 m_FolderPromptForText = False
             End If
-            Return m_folderPromptText
+            Return m_folderPromptAnswer
         End SyncLock
     End Function
 
@@ -808,10 +808,10 @@ Public Class CProcessPDF
             If folder <> "" Then Directory.CreateDirectory(folder)
             Dim held As New List(Of KeyValuePair(Of String, Byte()))
             If File.Exists(portfolioFile) AndAlso New FileInfo(portfolioFile).Length > 0 Then
-                Dim bytes As New MemoryStream(File.ReadAllBytes(portfolioFile))
+                Dim stream As New MemoryStream(File.ReadAllBytes(portfolioFile))
                 Using existing = If(rule.PortfolioSettingsPassword = "",
-                                    PdfReader.Open(bytes, PdfDocumentOpenMode.Import),
-                                    PdfReader.Open(bytes, rule.PortfolioSettingsPassword, PdfDocumentOpenMode.Import))
+                                    PdfReader.Open(stream, PdfDocumentOpenMode.Import),
+                                    PdfReader.Open(stream, rule.PortfolioSettingsPassword, PdfDocumentOpenMode.Import))
                     Dim names = existing.Internals.Catalog.Elements.GetDictionary("/Names")?.Elements.GetDictionary("/EmbeddedFiles")?.Elements.GetArray("/Names")
                     For i = 0 To If(names Is Nothing, 0, names.Elements.Count \ 2) - 1
                         Dim data = names.Elements.GetDictionary(2 * i + 1).Elements.GetDictionary("/EF").Elements.GetDictionary("/F").Stream.UnfilteredValue

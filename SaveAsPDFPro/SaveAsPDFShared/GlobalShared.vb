@@ -72,7 +72,7 @@ Namespace SaveAsPDFShared
             Return FillTemplate(mail, info, template, Path.GetFileNameWithoutExtension(attachmentName), attachmentName, bates)
         End Function
 
-        Private Function FillTemplate(mail As RDOMail, info As CProcessPDF.PassProccesStut, template As String, firstAttachmentNameNoExt As String, attachmentFileName As String, bates As String) As String
+        Private Function FillTemplate(mail As RDOMail, info As CProcessPDF.PassProccesStut, template As String, attachmentNameNoExt As String, attachmentFileName As String, bates As String) As String
             Try
                 Dim rule As CRule = info.Rule
                 Dim fileName As String = If(template, "")
@@ -92,8 +92,8 @@ Namespace SaveAsPDFShared
                 fileName = ReplaceKeyword(fileName, "<sent on behalf of address>", Function() mail.SentOnBehalfOfEmailAddress)
                 fileName = ReplaceKeyword(fileName, "<subject>", Function() ElnetoShared.CYSUtil.YSUtil_MakeValidFileName(mail.Subject))
                 fileName = ReplaceKeyword(fileName, "<conversation topic>", Function() mail.ConversationTopic)
-                If Not String.IsNullOrEmpty(firstAttachmentNameNoExt) Then
-                    Dim attachmentName As String = ElnetoShared.CYSUtil.YSUtil_MakeValidFileName(firstAttachmentNameNoExt)
+                If Not String.IsNullOrEmpty(attachmentNameNoExt) Then
+                    Dim attachmentName As String = ElnetoShared.CYSUtil.YSUtil_MakeValidFileName(attachmentNameNoExt)
                     fileName = ReplaceKeyword(fileName, "<append attachment name>", Function() attachmentName)
                     fileName = ReplaceKeyword(fileName, "<attachment name no ext>", Function() attachmentName)
                 End If
@@ -141,11 +141,11 @@ Namespace SaveAsPDFShared
             Return Replace(fileName, keyword, text, , , CompareMethod.Text)
         End Function
 
-        ''' <summary>The names, or the addresses, of the mail's To recipients (type 1), skipping empty ones.</summary>
+        ''' <summary>The names, or the addresses, of the mail's To recipients (olTo), skipping empty ones.</summary>
         Private Function ToRecipients(mail As RDOMail, addresses As Boolean) As List(Of String)
             Dim values As New List(Of String)
             For Each recipient In mail.Recipients
-                If recipient.Type = 1 Then
+                If recipient.Type = Microsoft.Office.Interop.Outlook.OlMailRecipientType.olTo Then
                     Dim value As String = If(addresses, recipient.Address, recipient.Name)
                     If Not String.IsNullOrEmpty(value) Then values.Add(value)
                 End If
