@@ -39,6 +39,8 @@ Public Class CProcessPDF
     ''' <summary>Guards the files that several workers write: new file names, the single large PDF, the portfolio.</summary>
     Private Shared ReadOnly FileLock As New Object()
     Private Shared ReadOnly FontLock As New Object()
+    ''' <summary>libgdiplus draws text safely on one thread at a time, so the workers draw their TIFF pages one by one.</summary>
+    Private Shared ReadOnly DrawLock As New Object()
     Private Shared ReadOnly PromptLock As New Object()
     ''' <summary>The text asked for the folder keyword &lt;prompt for text&gt;, asked once per batch.</summary>
     Private Shared m_folderPromptAnswer As String = ""
@@ -718,32 +720,34 @@ Public Class CProcessPDF
     Private Shared Function RenderPage(page As UglyToad.PdfPig.Content.Page) As Drawing.Bitmap
         Dim scale = TiffDpi / 72.0
         Dim image As New Drawing.Bitmap(CInt(page.Width * scale), CInt(page.Height * scale), Drawing.Imaging.PixelFormat.Format24bppRgb)
-        Dim fonts As New Dictionary(Of String, Drawing.Font)
-        Using gfx = Drawing.Graphics.FromImage(image)
-            gfx.Clear(Drawing.Color.White)
-            gfx.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
-            For Each picture In page.GetImages()
-                Dim png As Byte() = Nothing
-                If Not picture.TryGetPng(png) Then Continue For
-                Using bitmap = Drawing.Image.FromStream(New MemoryStream(png))
-                    Dim box = picture.Bounds
-                    gfx.DrawImage(bitmap, CSng(box.Left * scale), CSng((page.Height - box.Top) * scale), CSng(box.Width * scale), CSng(box.Height * scale))
-                End Using
+        SyncLock DrawLock
+            Dim fonts As New Dictionary(Of String, Drawing.Font)
+            Using gfx = Drawing.Graphics.FromImage(image)
+                gfx.Clear(Drawing.Color.White)
+                gfx.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
+                For Each picture In page.GetImages()
+                    Dim png As Byte() = Nothing
+                    If Not picture.TryGetPng(png) Then Continue For
+                    Using bitmap = Drawing.Image.FromStream(New MemoryStream(png))
+                        Dim box = picture.Bounds
+                        gfx.DrawImage(bitmap, CSng(box.Left * scale), CSng((page.Height - box.Top) * scale), CSng(box.Width * scale), CSng(box.Height * scale))
+                    End Using
+                Next
+                For Each letter In page.Letters
+                    If letter.Value.Trim() = "" Then Continue For
+                    Dim style = If(If(letter.FontName, "").IndexOf("Bold", StringComparison.OrdinalIgnoreCase) >= 0, Drawing.FontStyle.Bold, Drawing.FontStyle.Regular)
+                    Dim size = CSng(Math.Max(1, letter.PointSize * scale))
+                    Dim key = size & "/" & style
+                    If Not fonts.ContainsKey(key) Then fonts(key) = New Drawing.Font(BodyFont, size, style, Drawing.GraphicsUnit.Pixel)
+                    Dim font = fonts(key)
+                    Dim ascent = font.Size * font.FontFamily.GetCellAscent(style) / font.FontFamily.GetEmHeight(style)
+                    gfx.DrawString(letter.Value, font, Drawing.Brushes.Black, CSng(letter.StartBaseLine.X * scale), CSng((page.Height - letter.StartBaseLine.Y) * scale - ascent), Drawing.StringFormat.GenericTypographic)
+                Next
+            End Using
+            For Each font In fonts.Values
+                font.Dispose()
             Next
-            For Each letter In page.Letters
-                If letter.Value.Trim() = "" Then Continue For
-                Dim style = If(If(letter.FontName, "").IndexOf("Bold", StringComparison.OrdinalIgnoreCase) >= 0, Drawing.FontStyle.Bold, Drawing.FontStyle.Regular)
-                Dim size = CSng(Math.Max(1, letter.PointSize * scale))
-                Dim key = size & "/" & style
-                If Not fonts.ContainsKey(key) Then fonts(key) = New Drawing.Font(BodyFont, size, style, Drawing.GraphicsUnit.Pixel)
-                Dim font = fonts(key)
-                Dim ascent = font.Size * font.FontFamily.GetCellAscent(style) / font.FontFamily.GetEmHeight(style)
-                gfx.DrawString(letter.Value, font, Drawing.Brushes.Black, CSng(letter.StartBaseLine.X * scale), CSng((page.Height - letter.StartBaseLine.Y) * scale - ascent), Drawing.StringFormat.GenericTypographic)
-            Next
-        End Using
-        For Each font In fonts.Values
-            font.Dispose()
-        Next
+        End SyncLock
         Return image
     End Function
 

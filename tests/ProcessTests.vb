@@ -170,6 +170,29 @@ Public Class ProcessTests
             Assert.Equal({1, 2}, {InkedPages(Path.Combine(folder, "Scanned.tif")), InkedPages(Path.Combine(folder, "notes.tif"))})
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ProcessNowSavesSeveralMailsAsTifAloneEachWithItsText()
+        Using box As New Sandbox(), driver As New ModalDriver()
+            Dim names = Enumerable.Range(1, 8).Select(Function(i) "Mail " & i).ToArray()
+            For Each name In names
+                WriteEml(Path.Combine(box.Mailbox, "Inbox", name & ".eml"), name, #3/1/2024#)
+            Next
+            Dim folder = Path.Combine(box.Folder, "pdf")
+            SaveRule(ProcessNowTag, Sub(r)
+                                        r.PDFFileOptionsSaveEmailWanted = True
+                                        r.PDFFileOptionsSaveFolder = folder & "/"
+                                        r.PDFFileOptionsSaveAsTIFFormatWanted = True
+                                    End Sub)
+            driver.Click("Save As PDF Pro", "OK")
+            Using window = box.ShowPage()
+                ProcessInbox(box, window)
+            End Using
+            ' Process Now's workers draw their pages at the same time; each page must still show its text.
+            Assert.Equal(names.Select(Function(n) n & ".tif"), FileNames(folder))
+            Assert.All(FileNames(folder), Sub(n) Assert.Equal(1, InkedPages(Path.Combine(folder, n))))
+        End Using
+    End Sub
 #End Region
 
 #Region "Rules"
