@@ -221,7 +221,7 @@ Public Class ProcessTests
 
     <Fact>
     Public Sub CancelStopsAfterTheMailInHand()
-        Using box As New Sandbox(), driver As New ModalDriver(), clicker As New Timer() With {.Interval = 20}
+        Using box As New Sandbox(), driver As New ModalDriver()
             WriteEml(Path.Combine(box.Mailbox, "Inbox", "1.eml"), "Alpha", #3/1/2024#)
             WriteEml(Path.Combine(box.Mailbox, "Inbox", "2.eml"), "Bravo", #3/2/2024#)
             SaveRule(ProcessNowTag, Sub(r) r.PDFFileOptionsSaveFolder = Path.Combine(box.Folder, "pdf") & "/")
@@ -229,15 +229,17 @@ Public Class ProcessTests
             Dim host = box.CreateHost()
             Using window = host.CreateWindow()
                 window.Show()
-                ' Cancel is pressed as soon as the batch lets it, before the first mail is handed on.
-                AddHandler clicker.Tick, Sub()
-                                             Dim cancel = Find.Control(Of Button)(Application.OpenForms("frmProcessNow"), "cmdCancel")
-                                             If cancel.Enabled Then
-                                                 clicker.Stop()
-                                                 cancel.PerformClick()
-                                             End If
-                                         End Sub
-                Dim form = ProcessInbox(box, window, Sub() clicker.Start())
+                ' Cancel is clicked as soon as the batch lets it: the click waits in the message queue
+                ' from the moment Cancel is first enabled and arrives before the first mail is handed on.
+                Dim form = ProcessInbox(box, window, Sub()
+                                                         Dim cancel = Find.Control(Of Button)(Application.OpenForms("frmProcessNow"), "cmdCancel")
+                                                         Dim clickOnce As EventHandler = Nothing
+                                                         clickOnce = Sub()
+                                                                         RemoveHandler cancel.EnabledChanged, clickOnce
+                                                                         cancel.BeginInvoke(New Action(AddressOf cancel.PerformClick))
+                                                                     End Sub
+                                                         AddHandler cancel.EnabledChanged, clickOnce
+                                                     End Sub)
                 Assert.Equal({"Alpha.pdf"}, FileNames(Path.Combine(box.Folder, "pdf")))
                 Assert.Equal("Successfully saved 1 emails with 0 errors", Find.Control(Of Label)(form, "lblEmailAddress").Text)
             End Using
